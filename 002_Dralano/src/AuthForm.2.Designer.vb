@@ -1,0 +1,50 @@
+Partial Class AuthForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ContentPanel As Panel
+    Friend WithEvents panLeftHeader As Panel
+    Friend WithEvents AnchorPanel As Panel
+    Friend WithEvents StatusPanel As Panel
+    Friend WithEvents MainLayout As TableLayoutPanel
+    Public WithEvents DeleteButton As Button
+    Public WithEvents CancelButton As Button
+    Public WithEvents AddButton As Button
+    Friend WithEvents ResetButton As Button
+    Friend WithEvents CategoryComboBox2 As ComboBox
+    Friend WithEvents CellGrid As TableLayoutPanel
+    Friend WithEvents SearchTextBox As TextBox
+    Friend WithEvents PathTextBox As TextBox
+    Friend WithEvents UserTextBox As TextBox
+    Friend WithEvents PasswordTextBox As TextBox
+    Friend WithEvents KeyTextBox As TextBox
+    Friend WithEvents SaltTextBox As TextBox
+    Friend WithEvents IterationsTextBox As TextBox
+    Friend WithEvents OutputTextBox As TextBox
+    Friend WithEvents InputTextBox As TextBox
+    Friend WithEvents TitleLabel As Label
+    Friend WithEvents HintLabel As Label
+    Friend WithEvents FilterBox As TextBox
+    Friend WithEvents CountTextBox As TextBox
+    Friend WithEvents WidthTextBox As TextBox
+    Friend WithEvents HeightTextBox As TextBox
+    Friend WithEvents OffsetTextBox As TextBox
+    Friend WithEvents PrefixTextBox As TextBox
+    Friend WithEvents SuffixTextBox As TextBox
+    Friend WithEvents NoteTextBox As TextBox
+    Friend WithEvents CommentTextBox As TextBox
+    Friend WithEvents LabelTextBox As TextBox
+    Friend WithEvents TagTextBox As TextBox
+    Friend WithEvents EnableCheckBox As CheckBox
+    Friend WithEvents OptionCheckBox As CheckBox
+    Friend WithEvents KeyFileTextBox As TextBox
+    Friend WithEvents ButtonLayout As TableLayoutPanel
+    Public WithEvents ExportButton As Button
+    Public WithEvents ImportButton As Button
+    Friend WithEvents StatusLabel2 As Label
+    Friend WithEvents ValueLabel As Label
+    Friend WithEvents EntryList As ListView
+    Friend WithEvents NameColumnHeader As ColumnHeader
+    Friend WithEvents HelpToolTip As ToolTip
+    Public WithEvents ActionButton As Button
+    Friend WithEvents AlgorithmComboBox As ComboBox
+End Class
