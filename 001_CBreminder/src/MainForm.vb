@@ -13,10 +13,10 @@ Public Class MainForm
     Dim m_soonoccurence As Integer = 1
     Dim m_dicEvents As New Dictionary(Of Long, PendingEvent)
     ''' <summary>
-    ''' This is the hour of day at which events from the y=1 query alert, and the default here is
-    ''' overwritten from settings.
+    ''' This is the time of day, in five-minute slots, at which events from the y=1 query alert
+    ''' (96 = 08:00). It is read from the settings at every check.
     ''' </summary>
-    Dim m_waketime As Integer = 8
+    Dim m_waketime As Integer = 96
     Dim m_strFullDateTimePattern As String
     Dim m_dontShow As String = "" 'comma separated unique id, prevents reminder showing up again for that event
     Public Sub New()
@@ -27,7 +27,6 @@ Public Class MainForm
         ' Add any initialization after the InitializeComponent() call.
         Application.EnableVisualStyles()
 
-        m_waketime = My.Settings.waketime5
         'set time, start timer
         ClockTimer.Enabled = True
 
@@ -36,7 +35,8 @@ Public Class MainForm
         ' This pattern formats the event date on each reminder dialog in the user's culture.
         m_strFullDateTimePattern = theDateTimeFormatInfo.FullDateTimePattern
         ' Message lookups are keyed by the culture name, for example "en-US".
-        LocalizationHelper.g_dicMsg = LocalizationHelper.CreateLangDic(theCultureInfo.ToString())
+        ' The language saved in the settings comes first.
+        LocalizationHelper.g_dicMsg = LocalizationHelper.CreateLangDic(If(My.Settings.user_language <> "", My.Settings.user_language, theCultureInfo.ToString()))
         Application.Run(New AppContext())
     End Sub
 
@@ -65,7 +65,7 @@ Public Class MainForm
     End Sub
 
     Private Sub CheckEvents(ByVal dtNow As DateTime)
-        m_dicEvents.Clear()
+        m_waketime = My.Settings.waketime5
         Dim dt As DataTable
         Dim strSQL As String, strExclude As String
         Dim lstRemove As List(Of Long)
@@ -226,14 +226,14 @@ Public Class MainForm
                     Case 2
                         iInterval = CInt(strRule.Substring(2, 4))
                         iBase = iDayStart
-                        If iInterval > 1 Then iBase = (iStart \ (288 * iInterval)) * 288 * iInterval
+                        If iInterval > 1 Then iBase = iDayStart - (((iDayStart - iStart) \ 288) Mod iInterval) * 288
                         iCheck = iBase + iAlertTime
                         For iStep = 0 To iInterval + 1
                             iCheck = iCheck + 288 * iInterval * iStep
                             If iCheck > m_lastoccurrence Then Exit For
                             If iCheck = m_lastoccurrence Or iBase + iTimeOfDay = m_lastoccurrence Then
                                 If IsNotExcluded(strRule, iCheck) Then
-                                    AddEvent(lngId, iBase + iTimeOfDay, 0)
+                                    AddEvent(lngId, iCheck + iLead, 0)
                                     Exit For
                                 End If
                             End If
@@ -248,7 +248,7 @@ Public Class MainForm
                         If (CInt(2 ^ Weekday(dtAlert, FirstDayOfWeek.Sunday)) And iDays) <> 0 Then
                             iAlertSlot = iDayStart + iAlertTime
                             ' A week interval of 00 makes Mod divide by zero and throws.
-                            If ((iAlertSlot - iStart) \ 7) Mod iWeeks = 0 Then
+                            If ((iAlertSlot - iStart) \ 2016) Mod iWeeks = 0 Then
                                 If m_lastoccurrence = iAlertSlot Then
                                     If IsNotExcluded(strRule, iDayStart + iTimeOfDay) Then AddEvent(lngId, iDayStart + iTimeOfDay, 0)
                                 End If
@@ -273,7 +273,7 @@ Public Class MainForm
                         lngMonthDiff = DateDiff(DateInterval.Month, dtStart, dtAlert) Mod iMonths
                         If lngMonthDiff = 0 Then
                             dtCalc = GetNthWeekday(bytWeek, bytWeekday, dtAlert)
-                            If dtAlert.ToString() = dtCalc.ToString() Then
+                            If dtAlert.Date = dtCalc AndAlso iDayStart + iAlertTime = m_lastoccurrence Then
                                 If IsNotExcluded(strRule, iDayStart + iTimeOfDay) Then AddEvent(lngId, iDayStart + iTimeOfDay, 0)
                             End If
                         End If
@@ -282,7 +282,7 @@ Public Class MainForm
                         iMonth = CInt(strRule.Substring(4, 2))
                         ' DateSerial rolls an out-of-range day forward, so 29 February in a
                         ' non-leap year becomes 1 March.
-                        iAlertSlot = DateTimeHelpers.CountFiveMinuteSlots(DateSerial(dtToday.Year, iMonth, iDay), #3/20/1997#) - iTimeOfDay
+                        iAlertSlot = DateTimeHelpers.CountFiveMinuteSlots(DateSerial(dtToday.Year, iMonth, iDay), #3/20/1997#) + iAlertTime
                         If m_lastoccurrence = iAlertSlot Then
                             If IsNotExcluded(strRule, iDayStart + iTimeOfDay) Then AddEvent(lngId, iDayStart + iTimeOfDay, 0)
                         End If
@@ -293,7 +293,7 @@ Public Class MainForm
                         dtAlert = DateAdd(DateInterval.Minute, iAlertTime * 5, dtToday)
                         If iMonth = dtAlert.Month Then
                             dtCalc = GetNthWeekday(bytWeek, bytWeekday, dtAlert)
-                            If dtAlert.ToString() = dtCalc.ToString() Then
+                            If dtAlert.Date = dtCalc AndAlso iDayStart + iAlertTime = m_lastoccurrence Then
                                 If IsNotExcluded(strRule, iDayStart + iTimeOfDay) Then AddEvent(lngId, iDayStart + iTimeOfDay, 0)
                             End If
                         End If
@@ -302,18 +302,16 @@ Public Class MainForm
         Next
 
         dtRangeEnd = DateAdd(DateInterval.Day, 8, DateTime.Now.Date)
-        ' Converts the wake hour to slots, 12 per hour. For example, 8 gives 96 (08:00). Events in
-        ' this second query alert at that slot on their day instead of at their own time of day.
-        iWake = m_waketime * 12
+        ' The wake time is already in slots, for example 96 (08:00). Events in this second query
+        ' alert at that slot on their day instead of at their own time of day.
+        iWake = m_waketime
         iWakeSlot = iDayStart + iWake
         strRange = "y=1 and (l <= " & DateTimeHelpers.CountDaysBetween(dtRangeEnd, #7/15/1986#) & " and j >= " & DateTimeHelpers.CountDaysBetween(dtYesterday, #4/28/1989#) & ")"
         strSQL = "select a,i,j,k,l,x,y,s,h from tt where d=0 and p=12 and x>0 and q > 147 and " & strRange & strExclude
         dt = GetDataTable(strSQL)
         For Each dr As DataRow In dt.Rows
             strRule = CStr(dr("s"))
-            ' Rules in this query must have at least 14 characters before IsNotExcluded reads the
-            ' exception list.
-            If Len(strRule) >= 14 Then
+            If Len(strRule) >= 6 Then
                 lngId = CLng(dr("a"))
                 iLead = CInt(dr("h"))
                 iSlot = CInt(dr("k"))
@@ -325,11 +323,11 @@ Public Class MainForm
                     Case 2
                         iInterval = CInt(strRule.Substring(2, 4))
                         iBase = iDayStart
-                        If iInterval > 1 Then iBase = (iStart \ (288 * iInterval)) * 288 * iInterval
+                        If iInterval > 1 Then iBase = iDayStart - (((iDayStart + iLead - iStart) \ 288) Mod iInterval) * 288
                         iCheck = iBase + iLead
                         For iStep = 0 To iInterval + 1
                             iCheck = iCheck + 288 * iInterval * iStep
-                            If iCheck > m_lastoccurrence Then Exit For
+                            If iCheck - iLead > m_lastoccurrence Then Exit For
                             If m_lastoccurrence = iCheck - iLead + iWake Then
                                 If IsNotExcluded(strRule, iCheck) Then
                                     AddEvent(lngId, iCheck, 1)
@@ -343,7 +341,7 @@ Public Class MainForm
                         dtAlert = DateAdd(DateInterval.Minute, iLead * 5, dtToday)
                         If (CInt(2 ^ Weekday(dtAlert, FirstDayOfWeek.Sunday)) And iDays) <> 0 Then
                             iAlertSlot = iDayStart + iLead
-                            If ((iAlertSlot - iStart) \ 7) Mod iWeeks = 0 Then
+                            If ((iAlertSlot - iStart) \ 2016) Mod iWeeks = 0 Then
                                 If m_lastoccurrence = iDayStart + iWake Then
                                     If IsNotExcluded(strRule, iDayStart + iLead) Then AddEvent(lngId, iDayStart + iLead, 1)
                                 End If
@@ -404,7 +402,7 @@ Public Class MainForm
             ' Callers must pass a rule shorter than 7 characters or at least 14 long, because
             ' Substring(14) throws for lengths 7 to 13. Exception entries start at index 14 and
             ' are 4 characters each.
-            Dim strHex As String = DateTimeHelpers.IntToHex(iSlot * 288, 4)
+            Dim strHex As String = DateTimeHelpers.IntToHex(iSlot \ 288, 4)
             Dim strList As String = strRule.Substring(14)
             lstExceptions = New List(Of String)
             Dim i As Integer
@@ -428,12 +426,12 @@ Public Class MainForm
         Dim iSlot As Integer
         Dim dtEvent As DateTime
         Try
-            For Each kvp In m_dicEvents
+            For Each kvp In m_dicEvents.ToList()
                 Beep()
                 iSlot = kvp.Value.StartSlot
                 lngId = kvp.Value.EventId
                 dtEvent = DateTimeHelpers.AddFiveMinuteSlots(iSlot, #3/20/1997#)
-                frm = New ReminderForm
+                frm = My.Forms.ReminderForm
                 With frm
                     .TitleLabel.Text = LocalizationHelper.g_dicMsg("reminder")
                     .MessageLabel.Text = LocalizationHelper.g_dicMsg("next_event") & ":"
@@ -444,6 +442,7 @@ Public Class MainForm
                     ' Cancel hides the event for the rest of the session by adding its id to the
                     ' exclusion list used in both queries.
                     If .DialogResult = DialogResult.Cancel Then
+                        m_dicEvents.Remove(lngId)
                         If m_dontShow = "" Then
                             m_dontShow = lngId.ToString()
                         Else

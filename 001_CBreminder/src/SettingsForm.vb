@@ -57,8 +57,8 @@ Public Class SettingsForm
                     dt.Add(item_splitted(1), item_splitted(0), "")
                 Next
                 .DataSource = dt
-                .DisplayMember = "c0132"
-                .ValueMember = "c0133"
+                .DisplayMember = "Name"
+                .ValueMember = "Id"
             End If
 
             ' If setting the saved language throws, the first entry is selected instead.
@@ -81,7 +81,7 @@ Public Class SettingsForm
             .SelectedItem = wakeUpTime
         End With
 
-        AlarmTimeLabel.Text = LocalizationHelper.g_dicMsg("allday_alarm_time")
+        AlarmTimeLabel.Text = LocalizationHelper.g_dicMsg("all_day_alarm_time")
         LanguageLabel.Text = LocalizationHelper.g_dicMsg("language")
 
     End Sub
@@ -90,7 +90,7 @@ Public Class SettingsForm
         ' Replaces the shared message dictionary at once, so the labels change on selection,
         ' before OK is pressed.
         LocalizationHelper.g_dicMsg = LocalizationHelper.CreateLangDic(cboLanguage.SelectedValue.ToString())
-        AlarmTimeLabel.Text = LocalizationHelper.g_dicMsg("allday_alarm_time")
+        AlarmTimeLabel.Text = LocalizationHelper.g_dicMsg("all_day_alarm_time")
         LanguageLabel.Text = LocalizationHelper.g_dicMsg("language")
     End Sub
 End Class

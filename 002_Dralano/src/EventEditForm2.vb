@@ -523,7 +523,7 @@ Partial Public Class EventEditForm2
                     Case 1 'update all recurrent events
                         ' The start day is passed as a 4-digit hex string counted from the same
                         ' base date as Fields(2).
-                        newRecurrence = EventStore.ApplyRecurrenceStart(oldRecurrence, ValueConverter.IntToHex(DateHelper.ToDayNumber(StartDate.Date, #3/20/1997#), 4), False)
+                        newRecurrence = EventStore.ApplyRecurrenceStart(oldRecurrence, DateTimeHelpers.IntToHex(DateHelper.ToDayNumber(StartDate.Date, #3/20/1997#), 4), False)
 
                         currentEvent.Fields(7) = newRecurrence
 

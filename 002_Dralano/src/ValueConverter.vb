@@ -15,24 +15,6 @@ Module ValueConverter
     ' Only the first four hex digits count, high byte first: "1A2B" gives 26*256+43 = 6699.
     Return bytes(0) * 256 + bytes(1)
   End Function
-  Public Function ByteToHex(value As Byte) As String
-    Dim hexText As String = Hex(value)
-    If hexText.Length = 1 Then hexText = "0" & hexText
-    Return hexText
-  End Function
-  Public Function IntToHex(value As Integer, Optional digits As Integer = 8) As String
-    ' Values too large for the digit count are clamped, so with 4 digits 70000 becomes 65535.
-    If value >= 2 ^ (digits * 4) Then value = 2 ^ (digits * 4) - 1
-    Dim bytes() As Byte = BitConverter.GetBytes(value)
-    Dim result As String = ""
-    For index = 0 To UBound(bytes)
-      ' BitConverter gives little-endian bytes. Prepending each one yields big-endian text, so 255
-      ' becomes "000000FF".
-      result = ByteToHex(bytes(index)) & result
-    Next
-    ' This keeps the last digits characters, so with 4 digits the result is "00FF".
-    Return Mid(result, 9 - digits)
-  End Function
   Public Function HexStringToBytes(hexText As String, Optional length As Integer = 0) As Byte()
     Dim allowedChars As String, index As Integer, bytes() As Byte = Nothing
     allowedChars = AppConfig.GetConstantText(319)
