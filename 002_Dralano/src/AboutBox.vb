@@ -14,13 +14,13 @@ Public NotInheritable Class AboutBox
         Me.CompanyLabel.Text = My.Application.Info.CompanyName
         Dim s1 = ""
         ' An empty DB ID means no database exists, so the ID and licence lines are left out.
-        If AppSettings.GetDbId.Length > 0 Then
+        If AppSettings.c3440.Length > 0 Then
             ' Needs an ID of at least 40 characters; a shorter one makes Substring throw.
-            s1 = vbNewLine & "DB-ID:   " & AppSettings.GetDbId.Substring(0, 40)
+            s1 = vbNewLine & "DB-ID:   " & AppSettings.c3440.Substring(0, 40)
             s1 &= vbNewLine & Localization.GetText _
                 ("w4030", "License") & ": " & CipherHelper.GetLicenseId(AppSettings.GetLicenseKey)
             ' CStr formats the date in the current culture.
-            s1 &= vbNewLine & Localization.GetText("w4873", "Valid until") & ": " & CStr(AppSettings.GetLicenseValidTermDate.Date)
+            s1 &= vbNewLine & Localization.GetText("w4873", "Valid until") & ": " & CStr(AppSettings.ExpiryDate.Date)
         End If
         Dim s2 = vbNewLine & vbNewLine & Localization.GetText _
     ("w4870", "Encrypted vault and organizer for your personal data.")
@@ -31,7 +31,7 @@ Public NotInheritable Class AboutBox
         Me.DescriptionBox.Text = s1 & s2
 
         DateHelper _
-   .AddHandlerSetFonts(Me, 15)
+   .RoundCorners(Me, 15)
 
     End Sub
 

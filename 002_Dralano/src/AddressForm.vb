@@ -32,7 +32,7 @@ Public Class AddressForm
     End Sub
     Private Sub frmDialogAddress_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        DateHelper.c1872(Me, 20)
+        DateHelper.RoundCorners(Me, 20)
         ApplyTranslations()
 
         If mg_sContent = "" Then
@@ -82,9 +82,9 @@ Public Class AddressForm
             ' Keeps the trailing backslash: InStrRev is 1-based, so for "C:\App\x.exe" the last
             ' "\" is at 7 and Substring(0, 7) is "C:\App\".
             Dim sAppDir As String = System.Windows.Forms.Application.ExecutablePath.Substring(0, InStrRev(System.Windows.Forms.Application.ExecutablePath, "\"))
-            ' The file is chosen by the first two characters of AppSettings.c0517; this Substring
+            ' The file is chosen by the first two characters of AppSettings.Language; this Substring
             ' runs outside the Try and throws if it is shorter than two.
-            Dim sFormatFile As String = sAppDir & "int\" & AppSettings.c0517.Substring(0, 2) & ".txt"
+            Dim sFormatFile As String = sAppDir & "int\" & AppSettings.Language.Substring(0, 2) & ".txt"
 
             ' If en.txt is also missing, ReadAllLines throws and the catch loads the built-in
             ' list.

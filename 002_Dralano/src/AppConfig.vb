@@ -42,15 +42,15 @@ Module AppConfig
                 ' longer text.
                 Return "((ht|f)tp(s?)://)?([\w-]+\.)+[\w-]+"
             Case 308
-                Return "https://backend.vendor.example"
+                Return Relocate("https://backend.vendor.example", My.Settings.backend_url)
             Case 309
                 Return "AUD,BGN,BRL,CAD,CHF,CNY,CZK,DKK,EUR,GBP,HKD,HRK,HUF,IDR,ILS,INR,JPY,KRW,MXN,MYR,NOK,NZD,PHP,PLN,RON,RUB,SEK,SGD,THB,TRY,USD,ZAR"
             Case 310
-                Return "http://www.ecb.europa.eu/stats/eurofxref/eurofxref-daily.xml"
+                Return Relocate("http://www.ecb.europa.eu/stats/eurofxref/eurofxref-daily.xml", My.Settings.rates_url)
             Case 311
-                Return "https://blockchain.info/tobtc?currency=EUR&value=1"
+                Return Relocate("https://blockchain.info/tobtc?currency=EUR&value=1", My.Settings.rates_url)
             Case 312
-                Return "https://blockchain.info/toeth?currency=EUR&value=1"
+                Return Relocate("https://blockchain.info/toeth?currency=EUR&value=1", My.Settings.rates_url)
             Case 313
                 Return "BTC"
             Case 314
@@ -119,6 +119,14 @@ Module AppConfig
             Case Else
                 Return result
         End Select
+    End Function
+    ''' <summary>
+    ''' The address moved to the scheme, host and port a setting names (My.Settings.backend_url,
+    ''' rates_url), keeping its path and query; an empty setting keeps the address.
+    ''' </summary>
+    Public Function Relocate(url As String, baseUrl As String) As String
+        If baseUrl = "" Then Return url
+        Return baseUrl.TrimEnd("/"c) & New Uri(url).PathAndQuery.TrimEnd("/"c)
     End Function
     Public AppTitle As String = "Dralano®"
     ''' <summary>

@@ -25,7 +25,7 @@ Partial Class AuthForm
     End Sub
 
     Public Sub ApplyLocalizedText()
-        StatusPanel.Visible = Not AppSettings.HideStatusPanel
+        StatusPanel.Visible = Not AppSettings.IsReadOnly
         HelpToolTip.SetToolTip(AddButton, Localization.GetText("w0004", ""))
         HelpToolTip.SetToolTip(CancelButton, Localization.GetText("w0005", ""))
         HelpToolTip.SetToolTip(DeleteButton, Localization.GetText("w0022", ""))
@@ -62,10 +62,10 @@ Partial Class AuthForm
         With CategoryComboBox
             ' This shares the main window's data source, and its SelectedIndex is copied once
             ' here.
-            .DataSource = My.Forms.MainForm.CategorySelector.ComboBox.DataSource
+            .DataSource = My.Forms.MainForm.CategoryCombo.ComboBox.DataSource
             .DisplayMember = "c1375"
             .ValueMember = "c3999"
-            .SelectedIndex = My.Forms.MainForm.CategorySelector.ComboBox.SelectedIndex
+            .SelectedIndex = My.Forms.MainForm.CategoryCombo.ComboBox.SelectedIndex
         End With
         _isBusy = False
     End Sub
@@ -73,9 +73,9 @@ Partial Class AuthForm
     Public Sub LoadSubcategories()
         ' This runs before the Try, so an empty selection throws a NullReferenceException to the
         ' caller.
-        Dim subXml As String = CType(My.Forms.MainForm.CategorySelector.ComboBox.SelectedItem, CategoryItem).SubcategoryXml
+        Dim subXml As String = CType(My.Forms.MainForm.CategoryCombo.ComboBox.SelectedItem, CategoryItem).FieldsXml
         If subXml = "" Then Return
-        Dim categoryId As String = CStr(My.Forms.MainForm.CategorySelector.ComboBox.SelectedValue)
+        Dim categoryId As String = CStr(My.Forms.MainForm.CategoryCombo.ComboBox.SelectedValue)
         Dim id As String = ""
         Dim itemName As String = ""
         Dim extra As String = ""
@@ -120,7 +120,7 @@ Partial Class AuthForm
             Try
                 ' The saved choice is keyed per category as "CatClass" plus the category id. A
                 ' missing or empty value is treated as "9999".
-                Dim saved As String = SettingsStore.ReadValue("CatClass" & categoryId, "9999", AppSettings.SettingsFile, False)
+                Dim saved As String = SettingsStore.ReadValue("CatClass" & categoryId, "9999", AppSettings.UserSection, False)
                 If saved = "" Then saved = "9999"
                 _isBusy = True
                 ' The selection is cleared with _isBusy raised. The next SelectedValue assignment
@@ -128,7 +128,7 @@ Partial Class AuthForm
                 ' previous pick.
                 CategoryComboBox2.SelectedIndex = -1
                 _isBusy = False
-                If items.IndexOfValue(saved) = -1 Then
+                If items.c0328(saved) = -1 Then
                     CategoryComboBox2.SelectedValue = "9999"
                 Else
                     ' Only the restored value is set under _isLocked. The fallback to "9999" above
@@ -144,7 +144,7 @@ Partial Class AuthForm
     End Sub
 
     Public Sub ReloadSubcategories()
-        Dim subXml As String = CType(CategoryComboBox.SelectedItem, CategoryItem).SubcategoryXml
+        Dim subXml As String = CType(CategoryComboBox.SelectedItem, CategoryItem).FieldsXml
         If subXml = "" Then Return
         Dim categoryId As String = CStr(CategoryComboBox.SelectedValue)
         Dim id As String = ""
@@ -179,9 +179,9 @@ Partial Class AuthForm
             End With
             If CategoryComboBox2.Items.Count = 0 Then Return
             Try
-                Dim saved As String = SettingsStore.ReadValue("CatClass" & categoryId, "9999", AppSettings.SettingsFile, False)
+                Dim saved As String = SettingsStore.ReadValue("CatClass" & categoryId, "9999", AppSettings.UserSection, False)
                 If saved = "" Then saved = "9999"
-                If items.IndexOfValue(saved) = -1 Then
+                If items.c0328(saved) = -1 Then
                     LookupComboBox.SelectedValue = AppConfig.DigitZeroText
                 Else
                     _isLocked = True

@@ -41,7 +41,7 @@ Partial Public Class AuthForm
         If Me._isBusy Then Return
         If CategoryComboBox2.SelectedIndex = -1 Then Exit Sub
         If Me._isLocked = False Then Me.AnchorPanel.Visible = False
-        Me._itemCount = CInt(CType(Me.CategoryComboBox2.SelectedItem, CategoryItem).Value)
+        Me._itemCount = CInt(CType(Me.CategoryComboBox2.SelectedItem, CategoryItem).c3999)
 
         ' 9998 selects the archive view. ReloadPageList then queries archive flag 2 and shows the
         ' fetch action instead of archive.
@@ -50,7 +50,7 @@ Partial Public Class AuthForm
         Dim toolbarCategory As String = MainForm.CategoryCombo.ComboBox.SelectedValue
         ' Remembers the last group chosen for each toolbar category, under "CatClass" plus the
         ' category value.
-        SettingsStore.SetValue("CatClass" & toolbarCategory, Me._itemCount.ToString, AppSettings.ProfileName, False)
+        SettingsStore.SetValue("CatClass" & toolbarCategory, Me._itemCount.ToString, AppSettings.UserSection, False)
 
         Me.LoadFieldDefinitions(Me.CategoryComboBox2)
         Me.ReloadPageList()
@@ -63,8 +63,8 @@ Partial Public Class AuthForm
         Dim table As System.Data.DataTable = Nothing
         Dim pageId As UInt64 = 0
         Dim title As String
-        Dim toolbarCategory As Integer = CInt(CType(MainForm.CategoryCombo.ComboBox.SelectedItem, CategoryItem).Value)
-        Dim groupId As Integer = CInt(CType(CategoryComboBox2.SelectedItem, CategoryItem).Value)
+        Dim toolbarCategory As Integer = CInt(CType(MainForm.CategoryCombo.ComboBox.SelectedItem, CategoryItem).c3999)
+        Dim groupId As Integer = CInt(CType(CategoryComboBox2.SelectedItem, CategoryItem).c3999)
         Dim archiveFlag As String = "0"
         Me._hasChanges = (groupId = 9998)
         If Me._hasChanges = False Then
@@ -163,12 +163,12 @@ Partial Public Class AuthForm
             Me._pageData = New CipherHelper.SessionOptions
             ' Fields are shown only if decryption returns a positive count and slot 1 holds a
             ' valid level. Otherwise the form stays cleared and the file tab stays removed.
-            If CipherHelper.DecryptRecord(row("b").ToString, 16, Me._pageData.Fields, Me._pageData.KeyData, Me._lastSyncTicks) > 0 AndAlso DateHelper.IsValidLevel(_pageData.Fields(1)) = True Then
+            If CipherHelper.DecryptRecord(row("b").ToString, 16, Me._pageData.Fields, Me._pageData.KeyData, Me._lastSyncTicks) > 0 AndAlso DateHelper.IsLevelAllowed(_pageData.Fields(1)) = True Then
 
                 Dim createdStamp As Int64 = CLng(row("c"))
 
                 If row("q").ToString = "0" Then
-                    Me.CategoryComboBox.SelectedValue = CType(MainForm.CategoryCombo.ComboBox.SelectedItem, CategoryItem).Value
+                    Me.CategoryComboBox.SelectedValue = CType(MainForm.CategoryCombo.ComboBox.SelectedItem, CategoryItem).c3999
                 Else
                     Me.CategoryComboBox.SelectedValue = row("q").ToString
                 End If
@@ -365,12 +365,12 @@ Partial Public Class AuthForm
 
         End With
     End Sub
-    Private Sub BeginEdit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditButton.Click
+    Private Sub BeginEdit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelButton.Click
 
         ' In read-only mode, editing is refused silently.
-        If CipherHelper.IsReadOnlyMode(16, 2) = False Then
+        If CipherHelper.IsRestricted(16, 2) = False Then
             If Me.EntryList.SelectedItems.Count = 0 Then Exit Sub
-            If CipherHelper.CanEdit(16, CByte(Me.EntryList.SelectedItems.Item(0).SubItems(0).Tag), False) = False Then Exit Sub
+            If CipherHelper.CanWrite(16, CByte(Me.EntryList.SelectedItems.Item(0).SubItems(0).Tag), False) = False Then Exit Sub
 
             ' A nonzero value tells OnSaveClick that this is an update of the entry with this id.
             Me._lastChangeTicks = Me._lastSyncTicks
@@ -383,7 +383,7 @@ Partial Public Class AuthForm
         Dim nodes As Xml.XmlNodeList
         Dim document As XmlDocument
 
-        Dim definitions As String = CType(source.SelectedItem, CategoryItem).FieldDefinitions
+        Dim definitions As String = CType(source.SelectedItem, CategoryItem).FieldsXml
         Dim index As Integer = 0
 
         index = 0
@@ -442,7 +442,7 @@ Partial Public Class AuthForm
             Me.ClearFields()
             Me._pageData = New CipherHelper.SessionOptions
             Me.PopulateFields()
-            groupId = CInt(CType(MainForm.CategoryCombo.ComboBox.SelectedItem, CategoryItem).Value)
+            groupId = CInt(CType(MainForm.CategoryCombo.ComboBox.SelectedItem, CategoryItem).c3999)
             groupId = Me._itemCount
             ' The "all" and archive views are not real groups, so a new entry defaults to group 0.
             If (groupId = 9999 Or groupId = 9998) Then
@@ -537,7 +537,7 @@ Partial Public Class AuthForm
             builder.Append(Me.ProfileSetting.GetSelectedIndex.ToString)
         End With
         builder.Append(Me.OptionCheckBox.Checked.ToString)
-        If Me.LookupComboBox.SelectedItem IsNot Nothing Then builder.Append(CType(Me.LookupComboBox.SelectedItem, CategoryItem).Value)
+        If Me.LookupComboBox.SelectedItem IsNot Nothing Then builder.Append(CType(Me.LookupComboBox.SelectedItem, CategoryItem).c3999)
         BuildSnapshot = builder.ToString
     End Function
 
@@ -568,7 +568,7 @@ Partial Public Class AuthForm
         Next index
     End Sub
 
-    Private Sub OpenFieldDialog(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FieldsButton.Click
+    Private Sub OpenFieldDialog(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResetButton.Click
         If Me._canEdit = False Then Exit Sub
 
         Dim toolbarCategory As String
@@ -587,7 +587,7 @@ Partial Public Class AuthForm
             .PrimaryCategoryText = MainForm.CategoryCombo.Text
             .TargetCategoryId = CInt(toolbarCategory)
             Try
-                .SelectedCategoryId = CInt(CType(Me.CategoryComboBox2.SelectedItem, CategoryItem).Value)
+                .SelectedCategoryId = CInt(CType(Me.CategoryComboBox2.SelectedItem, CategoryItem).c3999)
             Catch ex As Exception
             End Try
 
@@ -645,9 +645,9 @@ Partial Public Class AuthForm
                 Chr(CInt(Me._pageData.Fields(1))) +
                 Me.FilterBox.Text
 
-            encryptedTitle = CipherHelper.EncryptTitle(keyText, Me._lastSyncTicks, CInt(Me._pageData.Fields(0)), Nothing)
+            encryptedTitle = CipherHelper.EncryptField(keyText, Me._lastSyncTicks, CInt(Me._pageData.Fields(0)), Nothing)
 
-            encryptedFields = CipherHelper.EncryptFields(Me._pageData.Fields, Me._pageData.KeyData, Me._lastSyncTicks, Nothing)
+            encryptedFields = CipherHelper.EncryptRecord(Me._pageData.Fields, Me._pageData.KeyData, Me._lastSyncTicks, Nothing)
 
 
             categoryValue = 0
@@ -678,7 +678,7 @@ Partial Public Class AuthForm
 
             ' Changing the group combo fires OnCategoryChanged, which reloads the list. The saved
             ' entry is then reselected by its id.
-            If groupValue <> CInt(CType(Me.CategoryComboBox2.SelectedItem, CategoryItem).Value) Then
+            If groupValue <> CInt(CType(Me.CategoryComboBox2.SelectedItem, CategoryItem).c3999) Then
                 Me.CategoryComboBox2.SelectedValue = groupValue.ToString
                 Me.SelectItemByTag(Me._lastSyncTicks.ToString)
 
@@ -788,7 +788,7 @@ Partial Public Class AuthForm
         End If
         Me.SetEditMode(False)
     End Sub
-    Private Sub OnExpandLostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FilterBox.LostFocus, FieldTextBox1.LostFocus, FieldTextBox2.LostFocus, FieldTextBox3.LostFocus, FieldTextBox4.LostFocus, FieldTextBox5.LostFocus, FieldTextBox6.LostFocus, FieldTextBox7.LostFocus, FieldTextBox8.LostFocus, FieldTextBox9.LostFocus
+    Private Sub OnExpandLostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FilterBox.LostFocus, CountTextBox.LostFocus, WidthTextBox.LostFocus, HeightTextBox.LostFocus, OffsetTextBox.LostFocus, PrefixTextBox.LostFocus, SuffixTextBox.LostFocus, NoteTextBox.LostFocus, LabelTextBox.LostFocus, TagTextBox.LostFocus
         ' Leaves the help button visible when focus moved onto it, so its click still arrives.
         If Me.HelpButton.ContainsFocus = False Then
             Me.HelpButton.Visible = False

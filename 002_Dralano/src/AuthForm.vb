@@ -124,21 +124,21 @@ Partial Public Class AuthForm
     ''' This is a field initializer, so it runs once before the constructor body. Later changes
     ''' to the setting at SlotIndex are not seen. Values 0 and 1 both leave editing off.
     ''' </summary>
-    Dim _canEdit As Boolean = (AppSettings.c2468(SlotIndex) > 1)
+    Dim _canEdit As Boolean = (AppSettings.FeatureRights(SlotIndex) > 1)
 
 #Region "Panel 2"
     Dim _pageData As CipherHelper.SessionOptions
 
     'Panel 2
-    Private _firstGroupNames As List(Of String) = New List(Of String)(New String() {"c3535", "c1864", "c1967", "c3062", "c2534", "c3681", "c2806", "c0917", "c3576", "c2742"})
+    Private _firstGroupNames As List(Of String) = New List(Of String)(New String() {"FilterBox", "CountTextBox", "WidthTextBox", "HeightTextBox", "OffsetTextBox", "PrefixTextBox", "SuffixTextBox", "NoteTextBox", "LabelTextBox", "TagTextBox"})
     ''' <summary>
     ''' Each of these name lists holds exactly ten entries, indices 0 to 9, the same count as
     ''' _entryNames and _entryCounts.
     ''' </summary>
-    Private _keyControlNames As List(Of String) = New List(Of String)(New String() {"c4240", "c0702", "c4081", "c2176", "c2886", "c3663", "c2626", "c0066", "c0973", "c0127"})
-    Private _clearButtonNames As List(Of String) = New List(Of String)(New String() {"c2672", "c1135", "c0134", "c4258", "c1032", "c4450", "c4293", "c2909", "c3911", "c2165"})
-    Private _moveUpButtonNames As List(Of String) = New List(Of String)(New String() {"c3454", "c1218", "c2603", "c4106", "c3424", "c4066", "c3302", "c3764", "c3738", "c3167"})
-    Private _moveDownButtonNames As List(Of String) = New List(Of String)(New String() {"c1559", "c4571", "c2755", "c4487", "c3238", "c3058", "c4352", "c2732", "c2983", "c1534"})
+    Private _keyControlNames As List(Of String) = New List(Of String)(New String() {"KeyFileTextBox", "InputTextBox", "OutputTextBox", "IterationsTextBox", "SaltTextBox", "KeyTextBox", "PasswordTextBox", "UserTextBox", "PathTextBox", "SearchTextBox"})
+    Private _clearButtonNames As List(Of String) = New List(Of String)(New String() {"ConnectButton", "DisconnectButton", "SaveButton", "DeleteButton2", "RefreshButton", "ImportButton2", "ExportButton2", "BrowseButton", "AddButton2", "RemoveButton"})
+    Private _moveUpButtonNames As List(Of String) = New List(Of String)(New String() {"c3454", "ApplyButton", "UpButton", "FirstButton", "EditButton", "PasteButton", "HidePasswordButton", "NextButton", "OpenButton", "ScanButton"})
+    Private _moveDownButtonNames As List(Of String) = New List(Of String)(New String() {"ClearButton", "ResetButton2", "DownButton", "LastButton", "CopyButton", "ShowPasswordButton", "TestButton", "PreviousButton", "CloseButton", "c1534"})
 
 #End Region
 

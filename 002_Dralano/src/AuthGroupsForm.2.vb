@@ -84,8 +84,8 @@ Partial Public Class AuthGroupsForm
     Private Sub LoadLayout(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Without access level 7, the form closes. With access, the session must still be
         ' confirmed. Either way, no layout runs on failure.
-        If CipherHelper.HasAccess(7, AppSettings.DefaultTag, False) Then
-            If Not My.Forms.MainForm.ConfirmSession() Then MyBase.Dispose() : Exit Sub
+        If CipherHelper.CanWrite(7, AppSettings.DefaultTag, False) Then
+            If Not My.Forms.MainForm.VerifyKey() Then MyBase.Dispose() : Exit Sub
         Else
             Me.Close()
             Exit Sub
@@ -255,8 +255,8 @@ Partial Public Class AuthGroupsForm
         _elapsedTicks = CLng(CKr("c"))
 
         LoadItems()
-        _keyBytes = DateHelper.DecodeKey(AppSettings.KeyData)
-        DateHelper.ApplyStyle(Me, 20)
+        _keyBytes = DateHelper.DecodeKey(AppSettings.RecordKey)
+        DateHelper.RoundCorners(Me, 20)
 
         LoadEntries() : LoadUsers()
         ButtonAdd.Visible = False : ButtonRemove.Visible = False
@@ -322,7 +322,7 @@ Partial Public Class AuthGroupsForm
 
     Private Sub LoadItems()
         Dim T As String = AppConfig.GetQueryByKey("c4551")
-        Dim table As DataTable = Database.QueryTable(T, AppSettings.SessionKey)
+        Dim table As DataTable = Database.QueryTable(T, AppSettings.DatabasePath)
         Dim o As String()
         Dim r() As String = Nothing
         Dim seed As ULong = 0
@@ -347,7 +347,7 @@ Partial Public Class AuthGroupsForm
                     ' installation id, compared case-insensitively under Option Compare Text. A
                     ' mismatch reports a fatal error and exits.
                     r = _filterText.Split(Chr(17))
-                    If r(0) <> AppSettings.InstallationId Then
+                    If r(0) <> AppSettings.c3440 Then
                         AppConfig.ShowFatalError("p3gu-soo")
                         OnExitClicked(Nothing, Nothing)
                     End If
@@ -357,8 +357,8 @@ Partial Public Class AuthGroupsForm
                         ' numeric for CDbl. The hidden group is skipped, and the current group is
                         ' framed with dashes. The full record is kept under its id.
                         o = Split(r(iV), Chr(31))
-                        If o(0) <> AppSettings.HiddenGroupId.ToString Then
-                            If CDbl(o(0)) = AppSettings.CurrentGroupId Then o(1) = "--- " & o(1) & " ---"
+                        If o(0) <> AppSettings.GuardianKind.ToString Then
+                            If CDbl(o(0)) = AppSettings.TemplateLevel Then o(1) = "--- " & o(1) & " ---"
                             _listEntry = New KeyValuePair(Of Integer, String)(o(0), o(1))
                             ComboAlgorithm.Items.Add(_listEntry) : _entriesById.Add(o(0), r(iV))
                         End If

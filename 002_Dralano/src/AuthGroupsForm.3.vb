@@ -14,7 +14,7 @@ Partial Public Class AuthGroupsForm
     Private Sub LoadEntries()
         ' Load list of users depending on group selected
         Dim s As String = AppConfig.GetQueryByKey("c4555")
-        Dim dt As DataTable = Database.QueryTable(s, AppSettings.DatabaseName)
+        Dim dt As DataTable = Database.QueryTable(s, AppSettings.DatabasePath)
         Dim iRoleId As ULong = 0
         Dim cPro As String = ""
         Dim cPut As String = ""
@@ -57,7 +57,7 @@ Partial Public Class AuthGroupsForm
 
                     ' System-level groups are never listed here, and template-level groups are
                     ' listed only for super users.
-                    If tt(2) <> AppSettings.SystemLevel.ToString Then
+                    If tt(2) <> AppSettings.GuardianKind.ToString Then
                         If Not ((tt(2) = AppSettings.TemplateLevel.ToString) And (AppSettings.IsSuperUser = False)) Then
                             '## Add user
                             If CULng(tt(0)) = iRoleId Then
@@ -131,7 +131,7 @@ Partial Public Class AuthGroupsForm
         End Select
         ' The admin role's group cannot be changed. _autoSave below also disables option A and
         ' hides the add button for it.
-        ComboAlgorithm.Enabled = Not (AppSettings.AdminRoleId = _bytesRemaining)
+        ComboAlgorithm.Enabled = Not (AppSettings.CurrentUserId = _bytesRemaining)
 
         _pageIndex = CInt(tt(2))
         _sourcePath = tt(3)
@@ -165,7 +165,7 @@ Partial Public Class AuthGroupsForm
         Call ApplyPermissions(_pageIndex)
 
         '## Is role protected from editing
-        _autoSave = tt(0) <> AppSettings.AdminRoleId.ToString
+        _autoSave = tt(0) <> AppSettings.CurrentUserId.ToString
 
         PanelToolbar.Visible = True
         PanelToolbar.Enabled = True
@@ -206,7 +206,7 @@ Partial Public Class AuthGroupsForm
     End Sub
 
 
-    Private Sub OnCancelClicked(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonNew.Click
+    Private Sub OnCancelClicked(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonMoveUp.Click
         'New User
         ResetGrid2()
         SetReadOnlyMode(True)
@@ -359,7 +359,7 @@ Partial Public Class AuthGroupsForm
             If Not bNew Then
 
                 'First get the existing record
-                Dim drx As DataRow = Database.QueryTable(AppConfig.GetQueryFragment(4501) & _bytesRemaining.ToString, AppSettings.DatabaseName).AsEnumerable()(0)
+                Dim drx As DataRow = Database.QueryTable(AppConfig.GetQueryFragment(4501) & _bytesRemaining.ToString, AppSettings.DatabasePath).AsEnumerable()(0)
 
                 cID = drx("b")
                 cHash = drx("f")
@@ -453,11 +453,11 @@ Partial Public Class AuthGroupsForm
 
                 ' cID can be opened only with the key derived from the password, so a password
                 ' change replaces cID and cHash together.
-                cID = CryptoSysPKI.Cnv.ToBase64(crypt.EncryptWithPassword(CipherHelper.PackFields(r.Fields, r.FieldCount), pbkdf2_key, _
+                cID = CryptoSysPKI.Cnv.ToBase64(crypt.EncryptWithPassword(CipherHelper.JoinFields(r.Fields, r.FieldIds), pbkdf2_key, _
                                                                 32, 7437))
 
                 cHash = crypt.HashToBase64(System.Text.Encoding.UTF8.GetBytes(_bytesRemaining.ToString & r.Fields(3)), _
-                                    AppSettings.IdHashRounds, CryptoSysPKI.HashAlgorithm.Sha256) 'deterministic with user and password
+                                    AppSettings.HashRounds, CryptoSysPKI.HashAlgorithm.Sha256) 'deterministic with user and password
 
 
             End If
@@ -673,7 +673,7 @@ Partial Public Class AuthGroupsForm
                 tt(2) = newFla
                 _entriesById(roleLevel) = Join(tt, Chr(31))
 
-                Dim s As String = AppSettings.ProtectionHeader
+                Dim s As String = AppSettings.c3440
                 ' The stored value is the whole set: the header, then every record after Chr(17),
                 ' encrypted as one string in row _bytesProcessed.
                 For Each cr As KeyValuePair(Of Int32, String) In _entriesById
@@ -685,7 +685,7 @@ Partial Public Class AuthGroupsForm
                 Dim recordhmac As String = Database.GetRecordHash(_bytesProcessed, now, "", "", rowhmac, "", "")
                 Dim sql As String = "update tt set e=" & now & ",s='" & rowhmac _
                     & "',t='" & recordhmac & "' where a=" & _bytesProcessed & ";"
-                Database.Execute(sql, False, AppSettings.DatabaseName)
+                Database.Execute(sql, False, AppSettings.DatabasePath)
                 ' _filterText is kept equal to what was saved, because LoadUsers splits it and
                 ' checks the same header.
                 _filterText = s
@@ -698,7 +698,7 @@ Partial Public Class AuthGroupsForm
 
     Private Sub OnImportClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonBrowse.Click
 
-        Dim bKey() As Byte = DateHelper.PromptForKey(Localization.GetText(2494, ""), "", "", True, True, False)
+        Dim bKey() As Byte = DateHelper.PromptPassword(Localization.GetText(2494, ""), "", "", True, True, False)
         ' Keys shorter than eight bytes are rejected, and the password state stays as it was.
         If bKey.Length < 8 Then Exit Sub
 
@@ -732,7 +732,7 @@ Partial Public Class AuthGroupsForm
         Dim i As Integer = EntryList.SelectedItems.Count
 
         'Prevent editing system groups
-        _addingNew = (_currentKind = AppSettings.SystemLevel) And editing
+        _addingNew = (_currentKind = AppSettings.GuardianKind) And editing
         ' Non-super users cannot edit a system-level group; the method returns before any control
         ' changes.
         If _addingNew _
@@ -769,8 +769,8 @@ Partial Public Class AuthGroupsForm
 
         Dim iFlagAccess As New Dictionary(Of Integer, Integer)
 
-        ' The defaults are copied so that AppSettings.DefaultFlagAccess itself is not changed.
-        For Each x As KeyValuePair(Of Integer, Integer) In AppSettings.DefaultFlagAccess
+        ' The defaults are copied so that AppSettings.DefaultRights itself is not changed.
+        For Each x As KeyValuePair(Of Integer, Integer) In AppSettings.DefaultRights
             iFlagAccess.Add(x.Key, x.Value)
         Next
 
@@ -786,7 +786,7 @@ Partial Public Class AuthGroupsForm
             Next
         End With
 
-        _hashText = DateHelper.FormatFlags(iFlagAccess)
+        _hashText = DateHelper.SerializeRights(iFlagAccess)
 
         DeleteButton2.Visible = Not _hasSpecialEntry
         DetailsPanel.Visible = False
@@ -800,7 +800,7 @@ Partial Public Class AuthGroupsForm
         '##load available user group table
 
         Dim s As String = AppConfig.GetQueryByKey("c4551")
-        Dim dt As DataTable = Database.QueryTable(s, AppSettings.DatabaseName)
+        Dim dt As DataTable = Database.QueryTable(s, AppSettings.DatabasePath)
 
         Dim tt As String() = Nothing
         Dim t As String() = Nothing
@@ -818,7 +818,7 @@ Partial Public Class AuthGroupsForm
 
                 ' _filterText must start with ProtectionHeader. Records follow, separated by
                 ' Chr(17), with fields separated by Chr(31).
-                If Not (tt(0) = AppSettings.ProtectionHeader) Then
+                If Not (tt(0) = AppSettings.c3440) Then
                     AppConfig.ShowFatalError("p3g-soo")
                     OnExitClicked(Nothing, Nothing)
                 End If
@@ -834,7 +834,7 @@ Partial Public Class AuthGroupsForm
                     If CDbl(t(0)) = (AppSettings.TemplateLevel) Then
                         t(1) = "  " & t(1)
                         imageI = 5
-                    ElseIf CDbl(t(0)) = AppSettings.SystemLevel Then
+                    ElseIf CDbl(t(0)) = AppSettings.GuardianKind Then
                         t(1) = " " & t(1)
                         imageI = 3
                     Else
@@ -843,7 +843,7 @@ Partial Public Class AuthGroupsForm
 
                     ' System-level groups are listed only for super users, so _hasSpecialEntry can
                     ' be true only for them.
-                    If Not (CDbl(t(0)) = AppSettings.SystemLevel And Not AppSettings.IsSuperUser) Then
+                    If Not (CDbl(t(0)) = AppSettings.GuardianKind And Not AppSettings.IsSuperUser) Then
 
                         lvi = EntryList.Items.Add(t(0), t(1), imageI)
                         _usedKinds.Add(CInt(t(0)))
@@ -862,7 +862,7 @@ Partial Public Class AuthGroupsForm
                 '## deselect the first item
                 EntryList.Items(0).Selected = False
 
-                _hasSpecialEntry = _usedKinds.Contains(AppSettings.SystemLevel)
+                _hasSpecialEntry = _usedKinds.Contains(AppSettings.GuardianKind)
 
             Catch ex As Exception
 

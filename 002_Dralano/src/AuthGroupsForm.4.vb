@@ -55,7 +55,7 @@ Partial Public Class AuthGroupsForm
                 If Not dict3.ContainsKey(k5) Then
                     ' Grid groups missing from the owner's string get all four bits (15). Those
                     ' missing from any other group's string get no rights.
-                    If _currentKind = AppSettings.OwnerKind Then
+                    If _currentKind = AppSettings.TemplateLevel Then
                         dict3.Add(k5, 15)
                     Else
                         dict3.Add(k5, 0)
@@ -77,7 +77,7 @@ Partial Public Class AuthGroupsForm
         End With
 
         ' over-ride configuration if required
-        _canEdit = (_currentKind <> AppSettings.OwnerKind)
+        _canEdit = (_currentKind <> AppSettings.TemplateLevel)
         ' The guardian entry shows the password panel instead of the rights details.
         _isClosing = (_currentKind = AppSettings.GuardianKind)
         CancelButton2.Visible = _canEdit
@@ -143,7 +143,7 @@ Partial Public Class AuthGroupsForm
 #Region "save button"
 
 
-    Private Sub OnCancelEdit(sender As Object, e As EventArgs) Handles CancelEditButton.Click
+    Private Sub OnCancelEdit(sender As Object, e As EventArgs) Handles CloseButton.Click
 
         ' check if changes have been made
         If (EncodeFlags() <> _hashText Or TextBoxName.Text <> _originalName Or (_isEncrypting <> CheckAutoSave.Checked)) Then
@@ -222,7 +222,7 @@ Partial Public Class AuthGroupsForm
                         lvi.Selected = True
                     Else
                         Dim s3 As String = TextBoxName.Text
-                        If k = AppSettings.OwnerKind Then s3 = " ---- " & s3 & " ----"
+                        If k = AppSettings.TemplateLevel Then s3 = " ---- " & s3 & " ----"
                         If k = AppSettings.GuardianKind Then s3 = " -- " & s3 & " --"
                         ' Updates the item picked at the last selection. _lastIndex must still
                         ' point at it.
@@ -311,12 +311,12 @@ Partial Public Class AuthGroupsForm
         opts.Fields(2) = AppSettings.GuardianKind.ToString()
         opts.Fields(3) = crypt.HashToBase64(p2, 10437, HashAlgorithm.Sha256) ' hash of vault password
         ' Returning here also leaves the list entry saved without a guardian record.
-        Dim hid As Byte() = CipherHelper.ReadHardwareId() ' get hid - if hid is Nothing, user canceled
+        Dim hid As Byte() = CipherHelper.GetMasterKey() ' get hid - if hid is Nothing, user canceled
         If hid Is Nothing Then
             MessageBox.Show(Localization.GetText(148, "")) ' insert usb to complete update
             Exit Sub
         Else
-            opts.Fields(4) = CipherHelper.WrapHardwareId(hid, p2)
+            opts.Fields(4) = CipherHelper.WrapKey(hid, p2)
         End If
 
         opts.Fields(5) = AppConfig.DigitZeroText ' email
@@ -325,10 +325,10 @@ Partial Public Class AuthGroupsForm
         opts.Fields(8) = Cnv.ToBase64(t1) ' id salt
         opts.Fields(9) = "0000" ' bitmask
 
-        encRecord = Cnv.ToBase64(crypt.EncryptWithPassword(CipherHelper.PackFields(opts.Fields, opts.FieldTypes), pwHash, 32, 7437))
+        encRecord = Cnv.ToBase64(crypt.EncryptWithPassword(CipherHelper.JoinFields(opts.Fields, opts.FieldIds), pwHash, 32, 7437))
 
         ' generate seed
-        ecdsaPrivateKey = crypt.HashToBase64(Encoding.UTF8.GetBytes(_bytesRemaining.ToString() & opts.Fields(3)), AppSettings.SeedRounds, HashAlgorithm.Sha256) ' seed for public key for vault
+        ecdsaPrivateKey = crypt.HashToBase64(Encoding.UTF8.GetBytes(_bytesRemaining.ToString() & opts.Fields(3)), AppSettings.HashRounds, HashAlgorithm.Sha256) ' seed for public key for vault
 
         ' Nine fields joined by ChrW(31); the last three are empty.
         Dim f0 As String = opts.Fields(0) & ChrW(31) & opts.Fields(1) & ChrW(31) & AppSettings.GuardianKind.ToString() & ChrW(31) & p1 & ChrW(31) & _
@@ -377,7 +377,7 @@ Partial Public Class AuthGroupsForm
             Dim eck As String = Database.GetRecordHash(_bytesProcessed, rc1, "", "", eid, "", "") ' no monitoring password or ECDSA signature in null vault
             ' rc1 is used both in the record hash and as the stored time, so the two agree.
             Dim sql As String = "update tt set e=" & rc1 & ",s='" & eid & "',t='" & eck & "' where a=" & _bytesProcessed & ";"
-            Database.Execute(sql, False, AppSettings.VaultDb)
+            Database.Execute(sql, False, AppSettings.DatabasePath)
             ' This is updated only after the write, so a later call with the same list is skipped.
             _filterText = p0
 
@@ -403,7 +403,7 @@ Partial Public Class AuthGroupsForm
 
                 ' hide the guardian entry, but keep it in data store
                 If s1(0) <> AppSettings.GuardianKind.ToString() Then
-                    If s1(0) = AppSettings.OwnerKind Then
+                    If s1(0) = AppSettings.TemplateLevel Then
                         s1(1) = "--- " & s1(1) & " ---" ' add this to the combobox item only (not the listview string)
                     End If
 
@@ -430,7 +430,7 @@ Partial Public Class AuthGroupsForm
         ' In VB the bound is the upper index, so there are Count+1 slots: the header plus one per
         ' item. An empty list yields the header alone.
         Dim s2(Me.EntryList.Items.Count) As String
-        s2(0) = AppSettings.StateHeader
+        s2(0) = AppSettings.c3440
         For i As Integer = 0 To Me.EntryList.Items.Count - 1
             s2(i + 1) = Me.EntryList.Items(i).Tag.ToString()
         Next
@@ -474,7 +474,7 @@ Partial Public Class AuthGroupsForm
         If _addingNew Then Return AppSettings.GuardianKind ' return guardian number if creating new guardian
         ' The result is at least OwnerKind + 1. Every listed kind counts, including the guardian,
         ' so if the largest used kind is 9 the result is 10.
-        Dim n As Integer = AppSettings.OwnerKind
+        Dim n As Integer = AppSettings.TemplateLevel
         For i As Integer = 0 To _usedKinds.Count - 1
             If _usedKinds(i) > n Then n = _usedKinds(i)
         Next
@@ -484,7 +484,7 @@ Partial Public Class AuthGroupsForm
 
     Private Sub OnDeleteEntry(sender As Object, e As EventArgs) Handles CancelButton2.Click
         ' removes entry from groups dict, listview and updates state in data store
-        If _currentKind = 0 Or _currentKind = AppSettings.OwnerKind Then Exit Sub
+        If _currentKind = 0 Or _currentKind = AppSettings.TemplateLevel Then Exit Sub
 
         Dim sc As String()
         For Each lvi As ListViewItem In Me.ExistingList.Items
@@ -512,7 +512,7 @@ Partial Public Class AuthGroupsForm
 
         If _currentKind = AppSettings.GuardianKind Then  ' if last line, delete guardian
             Dim s3 As String = AppConfig.GetQueryByKey("c4505") ' all entries of the guardian class
-            Dim dt As DataTable = Database.QueryTable(s3, AppSettings.VaultDb)
+            Dim dt As DataTable = Database.QueryTable(s3, AppSettings.DatabasePath)
             Dim s5 As String = ""
             Dim rc3 As Int64 = Database.GetTimestamp(0)
             Dim nre As Integer = 0 ' row number of entry to check
@@ -542,7 +542,7 @@ Partial Public Class AuthGroupsForm
                 End If
             Next
             ' commit to data store
-            If s5.Length > 0 Then Database.Execute(s5, True, AppSettings.VaultDb)
+            If s5.Length > 0 Then Database.Execute(s5, True, AppSettings.DatabasePath)
         End If
 
         ResetGrid()
@@ -557,7 +557,7 @@ Partial Public Class AuthGroupsForm
     Private Sub OnKindLabelClick(sender As Object, e As EventArgs) Handles LabelHelpLink.Click, LabelDocsLink.Click, LabelAboutLink.Click, HeirLabel.Click
 
         ' Sets the rights in all datagridview rows for the right chosen by the clicked label.
-        If _currentKind = AppSettings.OwnerKind Then Exit Sub
+        If _currentKind = AppSettings.TemplateLevel Then Exit Sub
 
         ' the click may be raised twice, process only the first instance
         If _isDirty Then
@@ -672,21 +672,21 @@ Partial Public Class AuthGroupsForm
 
 
 #Region "tab control"
-    Private Sub OnTabSelecting(sender As Object, e As TabControlCancelEventArgs) Handles MainTabControl.Selecting
+    Private Sub OnTabSelecting(sender As Object, e As TabControlCancelEventArgs) Handles TabMain.Selecting
         ' Tab changes are blocked while _isLoaded is set.
         e.Cancel = _isLoaded
     End Sub
 #End Region
 
 #Region "radiobutton clicks"
-    Private Sub OnDefaultRadioClicked(sender As Object, e As EventArgs) Handles ValueSelector.ValueChanged
+    Private Sub OnDefaultRadioClicked(sender As Object, e As EventArgs) Handles NumericKeySize.ValueChanged
         Me.DefaultRadio.Checked = True
     End Sub
 #End Region
 
 
 #Region "password for heirs"
-    Private Sub OnPasswordChange(sender As Object, e As EventArgs) Handles SetPasswordButton.Click
+    Private Sub OnPasswordChange(sender As Object, e As EventArgs) Handles ApplyButton.Click
         _passwordState = 0
         Dim s1 As String = PromptPassword() ' empty string if password entry cancelled or is less than 8 bytes
         If s1 <> "" Then
@@ -700,7 +700,7 @@ Partial Public Class AuthGroupsForm
     Private Function PromptPassword() As String
         ' display password entry and ask to enter password twice
         Dim pa As Byte()
-        pa = DateHelper.AskNewPassword(Localization.GetText(4860, "Password for heirs"), Localization.GetText(4859, ""), "", True, True, False) ' New password must be at least 8 characters long
+        pa = DateHelper.PromptPassword(Localization.GetText(4860, "Password for heirs"), Localization.GetText(4859, ""), "", True, True, False) ' New password must be at least 8 characters long
         ' The check counts UTF-8 bytes, so eight bytes may be fewer than eight characters in
         ' non-ASCII text.
         If pa.Length < 8 Then Return ""
@@ -725,7 +725,7 @@ Partial Public Class AuthGroupsForm
             ' the same stamp.
             Dim recHash As String = Database.GetRecordHash(_bytesProcessed, stamp, "", "", "", "", encKey)
             Dim sql As String = Database.BuildSaveSql("o='" & encKey & "', t='" & recHash & "'", _bytesProcessed, 3, 0, stamp)
-            Database.Execute(sql, True, AppSettings.VaultDb)
+            Database.Execute(sql, True, AppSettings.DatabasePath)
         End If
     End Sub
 

@@ -1,8 +1,6 @@
 Partial Public Class BackupSettingsForm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents _gpxGuestPw As System.Windows.Forms.GroupBox
-
     ''' <summary>
     ''' Lets the window be moved by dragging its client area.
     ''' </summary>
@@ -24,7 +22,7 @@ Partial Public Class BackupSettingsForm
     End Sub
 
     Private Sub CreateDataStore()
-        c0020 = New CipherHelper.BackupOptions
+        _options = New CipherHelper.BackupOptions
     End Sub
 
 
@@ -44,14 +42,14 @@ Partial Public Class BackupSettingsForm
             .Items.Clear()
             ' The first character of the stored setting is dropped before it is used as the lookup
             ' key.
-            Dim key As String = AppSettings.c3639(34).Substring(1)
+            Dim key As String = AppSettings.Values(34).Substring(1)
             Dim visibility As Dictionary(Of Integer, Integer) = AppSettings.c0096(key)
             ' Für alle vorhandenen Module
             For i As Integer = 1 To AppSettings.c1935.Count - 1
                 ' Only modules with a positive c2468 value are listed. The loop starts at 1, so
                 ' entry 0 of c1935 is never shown. Ids are added in the same order as the items,
                 ' so an item's index matches its position in the id list.
-                If AppSettings.c2468(AppSettings.c1935(i)) > 0 Then
+                If AppSettings.FeatureRights(AppSettings.c1935(i)) > 0 Then
                     ' Modulname zur Liste hinzufügen
                     _primaryItemIds.Add(AppSettings.c1935(i))
 
@@ -87,11 +85,11 @@ Partial Public Class BackupSettingsForm
         ' ListBox parameterisation
         With ModulesListBox
             .Items.Clear()
-            Dim key As String = AppSettings.c3639(36).Substring(1)
+            Dim key As String = AppSettings.Values(36).Substring(1)
             Dim listVisibility As Dictionary(Of Integer, Integer) = AppSettings.c0096(key)
             ' Für alle vorhandenen Module
             For i As Integer = 1 To AppSettings.c1935.Count - 1
-                If AppSettings.c2468(AppSettings.c1935(i)) > 0 Then
+                If AppSettings.FeatureRights(AppSettings.c1935(i)) > 0 Then
                     ' Modulname zur Liste hinzufügen
                     _itemCodes.Add(AppSettings.c1935(i))
 
@@ -258,7 +256,7 @@ Partial Public Class BackupSettingsForm
 
 #Region "- EVENT HandleKeyDown _KeyDown / KeyUp, PreviewKeyDown etc. for eventually overtake the KeyDown event for certain form below"
     ' Key-Event abfangen für bestimmte Formulare
-    Private Sub HandleKeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub HandleKeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             Close()
         ElseIf e.KeyCode = Keys.Enter AndAlso e.Modifiers = Keys.Control Then
@@ -269,7 +267,7 @@ Partial Public Class BackupSettingsForm
 #End Region
 
 #Region "- EVENT HandleFormLoad _Load for drop down and settings fill"
-    Private Sub HandleFormLoad(sender As Object, e As EventArgs)
+    Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles Me.Load
         Dim a As Integer = 0
         ' The snapshot stays empty until the end of loading, so no change check during loading can
         ' match a partial state.
@@ -293,7 +291,7 @@ Partial Public Class BackupSettingsForm
             Next
             ' The dictionary indexer throws if the stored code is not a key. FindString returns -1
             ' when no entry starts with the name, which leaves nothing selected.
-            .SelectedIndex = .FindString(AppConfig.CurrencyNames(AppSettings.c3639(39)))
+            .SelectedIndex = .FindString(AppConfig.CurrencyNames(AppSettings.Values(39)))
         End With
 
         ' Create list of time entries in 30 min. interval
@@ -327,7 +325,7 @@ Partial Public Class BackupSettingsForm
             .DisplayMember = "c1375"
             .ValueMember = "c3999"
             Try
-                .SelectedValue = AppSettings.c3639(11)
+                .SelectedValue = AppSettings.Values(11)
 
             Catch exv As Exception
                 ' Any exception while selecting the stored value falls back to index 2, the 30 min
@@ -358,7 +356,7 @@ Partial Public Class BackupSettingsForm
         Call LoadLocalizedText()
         ' Stored settings are applied only when c0225 is set. Otherwise the defaults chosen above
         ' remain.
-        If AppSettings.c0225 IsNot Nothing Then Call LoadSettings()
+        If AppSettings.PrimaryTable IsNot Nothing Then Call LoadSettings()
 
         OptionsTabs.TabIndex = 1
 

@@ -6,14 +6,11 @@ Imports CryptoSysPKI
 Partial Public Class BackupSettingsForm
     Inherits Form
 
-    Private _originalPath As String, _primaryItemIds As List(Of Integer), _itemCodes As List(Of Integer)
-    Private _listComboNames(), _timescaleRadioNames(), _modeRadioNames() As String
-
     Private Sub LoadSettings()
         Dim radio As New RadioButton, timeText As String, dbFile As FileInfo
         Dim encFolder As String, baseFolder As String, parentFolder As String
         Try
-            Me.ProfileCombo.SelectedValue = AppSettings.GetSetting(4, AppConfig.DigitZeroText)
+            Me.ProfileCombo.SelectedValue = AppSettings.GetOption(4, AppConfig.DigitZeroText)
         Catch ex As Exception
             'Ok.
         End Try
@@ -23,9 +20,9 @@ Partial Public Class BackupSettingsForm
         ' 1 2" falls back to zero.
         radio = Me.ModeRadioB.Parent.Controls(_timescaleRadioNames(AppSettings.Values(5)))
         radio.Checked = True
-        Me.CopyModeCombo.SelectedValue = AppSettings.GetSetting(26, AppConfig.DigitZeroText)
-        Me.ArchiveCombo.SelectedValue = AppSettings.GetSetting(10, "7")
-        Me.HostCombo.SelectedValue = AppSettings.GetSetting(11, "30")
+        Me.CopyModeCombo.SelectedValue = AppSettings.GetOption(26, AppConfig.DigitZeroText)
+        Me.ArchiveCombo.SelectedValue = AppSettings.GetOption(10, "7")
+        Me.HostCombo.SelectedValue = AppSettings.GetOption(11, "30")
         timeText = ""
         Try
             ' Only the first five characters are kept, so a stored "08:00:00" becomes "08:00" to
@@ -56,7 +53,7 @@ Partial Public Class BackupSettingsForm
         Me.AutoRunCheck.Checked = AppSettings.Values(41) = AppConfig.DigitOneText
         If Not IsNumeric(AppSettings.Values(0)) Then AppSettings.Values(0) = "5"
         Me.IntervalMinutes.Value = Int(AppSettings.Values(0))
-        _originalPath = AppSettings.GetStoragePath()
+        _originalPath = AppSettings.GetPin()
         Me.NameTextBox.Text = _originalPath
         Me.CompressCheck.Checked = CInt(AppSettings.Values(1)) > 0
         Me.AutoLoginCheck.Checked = AppSettings.Values(38) = AppConfig.DigitOneText
@@ -125,13 +122,11 @@ Partial Public Class BackupSettingsForm
         Dim crypto As EncryptionHelper, cipherText As String, recordHash As String
         Dim index As Integer
         With Me.TemplateComboBox
-            If .SelectedIndex = -1 Then
-                AppSettings.Values(39) = AppSettings.CurrentTemplateCode
-            Else
+            ' With no selection the currency stays as it is.
+            If .SelectedIndex <> -1 Then
                 ' Template items must have at least three characters, because their first three
                 ' form the code.
                 AppSettings.Values(39) = .SelectedItem.ToString.Substring(0, 3)
-                AppSettings.CurrentTemplateCode = AppSettings.Values(39)
             End If
         End With
         For position = 0 To _timescaleRadioNames.Length - 1
@@ -146,35 +141,35 @@ Partial Public Class BackupSettingsForm
         With Me.ItemsCheckList
             buffer = "H"
             ' Index 0 of AllItemCodes is skipped in both encodings.
-            For index = 1 To AppSettings.AllItemCodes.Count - 1
+            For index = 1 To AppSettings.c1935.Count - 1
                 ' The list-box position is taken from _primaryItemIds, so that list must follow
                 ' the order of ItemsCheckList's items.
-                position = _primaryItemIds.IndexOf(AppSettings.AllItemCodes(index))
+                position = _primaryItemIds.IndexOf(AppSettings.c1935(index))
                 If position > -1 Then
                     If .GetItemChecked(position) Then
-                        buffer &= AppSettings.AllItemCodes(index).ToString("x2") & AppConfig.DigitOneText 'Checked.
+                        buffer &= AppSettings.c1935(index).ToString("x2") & AppConfig.DigitOneText 'Checked.
                     Else
-                        buffer &= AppSettings.AllItemCodes(index).ToString("x2") & AppConfig.DigitZeroText 'Unchecked.
+                        buffer &= AppSettings.c1935(index).ToString("x2") & AppConfig.DigitZeroText 'Unchecked.
                     End If
                 Else
-                    buffer &= AppSettings.AllItemCodes(index).ToString("x2") & AppConfig.DigitZeroText 'Unchecked.
+                    buffer &= AppSettings.c1935(index).ToString("x2") & AppConfig.DigitZeroText 'Unchecked.
                 End If
             Next
             AppSettings.Values(34) = buffer
         End With
         With Me.ModulesListBox
             buffer = "H"
-            For index = 1 To AppSettings.AllItemCodes.Count - 1
+            For index = 1 To AppSettings.c1935.Count - 1
                 ' Same rule as above: _itemCodes must follow the order of ModulesListBox's items.
-                position = _itemCodes.IndexOf(AppSettings.AllItemCodes(index))
+                position = _itemCodes.IndexOf(AppSettings.c1935(index))
                 If position > -1 Then
                     If .GetItemChecked(position) Then
-                        buffer &= AppSettings.AllItemCodes(index).ToString("x2") & AppConfig.DigitOneText 'Checked.
+                        buffer &= AppSettings.c1935(index).ToString("x2") & AppConfig.DigitOneText 'Checked.
                     Else
-                        buffer &= AppSettings.AllItemCodes(index).ToString("x2") & AppConfig.DigitZeroText 'Unchecked.
+                        buffer &= AppSettings.c1935(index).ToString("x2") & AppConfig.DigitZeroText 'Unchecked.
                     End If
                 Else
-                    buffer &= AppSettings.AllItemCodes(index).ToString("x2") & AppConfig.DigitZeroText 'Unchecked.
+                    buffer &= AppSettings.c1935(index).ToString("x2") & AppConfig.DigitZeroText 'Unchecked.
                 End If
             Next
             AppSettings.Values(36) = buffer
@@ -236,7 +231,7 @@ Partial Public Class BackupSettingsForm
         AppSettings.Values(41) = CStr(IIf(Me.AutoRunCheck.Checked, AppConfig.DigitOneText, AppConfig.DigitZeroText))
         Dim nameText As String = Me.NameTextBox.Text
         If nameText.Length > 3 And IsNumeric(nameText) And nameText <> "0000" Then
-            AppSettings.Values(33) = ""
+            AppSettings.Values(33) = nameText
         Else
             AppSettings.Values(33) = ""
         End If
@@ -244,10 +239,10 @@ Partial Public Class BackupSettingsForm
         AppSettings.Values(38) = CStr(IIf(Me.AutoLoginCheck.Checked, AppConfig.DigitOneText, AppConfig.DigitZeroText))
     End Sub
 
-    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles c1039.Click
+    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles CancelButton.Click
         Dim folderName As String, targetFolder As String, timescale As String
         If AppSettings.PrimaryTable IsNot Nothing Then
-            folderName = AppSettings.ProfileName & "_" & System.IO.Path.GetFileNameWithoutExtension(AppSettings.DatabasePath) & "\enc\"
+            folderName = AppSettings.UserSection & "_" & System.IO.Path.GetFileNameWithoutExtension(AppSettings.DatabasePath) & "\enc\"
             ' This collapses the doubled separator produced when the chosen folder ends in a
             ' backslash. For example, "C:\Data\" & "\" & "P_main\enc\" gives
             ' "C:\Data\P_main\enc\".
@@ -290,7 +285,7 @@ Partial Public Class BackupSettingsForm
                 Dim userRecordId As ULong = Database.QueryId("p=5 and i=" & AppSettings.CurrentUserId, "", False), newPath As String = NameTextBox.Text
                 AppSettings.LoadUserRecord(userRecordId, True)
                 If newPath <> _originalPath Then
-                    AppSettings.SetStoragePath(Me.NameTextBox.Text, True)
+                    AppSettings.SetSessionCode(Me.NameTextBox.Text, True)
                 End If
                 MainForm.UpdateToolbarVisibility()
                 Dim columnIndex As Integer = 0
@@ -318,7 +313,7 @@ Partial Public Class BackupSettingsForm
                 End Select
                 If columnIndex > 0 Then
                     If AppSettings.Values(36).ToString.Substring(columnIndex - 1, 1) = AppConfig.DigitZeroText Then
-                        MainForm.RefreshActiveView(0)
+                        MainForm.ShowOverview(Nothing, Nothing)
                     End If
                 End If
             End If
@@ -333,7 +328,7 @@ Partial Public Class BackupSettingsForm
         End If
     End Sub
 
-    Private Sub OnCancelClick(sender As Object, e As EventArgs) Handles c3548.Click
+    Private Sub OnCancelClick(sender As Object, e As EventArgs) Handles ApplyButton.Click
         If BuildSnapshot() <> _initialSnapshot Then
             If MessageBox.Show(Localization.GetText("w0064", ""), Application.ProductName, MessageBoxButtons.YesNo) = DialogResult.No Then Exit Sub
         End If
@@ -379,7 +374,7 @@ Partial Public Class BackupSettingsForm
         End Select
     End Function
 
-    Private Sub OnExportClick(sender As Object, e As EventArgs) Handles c1692.Click
+    Private Sub OnExportClick(sender As Object, e As EventArgs) Handles ResetButton2.Click
         Dim storedKey As String = "", keyLength As Integer = 0, keyHash As Byte() = Nothing
         Dim password As Byte() = DateHelper.PromptPassword(Localization.GetText("w2748", ""), Localization.GetText("w2747", ""), "LightBlue", False, False, False)
         ' Anything shorter than 8 bytes ends without changes. This also guarantees that
@@ -404,7 +399,7 @@ Partial Public Class BackupSettingsForm
                     End If
                     ' A return of 1 is treated as success. Field 4 holds the master key, which is
                     ' encrypted separately from the rest of the record.
-                    If CipherHelper.Deserialize(decrypted, record.Fields, record.Header) = 1 Then
+                    If CipherHelper.ParseFields(decrypted, record.Fields, record.FieldIds) = 1 Then
                         storedKey = record.Fields(4)
                         keyLength = Encoding.UTF8.GetString(password).Length
                         If keyLength > 12 Then keyLength = 12
@@ -438,7 +433,7 @@ Partial Public Class BackupSettingsForm
             encryptedKey = Cnv.ToBase64(crypto.EncryptWithPassword(masterKey, newKeyHash, 32, 7437))
             record.Fields(4) = encryptedKey
             keyHash = crypto.ComputeHash(password, 6771, HashAlgorithm.Sha256)
-            Dim encryptedRecord As String = Cnv.ToBase64(crypto.EncryptWithPassword(CipherHelper.Serialize(record.Fields, record.Header), keyHash, 32, 7437))
+            Dim encryptedRecord As String = Cnv.ToBase64(crypto.EncryptWithPassword(CipherHelper.JoinFields(record.Fields, record.FieldIds), keyHash, 32, 7437))
             mainWindow.CurrentKeyHash = crypto.HashToBase64(password, 10437, HashAlgorithm.Sha256)
             Dim userHash As String, timestamp As Long
             userHash = crypto.HashToBase64(System.Text.Encoding.UTF8.GetBytes(AppSettings.CurrentUserId.ToString & mainWindow.CurrentKeyHash), AppSettings.HashRounds, HashAlgorithm.Sha256)
@@ -465,7 +460,7 @@ zx:
         ' verified. On failure, the first tab is selected again.
         If Me.OptionsTabs.SelectedTab.Name = "RestrictedTab" Then
             'Need to check the password.
-            If MainForm.VerifyPassword() Then
+            If MainForm.VerifyKey() Then
                 Me.ItemsPanel.Visible = True
                 Exit Sub
             End If
@@ -474,13 +469,13 @@ zx:
     End Sub
 
     Private Sub OnSyncCheckChanged(sender As Object, e As EventArgs) Handles SyncCheck.CheckedChanged
-        AppSettings.SyncEnabled = Me.SyncCheck.Checked
+        AppSettings.c4319 = Me.SyncCheck.Checked
         ' Report and notify always follow the sync state when it changes.
         Me.ReportCheck.Checked = Me.SyncCheck.Checked
         Me.NotifyCheck.Checked = Me.SyncCheck.Checked
     End Sub
 
-    Private Sub OnListComboEnter(sender As Object, e As EventArgs) Handles c4432.GotFocus, c2551.GotFocus, c4299.GotFocus, c3667.GotFocus, c2393.GotFocus, c3709.GotFocus, c1217.GotFocus, c4143.GotFocus, ListCombo.GotFocus
+    Private Sub OnListComboEnter(sender As Object, e As EventArgs) Handles PrimaryComboBox.GotFocus, UnitCombo.GotFocus, LimitCombo.GotFocus, SortCombo.GotFocus, FilterCombo.GotFocus, TargetCombo.GotFocus, DestCombo.GotFocus, SourceCombo.GotFocus, ListCombo.GotFocus
         Dim activeCombo As ComboBox = DirectCast(sender, ComboBox), otherCombo As ComboBox
         For index As Integer = 0 To _listComboNames.Length - 1
             otherCombo = CType(Me.ListCombo.Parent.Controls(_listComboNames(index)), ComboBox)
@@ -503,7 +498,7 @@ zx:
         combo.Items.Remove(combo.SelectedItem)
     End Sub
 
-    Private Sub OnAddItemClick(sender As Object, e As EventArgs) Handles c0136.Click
+    Private Sub OnAddItemClick(sender As Object, e As EventArgs) Handles ResetButton.Click
         If Me.ItemEditorPanel.Tag Is Nothing Then Exit Sub
         Dim newItem As String = InputBox("", , "")
         If newItem <> "" Then
@@ -526,7 +521,7 @@ zx:
         End If
     End Sub
 
-    Private Sub OnDeleteListClick(sender As Object, e As EventArgs) Handles c2852.Click
+    Private Sub OnDeleteListClick(sender As Object, e As EventArgs) Handles CancelButton2.Click
         If Me.ItemEditorPanel.Tag Is Nothing Then Exit Sub
         Dim combo As ComboBox = CType(Me.ItemEditorPanel.Tag, ComboBox)
         ' Combo names must end, after their first five characters, in the list number that CInt
@@ -537,7 +532,7 @@ zx:
         PopulateListCombos()
     End Sub
 
-    Private Sub ShowActionButtons(sender As Object, e As EventArgs) Handles c4432.SelectedIndexChanged, c2551.SelectedIndexChanged, c4299.SelectedIndexChanged, c3667.SelectedIndexChanged, c2393.SelectedIndexChanged, c3709.SelectedIndexChanged, c1217.SelectedIndexChanged, c4143.SelectedIndexChanged, ListCombo.SelectedIndexChanged
+    Private Sub ShowActionButtons(sender As Object, e As EventArgs) Handles PrimaryComboBox.SelectedIndexChanged, UnitCombo.SelectedIndexChanged, LimitCombo.SelectedIndexChanged, SortCombo.SelectedIndexChanged, FilterCombo.SelectedIndexChanged, TargetCombo.SelectedIndexChanged, DestCombo.SelectedIndexChanged, SourceCombo.SelectedIndexChanged, ListCombo.SelectedIndexChanged
         'User has changed a combo-box.
         Me.CloseButton.Visible = True
         Me.ApplyButton2.Visible = True

@@ -8,7 +8,7 @@ Imports System.Text
 Partial Public Class BackupSettingsForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub ReencryptDatabase(sender As Object, e As EventArgs) Handles c3745.Click
+    Private Sub ReencryptDatabase(sender As Object, e As EventArgs) Handles DefaultsButton.Click
 
         Dim sql As String = ""
         Dim dt As DataTable = Nothing
@@ -58,27 +58,27 @@ Partial Public Class BackupSettingsForm
         sd.Clear()
 
         ' First ask for a keyfile for the OLD database
-        old_kdb = DateHelper.c0478(Localization.GetText("w2747", ""), Localization.GetText("w2723", ""), "LightBlue", False, False, False)
+        old_kdb = DateHelper.PromptPassword(Localization.GetText("w2747", ""), Localization.GetText("w2723", ""), "LightBlue", False, False, False)
         ' A keyfile shorter than 8 bytes ends the procedure before any new file is made.
         If old_kdb.Length < 8 Then GoTo ext
         Dim p4 As String = clsAES.HashToBase64(old_kdb, 10437, HashAlgorithm.Sha256)
         ' The keyfile must match the hash stored for the logged-in session.
-        If p4 <> MainForm.c3017 Then
+        If p4 <> MainForm.CurrentKeyHash Then
             MessageBox.Show(Localization.GetText("w2148", ""))
 
             GoTo ext
         Else
-            Dim sfn As String = Path.GetFileNameWithoutExtension(AppSettings.c3971)
+            Dim sfn As String = Path.GetFileNameWithoutExtension(AppSettings.DatabasePath)
             If sfn.Length > 15 Then
                 If sfn.Substring(sfn.Length - 15, 1) = "_" And IsNumeric(sfn.Substring(sfn.Length - 14)) Then
                     sfn = sfn.Substring(0, sfn.Length - 15)
                 End If
             End If
-            Dim ext1 As String = Path.GetExtension(AppSettings.c3971)
-            Dim dir1 As String = Path.GetDirectoryName(AppSettings.c3971)
-            Dim src As String = AppSettings.c3971
+            Dim ext1 As String = Path.GetExtension(AppSettings.DatabasePath)
+            Dim dir1 As String = Path.GetDirectoryName(AppSettings.DatabasePath)
+            Dim src As String = AppSettings.DatabasePath
             Dim dst As String = dir1 & "\" & sfn & "_" & Now.ToString("yyyyMMddHHmmss") & ext1
-            sql = AppConfig.GetQueryByKey("c4501") & AppSettings.c2744 & ";"
+            sql = AppConfig.GetQueryByKey("c4501") & AppSettings.CurrentUserId & ";"
             dt = Database.QueryTable(sql, src)
             If dt.Rows.Count = 0 Then
                 MessageBox.Show(Localization.GetText("w2727", ""))
@@ -88,7 +88,7 @@ Partial Public Class BackupSettingsForm
             opts = New CipherHelper.BackupOptions
             For Each dr1 As DataRow In dt.Rows
                 ' Only the first row whose f equals this hash is used; Exit For ends the search.
-                If dr1("f").ToString = clsAES.HashToBase64(Encoding.UTF8.GetBytes(AppSettings.c2744.ToString & MainForm.c3017), AppSettings.g_c2371, HashAlgorithm.Sha256) Then
+                If dr1("f").ToString = clsAES.HashToBase64(Encoding.UTF8.GetBytes(AppSettings.CurrentUserId.ToString & MainForm.CurrentKeyHash), AppSettings.HashRounds, HashAlgorithm.Sha256) Then
                     Dim old_ugkv As Byte() = clsAES.ComputeHash(old_kdb, 6771, HashAlgorithm.Sha256)
                     Dim old_ugPP As Byte() = clsAES.DecryptWithPassword(dr1("b").ToString, old_ugkv, 32, 7437)
                     ' An empty result means the old keyfile does not open the stored key, so
@@ -98,7 +98,7 @@ Partial Public Class BackupSettingsForm
                         GoTo ext
                     End If
                     CreateDataStore()
-                    CipherHelper.c4095(old_ugPP, opts.c3633, opts.c2350)
+                    CipherHelper.ParseFields(old_ugPP, opts.Fields, opts.FieldIds)
                     Exit For
                 End If
             Next
@@ -120,21 +120,21 @@ Partial Public Class BackupSettingsForm
             Dim kdkb64 As String = Cnv.ToBase64(clsAES.EncryptWithPassword(kdkb, Kdb, 32, 7437))
 
             ' PASSWORD CHECKPOINT
-            kdv2 = DateHelper.c0478(Localization.GetText("w2494", ""), Localization.GetText("w2725", ""), "PaleGreen", True, True, False)
+            kdv2 = DateHelper.PromptPassword(Localization.GetText("w2494", ""), Localization.GetText("w2725", ""), "PaleGreen", True, True, False)
             If kdv2.Length < 8 Then GoTo ext
 
             Dim maxl As Integer = Encoding.UTF8.GetString(kdv2).Length
             If maxl > 12 Then maxl = 12
             Dim kfv2 As Byte() = clsAES.ComputeHash(kdv2, 7813 + (12 - maxl) * 6547 + kdv2(3), HashAlgorithm.Sha256)
             Dim ugkf As String = Cnv.ToBase64(clsAES.EncryptWithPassword(Kdb, kfv2, 32, 7437))
-            opts.c3633(4) = ugkf
+            opts.Fields(4) = ugkf
 
             Dim ug_kfv As Byte() = clsAES.ComputeHash(kdv2, 6771, HashAlgorithm.Sha256)
-            opts.c3633(3) = clsAES.HashToBase64(kdv2, 10437, HashAlgorithm.Sha256)
-            MainForm.c3017 = CStr(opts.c3633(3))
+            opts.Fields(3) = clsAES.HashToBase64(kdv2, 10437, HashAlgorithm.Sha256)
+            MainForm.CurrentKeyHash = CStr(opts.Fields(3))
 
-            Dim ugks As String = Cnv.ToBase64(clsAES.EncryptWithPassword(CipherHelper.c1144(opts.c3633, opts.c2350), ug_kfv, 32, 7437))
-            Dim ugkfv As String = clsAES.HashToBase64(Encoding.UTF8.GetBytes(AppSettings.c2744.ToString & MainForm.c3017), AppSettings.g_c2371, HashAlgorithm.Sha256)
+            Dim ugks As String = Cnv.ToBase64(clsAES.EncryptWithPassword(CipherHelper.JoinFields(opts.Fields, opts.FieldIds), ug_kfv, 32, 7437))
+            Dim ugkfv As String = clsAES.HashToBase64(Encoding.UTF8.GetBytes(AppSettings.CurrentUserId.ToString & MainForm.CurrentKeyHash), AppSettings.HashRounds, HashAlgorithm.Sha256)
 
             ' IF BOTH COMPLETED SUCCESSFULLY, PERMANENTLY STORE PBKDF2 DATABASE SALT
             ' AND ENCRYPTED RANDOM MASTER KEY K AND SALT PAIR AND KDK IN IMPORT DATABASE
@@ -154,8 +154,8 @@ Partial Public Class BackupSettingsForm
             ' is the hash over those same values.
             sql = sql & Database.BuildSaveSql("b='" & sdbb64 & "', f='" & sdbchk & "', s='" & kdkb64 & "', t='" & un2 & "'", sid, 1, 0, seq)
 
-            un2 = Database.ComputeRecordHash(AppSettings.c2744, seq, ugks, ugkfv, "", "", "", "")
-            sql = sql & Database.BuildSaveSql("e=" & seq & ",b='" & ugks & "', f='" & ugkfv & "', t='" & un2 & "'", AppSettings.c2744, 2, 0, seq)
+            un2 = Database.ComputeRecordHash(AppSettings.CurrentUserId, seq, ugks, ugkfv, "", "", "", "")
+            sql = sql & Database.BuildSaveSql("e=" & seq & ",b='" & ugks & "', f='" & ugkfv & "', t='" & un2 & "'", AppSettings.CurrentUserId, 2, 0, seq)
             ' The schema and both key records go into dst in a single call, before any user row.
             Database.Execute(sql, False, dst)
 
@@ -163,13 +163,13 @@ Partial Public Class BackupSettingsForm
             Dim pwd12 As Byte() = Nothing
             Dim r_count As Integer = 0
             Dim sb_csv As New StringBuilder
-            Dim sz As Integer = AppSettings.c4387.Length
+            Dim sz As Integer = AppSettings.SecondaryTable.Length
 
             ' Sdb is masked in place with the repeating c4387 bytes from here on. sdbb64 and
             ' sdbchk were already taken from the unmasked value, so this loop must stay after
             ' them. Every record below is encrypted with the masked form.
             For r_count = 0 To Sdb.Length - 1
-                Sdb(r_count) = Sdb(r_count) Xor AppSettings.c4387(r_count Mod sz)
+                Sdb(r_count) = Sdb(r_count) Xor AppSettings.SecondaryTable(r_count Mod sz)
             Next
 
             r_count = 0
@@ -189,7 +189,7 @@ Partial Public Class BackupSettingsForm
                     ' empty string.
                     pwd12 = clsAES.DecryptWithMetadataToBytes(rawField, 41, sid)     ' Decrypt
                     If pwd12 IsNot Nothing Then
-                        pwd34 = clsAES.EncryptWithMetadata(pwd12, sid, AppSettings.c1477, Sdb)     ' super encrypt
+                        pwd34 = clsAES.EncryptWithMetadata(pwd12, sid, AppSettings.DefaultTag, Sdb)     ' super encrypt
                     End If
                 End If
 
@@ -203,7 +203,7 @@ Partial Public Class BackupSettingsForm
                         If rawField.Length > 0 Then
                             pwd12 = clsAES.DecryptWithMetadataToBytes(rawField, 41, sid)     ' Decrypt
                             If pwd12 IsNot Nothing Then
-                                pwd56 = clsAES.EncryptWithMetadata(pwd12, sid, AppSettings.c1477, Sdb)     ' super encrypt
+                                pwd56 = clsAES.EncryptWithMetadata(pwd12, sid, AppSettings.DefaultTag, Sdb)     ' super encrypt
                             End If
                         End If
                 End Select
@@ -223,7 +223,7 @@ Partial Public Class BackupSettingsForm
                 ' writes at 50, 100 and 120, so the final partial batch is not lost.
                 If r_count Mod batchSize = 0 Or r_count = dt.Rows.Count Then
                     '   display current message, then process batch
-                    ProgressForm.labMsg.Text = Localization.GetText("w2728", "Saving converted records") & " " & _
+                    WaitMessageForm.labMsg.Text = Localization.GetText("w2728", "Saving converted records") & " " & _
                     (r_count - batchSize + 1).ToString & " - " & r_count.ToString & _
                     " (" & Localization.GetText("w0017", "total: ").ToLower & dt.Rows.Count.ToString & ")"
                     ' DoEvents lets the progress label repaint during the long loop.
@@ -244,19 +244,19 @@ Partial Public Class BackupSettingsForm
             ' This clears the session key and user so the main window goes back to the logged-out
             ' state.
             AppSettings.c3440 = ""
-            AppSettings.c2744 = 0
-            MainForm.c2703.Text = Localization.GetText("w2152", "")
-            MainForm.c1659(Nothing, Nothing)
+            AppSettings.CurrentUserId = 0
+            MainForm.StatusLabel2.Text = Localization.GetText("w2152", "")
+            MainForm.ShowOverview(Nothing, Nothing)
 
             ' c0225 holds the masked Sdb only while PostZzSet and StoreKeyRecord run, and is
             ' cleared right after. When the post does not return DigitOneText, the old KDK is
             ' recorded in the new file.
-            AppSettings.c0225 = Sdb
+            AppSettings.PrimaryTable = Sdb
             Dim e3a As New LicenseClient
             If e3a.PostZzSet(oldKdk) <> AppConfig.DigitOneText Then
                 StoreKeyRecord(oldKdk, dst)
             End If
-            AppSettings.c0225 = Nothing
+            AppSettings.PrimaryTable = Nothing
 
             ' Release all pooled SQLite connections
             SQLiteConnection.ClearAllPools()
@@ -265,10 +265,10 @@ Partial Public Class BackupSettingsForm
 
             ' RENAME ORIGINAL DATABASE BY prepending 'D'
             Dim db_old As String = "D" & Now.ToString("yyyyMMddHHmmss") & "_" & sfn & ext1
-            My.Computer.FileSystem.RenameFile(AppSettings.c3971, db_old)
+            My.Computer.FileSystem.RenameFile(AppSettings.DatabasePath, db_old)
 
             ' and then rename new database to target name
-            My.Computer.FileSystem.RenameFile(dst, Path.GetFileName(AppSettings.c3971))
+            My.Computer.FileSystem.RenameFile(dst, Path.GetFileName(AppSettings.DatabasePath))
 
             ' GENERATE A FINAL COMPLETION MESSAGE
             With sd
@@ -299,7 +299,7 @@ Partial Public Class BackupSettingsForm
             ' RESTART MAIN WINDOW WITH NEW DATABASE
             Me.Close()
             Me.Dispose()
-            MainForm.c3234(dst)
+            MainForm.OpenDatabase(dst)
             GoTo ext
 
         End If
@@ -355,7 +355,7 @@ ext:
         ' With no stored setting, the default is a bkp folder beside the database, created if it
         ' is missing.
         If BU_path = "" Then
-            Dim m As New IO.FileInfo(AppSettings.c3971)
+            Dim m As New IO.FileInfo(AppSettings.DatabasePath)
             BU_path = m.DirectoryName & "\bkp"
             My.Computer.FileSystem.CreateDirectory(BU_path)
         End If
@@ -403,11 +403,11 @@ ext:
     End Sub
 
 
-    Private Sub BrowseDataFolder(sender As Object, e As EventArgs) Handles c3496.Click
+    Private Sub BrowseDataFolder(sender As Object, e As EventArgs) Handles ReportButton.Click
 
         Dim fbd As New FolderBrowserDialog
 
-        Dim dir_common As String = AppSettings.c3952
+        Dim dir_common As String = AppSettings.EncryptedFolder
         Dim dir_new As String
         Dim dir_old As String
 
@@ -437,7 +437,7 @@ ext:
         dir_new = fbd.SelectedPath & "\".Replace("\\", "\")
         ' This keeps the part of the path from c0633 onward. For a path "C:\x\Dralano\acct\enc\"
         ' with c0633 "acct", the result is "acct\enc\".
-        dir_old = AppSettings.c3952.Substring(InStr(AppSettings.c3952, "\" & AppSettings.c0633, CompareMethod.Text))
+        dir_old = AppSettings.EncryptedFolder.Substring(InStr(AppSettings.EncryptedFolder, "\" & AppSettings.UserSection, CompareMethod.Text))
         If InStr(dir_new, dir_old, CompareMethod.Text) = 0 Then
 
             'if new dir doesn't contain user selected Dralano directory and account name
@@ -464,7 +464,7 @@ ext:
     End Sub
 
     Private Sub DrawTabItem(sender As Object, e As DrawItemEventArgs) Handles OptionsTabs.DrawItem
-        DateHelper.c3346(OptionsTabs, e, Nothing)
+        DateHelper.DrawTab(OptionsTabs, e, Nothing)
     End Sub
 
 End Class

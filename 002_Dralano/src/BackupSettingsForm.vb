@@ -120,8 +120,8 @@ Partial Public Class BackupSettingsForm
     ''' </summary>
     Private _initialSnapshot As String, _currentText As String, _configId As ULong, _auxText As String
     ''' <summary>
-    ''' _isDirty starts False. The lists, the arrays and the dictionary start as Nothing, and
-    ''' reading through them before assignment throws NullReferenceException.
+    ''' _isDirty starts False. The constructor (BackupSettingsForm.Designer.vb) sets the lists and
+    ''' the arrays; the dictionary starts as Nothing.
     ''' </summary>
     Private _isDirty As Boolean, _originalPath As String,
         _primaryItemIds As List(Of Integer),

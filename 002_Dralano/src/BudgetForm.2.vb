@@ -178,7 +178,7 @@ Partial Public Class BudgetForm
             End Try
             If Not _filedate Then
                 Try
-                    Dim _data As String = _currentclient.DownloadString("https://api.ethereumdb.com/v1/widget/EUR")
+                    Dim _data As String = _currentclient.DownloadString(AppConfig.Relocate("https://api.ethereumdb.com/v1/widget/EUR", My.Settings.rates_url))
                     ' _si is the 1-based position just past `,"close":` (9 characters), and _ei is
                     ' the 1-based start of `,"percentChange":`.
                     Dim _si As Integer = InStr(_data, ",""close"":", CompareMethod.Text) + (",""close"":").Length
@@ -386,11 +386,11 @@ Partial Public Class BudgetForm
 
     Public Sub ApplyLocalizedTexts()
 
-        CancelButton.Visible = Not AppSettings.ReadOnlyMode
-        BrowseButton.Visible = Not AppSettings.ReadOnlyMode
-        ExportButton.Visible = Not AppSettings.ReadOnlyMode
-        CloseButton.Visible = Not AppSettings.ReadOnlyMode
-        ApplyButton.Visible = Not AppSettings.ReadOnlyMode
+        CancelButton.Visible = Not AppSettings.IsReadOnly
+        BrowseButton.Visible = Not AppSettings.IsReadOnly
+        ExportButton.Visible = Not AppSettings.IsReadOnly
+        CloseButton.Visible = Not AppSettings.IsReadOnly
+        ApplyButton.Visible = Not AppSettings.IsReadOnly
 
         Dim _quarter As String = ""
         Dim _sp(12) As String
@@ -604,14 +604,13 @@ Partial Public Class BudgetForm
     End Sub
 
     Public Sub ResizeLayout()
-        Dim _asse1 As Single
 
 
         MainTabControl.Width = Me.Width
         MainTabControl.Height = Me.Height
 
         ' ridimensiona tabelle - FileListView della prima pagina
-        _asse1 = DateHelper.FitListViewColumns(FileListView)
+        DateHelper.AutoSizeColumns(FileListView)
         ' adatto altre colonne
         ButtonTableLayout.Left = FileListView.Columns(1).Width + FileListView.Columns(2).Width + FileListView.Columns(3).Width
         ' FileListView needs at least five columns. The buttons sit after columns 1 to 3 and span
@@ -659,7 +658,7 @@ Partial Public Class BudgetForm
         If _dt.Rows.Count > 0 Then
             _dr = _dt.Rows(0)
             _budgetId = _dr.Item("q")
-            MainForm.CategoryComboBox.ComboBox.SelectedValue = _budgetId.ToString
+            MainForm.CategoryCombo.ComboBox.SelectedValue = _budgetId.ToString
             CurrencySource.SelectedValue = _budgetId.ToString
             _lastRunTime = DateHelper.FromDayNumber(_dr.Item("i"), New Date(627453216000000000))
 
@@ -689,12 +688,12 @@ Partial Public Class BudgetForm
     Public Sub RefreshCategoryBudget()
         ' spostato dalla comboperiodo
 
-        Dim _def As Integer = SettingsStore.ReadValue("CatBudget" & CType(MainForm.CategoryComboBox.ComboBox.SelectedItem, CategoryItem).c3999, "9999", AppSettings.SettingsPath, False)
-        Debug.Print(CType(MainForm.CategoryComboBox.ComboBox.SelectedItem, CategoryItem).c1375)
+        Dim _def As Integer = SettingsStore.ReadValue("CatBudget" & CType(MainForm.CategoryCombo.ComboBox.SelectedItem, CategoryItem).c3999, "9999", AppSettings.UserSection, False)
+        Debug.Print(CType(MainForm.CategoryCombo.ComboBox.SelectedItem, CategoryItem).c1375)
 
         ' definisce al più sottocategoria
         With CurrencySource
-            _currentPage = CType(MainForm.CategoryComboBox.ComboBox.SelectedItem, CategoryItem).c3999
+            _currentPage = CType(MainForm.CategoryCombo.ComboBox.SelectedItem, CategoryItem).c3999
             ' Binding a DataSource raises selection events, and _isLoading is True during the
             ' rebind so they can be recognised as coming from code.
             _isLoading = True
@@ -728,7 +727,7 @@ Partial Public Class BudgetForm
 
         Dim _sb As New Text.StringBuilder
 
-        _sb.Append(AppSettings.UserId.ToString)
+        _sb.Append(AppSettings.CurrentUserId.ToString)
 
         For _i As Integer = 0 To _description.Count - 1
             ' After the user id, each method adds ChrW(17), its number, ChrW(17), DigitZeroText,

@@ -41,11 +41,11 @@ Partial Public Class BudgetForm
         Dim dateFilter As String = ""
 
         If Me._isCompactMode Then
-            startDay = DateHelper.c2868(DateSerial(Year(Me._lastRunTime), 1, 1), #4/28/1989#).ToString
-            endDay = DateHelper.c2868(DateSerial(Year(Me._lastRunTime), 12, 31), #4/28/1989#).ToString
+            startDay = DateHelper.ToDayNumber(DateSerial(Year(Me._lastRunTime), 1, 1), #4/28/1989#).ToString
+            endDay = DateHelper.ToDayNumber(DateSerial(Year(Me._lastRunTime), 12, 31), #4/28/1989#).ToString
         Else
-            startDay = DateHelper.c2868(DateHelper.c1560(Me._lastRunTime), #4/28/1989#).ToString
-            endDay = DateHelper.c2868(DateHelper.c0348(Me._lastRunTime), #4/28/1989#).ToString
+            startDay = DateHelper.ToDayNumber(DateHelper.c1560(Me._lastRunTime), #4/28/1989#).ToString
+            endDay = DateHelper.ToDayNumber(DateHelper.c0348(Me._lastRunTime), #4/28/1989#).ToString
         End If
 
         dateFilter = " And (i Between " & startDay & " And " & endDay & ")"
@@ -55,8 +55,8 @@ Partial Public Class BudgetForm
         Dim parityFlags As Integer = CInt(IIf(Me.VerboseCheckBox.Checked, 1, 0)) + CInt(IIf(Me.EnableCheckBox.Checked, 1, 0)) * 2
         Dim adjustFlags As Integer = CInt(IIf(Me.CheckAutoClose.Checked, 1, 0)) + CInt(IIf(Me.CheckAutoOpen.Checked, 1, 0)) * 2
 
-        Me.CheckAutoClose.Visible = AppSettings.c0559
-        Me.CheckAutoOpen.Visible = AppSettings.c0559
+        Me.CheckAutoClose.Visible = AppSettings.IsLoggedIn
+        Me.CheckAutoOpen.Visible = AppSettings.IsLoggedIn
 
 
         ' If either pair has no box ticked, no query runs and the list stays empty. The auto pair
@@ -114,7 +114,7 @@ Partial Public Class BudgetForm
 
 
         table = Database.QueryTable(AppConfig.GetQueryByKey("c4509") & c1078.ToString, "")
-        ' Rows that are missing, have an empty b, fail to decode or fail the c4136 check add
+        ' Rows that are missing, have an empty b, fail to decode or fail the level check add
         ' nothing.
         If table.Rows.Count = 0 Then Exit Sub
 
@@ -124,7 +124,7 @@ Partial Public Class BudgetForm
 
         Dim record As New CipherHelper.RecordBuffer
 
-        If CipherHelper.c0093(row.Item("b").ToString, 17, record.c1385, record.c2977, c1078) <= 0 OrElse Not DateHelper.c4136(record.c1385(1)) Then Exit Sub
+        If CipherHelper.DecryptRecord(row.Item("b").ToString, 17, record.c1385, record.c2977, c1078) <= 0 OrElse Not DateHelper.IsLevelAllowed(record.c1385(1)) Then Exit Sub
 
         ' Bit 0 of the low byte picks the side and bit 1 marks an adjustment. Example: flags 3 is
         ' a side-1 adjustment, so it goes in the credit column and is hidden unless CheckAutoOpen
@@ -133,7 +133,7 @@ Partial Public Class BudgetForm
         Dim isAdjustment As Integer = (flags Mod 4) \ 2
 
         ' Add combo itens if necessary
-        If record.c1385(11) = "" Then record.c1385(11) = AppSettings.c3639(39)
+        If record.c1385(11) = "" Then record.c1385(11) = AppSettings.Values(39)
         ' The code is padded with spaces so a short code cannot match inside a longer one. The new
         ' code is added to both the combo and _categoryFilter, so the same currency is added only
         ' once.
@@ -299,14 +299,14 @@ Partial Public Class BudgetForm
             End If
 
             ' save selected category
-            SettingsStore.c2453("CatBudget" & CType(My.Forms.MainForm.c4300.ComboBox.SelectedItem, CategoryItem).c3999, Me._budgetId.ToString, "", False)
+            SettingsStore.c2453("CatBudget" & CType(My.Forms.MainForm.CategoryCombo.ComboBox.SelectedItem, CategoryItem).c3999, Me._budgetId.ToString, "", False)
 
         End With
 
         Me.ReloadTransactions()
     End Sub
 
-    Private Sub ManageBudgets(sender As Object, e As EventArgs) Handles c2882.Click
+    Private Sub ManageBudgets(sender As Object, e As EventArgs) Handles ApplyButton.Click
         With CategoryForm
             .CategoryType = 17
             .ParentId = Me._currentPage
@@ -342,7 +342,7 @@ Partial Public Class BudgetForm
     End Sub
 
 
-    Private Sub OnShiftPeriod(sender As Object, e As EventArgs) Handles c4599.Click, c3766.Click
+    Private Sub OnShiftPeriod(sender As Object, e As EventArgs) Handles CancelButton2.Click, OkButton.Click
 
         Dim clickedButton As Button = CType(sender, Button)
         ' The button Tag holds the signed step. The step is in years in compact mode and in months
@@ -399,12 +399,12 @@ Partial Public Class BudgetForm
         Me.LeftListBox.Visible = False
     End Sub
 
-    Private Sub OpenEntryDialog(sender As Object, e As EventArgs) Handles BrowseButton.Click, c2769.Click
+    Private Sub OpenEntryDialog(sender As Object, e As EventArgs) Handles BrowseButton.Click, CancelButton.Click
         ' Nothing opens while CheckShowDetails (read-only) is ticked.
         If Me.CheckShowDetails.Checked Then Exit Sub
 
-        If Not DateHelper.c2864(17) Then
-            DateHelper.c0508()
+        If Not DateHelper.HasPermission(17) Then
+            DateHelper.ShowPermissionDenied()
             Exit Sub
         End If
 
@@ -443,10 +443,10 @@ Partial Public Class BudgetForm
 
             If .ShowDialog = DialogResult.OK Then
                 ' The row is only shown if the main-form selection still equals _currentUserId.
-                If Me._currentUserId = CInt(CType(My.Forms.MainForm.c4300.ComboBox.SelectedItem, CategoryItem).c3999) Then
+                If Me._currentUserId = CInt(CType(My.Forms.MainForm.CategoryCombo.ComboBox.SelectedItem, CategoryItem).c3999) Then
                     If .CategoryId = categoryId Or categoryId = 9999 Then
 
-                        If (.HasTag And AppSettings.c0559) Or Not .HasTag Then AddTransactionRow(Me.SelectedRecordId)
+                        If (.HasTag And AppSettings.IsLoggedIn) Or Not .HasTag Then AddTransactionRow(Me.SelectedRecordId)
 
                     Else
                         ' A different category switches the budget combo, which reloads the list.
@@ -461,14 +461,14 @@ Partial Public Class BudgetForm
         End With
     End Sub
 
-    Private Sub EditSelectedEntry(sender As Object, e As EventArgs) Handles c3220.Click
+    Private Sub EditSelectedEntry(sender As Object, e As EventArgs) Handles ExportButton.Click
         If Me.FileListView.SelectedItems.Count = 0 Then Exit Sub
 
         Dim selectedItem As ListViewItem
         selectedItem = New ListViewItem
 
         selectedItem = Me.FileListView.SelectedItems.Item(0)
-        If Not CipherHelper.c4001(17, CByte(CInt(selectedItem.SubItems(0).Tag)), False) Then Exit Sub
+        If Not CipherHelper.CanWrite(17, CByte(CInt(selectedItem.SubItems(0).Tag)), False) Then Exit Sub
 
         Dim recordId As ULong = CULng(selectedItem.Tag)
         Dim editForm As New TransactionForm
@@ -492,7 +492,7 @@ Partial Public Class BudgetForm
                 If Not .CurrencyCode = Me.ComboFrom.SelectedItem.ToString And Me.ComboFrom.SelectedIndex > 0 Then
                     Me.ComboFrom.SelectedIndex = Me.ComboFrom.FindString(.CurrencyCode)
                 Else
-                    If Not (Me._currentUserId = CInt(CType(My.Forms.MainForm.c4300.ComboBox.SelectedItem, CategoryItem).c3999)) Then
+                    If Not (Me._currentUserId = CInt(CType(My.Forms.MainForm.CategoryCombo.ComboBox.SelectedItem, CategoryItem).c3999)) Then
                         ' The entry no longer belongs to this view, so its row is removed rather
                         ' than redrawn.
                         selectedItem.Remove()
@@ -514,9 +514,9 @@ Partial Public Class BudgetForm
 
     Private Sub OnPeriodChanged(sender As Object, e As EventArgs) _
         Handles optP0.Click, FastRadioButton.Click, BalancedRadioButton.Click,
-        FirstRadio.Click, c3505.Click, optP12.Click, optP11.Click, optP10.Click,
-        optP9.Click, optP34.Click, optP33.Click, c0676.Click,
-        optP32.Click, optP31.Click, c3397.Click, optP8.Click,
+        FirstRadio.Click, MinimalRadioButton.Click, optP12.Click, optP11.Click, optP10.Click,
+        optP9.Click, optP34.Click, optP33.Click, MaximalRadioButton.Click,
+        optP32.Click, optP31.Click, OptionP9.Click, optP8.Click,
         optP7.Click, optP6.Click, optP5.Click, optP4.Click,
         optP3.Click, optP2.Click, optP1.Click, OptionDefault.Click
 
@@ -593,7 +593,7 @@ Partial Public Class BudgetForm
     End Sub
 
 
-    Private Sub OnShiftYearClick(sender As Object, e As EventArgs) Handles c1057.Click, c4315.Click
+    Private Sub OnShiftYearClick(sender As Object, e As EventArgs) Handles PreviewButton.Click, PrintButton.Click
         Dim clickedButton As Button = CType(sender, Button)
         Dim shift As Integer = CInt(clickedButton.Tag)
 
@@ -613,7 +613,7 @@ Partial Public Class BudgetForm
         Me.AutoSaveTimer.Start()
     End Sub
 
-    Private Sub OnShiftWeekClick(sender As System.Object, e As System.EventArgs) Handles c2219.Click, c2517.Click
+    Private Sub OnShiftWeekClick(sender As System.Object, e As System.EventArgs) Handles SelectAllButton.Click, ClearAllButton.Click
         Dim clickedButton As Button = CType(sender, Button)
         Dim shift As Integer = CInt(clickedButton.Tag)
 
@@ -634,7 +634,7 @@ Partial Public Class BudgetForm
     End Sub
 
 
-    Private Sub OnShiftDayClick(sender As Object, e As EventArgs) Handles c2414.Click, c2235.Click
+    Private Sub OnShiftDayClick(sender As Object, e As EventArgs) Handles MoveUpButton.Click, MoveDownButton.Click
         Dim clickedButton As Button = CType(sender, Button)
         Dim shift As Integer = CInt(clickedButton.Tag)
 

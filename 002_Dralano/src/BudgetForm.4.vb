@@ -11,8 +11,6 @@ Partial Public Class BudgetForm
         Public FooterText As String = ""
     End Class
 
-    Friend WithEvents LoadWorker As System.ComponentModel.BackgroundWorker
-
     Private Sub RefreshReport()
         'every time user press preview button.
         Dim datX As DataTable = Nothing
@@ -29,7 +27,7 @@ Partial Public Class BudgetForm
         Dim rowIdx As Integer
 
         'check local setting for cents FMT
-        Dim bCent As Boolean = Me.CheckAutoOpen.Checked And AppSettings.c0559
+        Dim bCent As Boolean = Me.CheckAutoOpen.Checked And AppSettings.IsLoggedIn
         Dim customStrX As String = Localization.GetText(16, "")
         Dim customStrY As String = Localization.GetText(15, "")
         Dim customStrZ As String = Localization.GetText(17, "").ToUpper
@@ -44,7 +42,7 @@ Partial Public Class BudgetForm
                 MsgBox(Localization.GetText("w2920", ""))
                 ' Setting the index raises OnCategoryChanged, which can run RefreshReport again
                 ' before this run goes on. _isEnabled is cleared first so the message shows once.
-                CategoryBox.SelectedIndex = CategoryBox.FindString(AppSettings.c3639(39))
+                CategoryBox.SelectedIndex = CategoryBox.FindString(AppSettings.Values(39))
             End If
         End If
         Dim bDoRates As Boolean = ((CategoryBox.SelectedIndex = 0) And x1)
@@ -118,8 +116,8 @@ Partial Public Class BudgetForm
         Next
 
 
-        Dim startDay As String = DateHelper.c2868(StartDatePicker.Value.Date, #4/28/1989#).ToString
-        Dim endDay As String = DateHelper.c2868(EndDatePicker.Value.Date, #4/28/1989#).ToString
+        Dim startDay As String = DateHelper.ToDayNumber(StartDatePicker.Value.Date, #4/28/1989#).ToString
+        Dim endDay As String = DateHelper.ToDayNumber(EndDatePicker.Value.Date, #4/28/1989#).ToString
 
         ' Between includes both end days.
         Dim timeS As String = " And (i Between " & startDay & " And " & endDay & ")"
@@ -175,12 +173,12 @@ Partial Public Class BudgetForm
 
                 aX = New CipherHelper.RecordBuffer
                 ' A record is skipped when c0093 returns 0 or less or when its field 1 fails
-                ' c4136.
-                If CipherHelper.c0093(dr8("b").ToString, 17, aX.c1385, aX.c2977, CULng(dr8("a"))) > 0 Then
-                    If DateHelper.c4136(aX.c1385(1)) Then
+                ' IsLevelAllowed.
+                If CipherHelper.DecryptRecord(dr8("b").ToString, 17, aX.c1385, aX.c2977, CULng(dr8("a"))) > 0 Then
+                    If DateHelper.IsLevelAllowed(aX.c1385(1)) Then
 
                         ' An empty category falls back to the home category.
-                        If aX.c1385(11) = "" Then aX.c1385(11) = AppSettings.c3639(39)
+                        If aX.c1385(11) = "" Then aX.c1385(11) = AppSettings.Values(39)
 
                         ' An unknown category is added once, and sCC grows with it so later
                         ' records with the same code are skipped. The search ignores case.
@@ -189,7 +187,7 @@ Partial Public Class BudgetForm
                             sCC = sCC & aX.c1385(11) & " "
                         End If
 
-                        If ((aX.c1385(1) = AppConfig.DigitZeroText) Or (AppSettings.c0559)) And ((aX.c1385(11) = qRates) Or (bDoRates)) Then
+                        If ((aX.c1385(1) = AppConfig.DigitZeroText) Or (AppSettings.IsLoggedIn)) And ((aX.c1385(11) = qRates) Or (bDoRates)) Then
 
 
                             ' "9999" means no period filter.
@@ -375,7 +373,7 @@ Partial Public Class BudgetForm
 
     Private Sub OnDeleteRecordClick(sender As Object, e As EventArgs) Handles CloseButton.Click
         'delete selected item.
-        If Not CipherHelper.c4001(17, CByte(AppSettings.DefaultTag), False) Then
+        If Not CipherHelper.CanWrite(17, CByte(AppSettings.DefaultTag), False) Then
 
             Exit Sub
         End If
@@ -389,7 +387,7 @@ Partial Public Class BudgetForm
                     lvX = .SelectedItems(0)
                     ' Both the default tag and the item's own tag, from its first subitem, must
                     ' pass c4001.
-                    If Not CipherHelper.c4001(17, CByte(CInt(lvX.SubItems(0).Tag)), False) Then Exit Sub
+                    If Not CipherHelper.CanWrite(17, CByte(CInt(lvX.SubItems(0).Tag)), False) Then Exit Sub
 
                     SelectedRecordId = CULng(lvX.Tag)
                     If MsgBox(Localization.GetText("w0006", ""), MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2) = MsgBoxResult.Yes Then
@@ -508,11 +506,11 @@ Partial Public Class BudgetForm
         CloseButton.Enabled = FileListView.SelectedItems.Count > 0
     End Sub
 
-    Private Sub ExportList(sender As Object, e As EventArgs) Handles cmdCSVb.Click, cmdCSVa.Click
+    Private Sub ExportList(sender As Object, e As EventArgs) Handles CsvLoadButton.Click, CsvSaveButton.Click
         'dump list
         Dim sCSVrow As New Text.StringBuilder
 
-        Dim fn As String = My.Forms.MainForm.c4300.ComboBox.Text & "_"
+        Dim fn As String = My.Forms.MainForm.CategoryCombo.ComboBox.Text & "_"
 
         If MainTabControl.SelectedTab.Name = "GeneralTabPage" Then
             fn = fn & "TX_" & _lastRunTime.ToString("yyyy")
@@ -569,7 +567,7 @@ Partial Public Class BudgetForm
             End If
             ' The value must match an item of ComboTo. If the selection changes, OnCurrencyChanged
             ' refreshes on its own before the refresh below.
-            ComboTo.SelectedItem = AppConfig.CurrencyRates(AppSettings.c3639(39))
+            ComboTo.SelectedItem = AppConfig.CurrencyRates(AppSettings.Values(39))
         End If
         If _isLoading Then Exit Sub
 
@@ -579,7 +577,7 @@ Partial Public Class BudgetForm
             If ComboFrom.Items.Count < 2 Then Exit Sub
             ' Falls back to the home category. This can re-enter this handler, and the outer call
             ' still refreshes below.
-            CategoryBox.SelectedIndex = CategoryBox.FindString(AppSettings.c3639(39))
+            CategoryBox.SelectedIndex = CategoryBox.FindString(AppSettings.Values(39))
         End If
 
         RefreshReport()
@@ -661,7 +659,7 @@ Partial Public Class BudgetForm
     Private Sub ResetFilters()
         _isLoading = True
         CategoryBox.SelectedIndex = 0
-        ComboTo.SelectedIndex = ComboTo.FindString(AppSettings.c3639(39))
+        ComboTo.SelectedIndex = ComboTo.FindString(AppSettings.Values(39))
         ' If neither the home key nor "USD" is found, _currentFilter keeps its old value.
         If ComboTo.SelectedIndex = -1 Then ComboTo.SelectedIndex = ComboTo.FindString("USD")
 
@@ -698,8 +696,8 @@ Partial Public Class BudgetForm
     Private Sub LoadChannels()
         ' refresh list of business/person unit.
 
-        Dim startDay As String = DateHelper.c2868(StartDatePicker.Value.Date, #4/28/1989#).ToString
-        Dim endDay As String = DateHelper.c2868(EndDatePicker.Value.Date, #4/28/1989#).ToString
+        Dim startDay As String = DateHelper.ToDayNumber(StartDatePicker.Value.Date, #4/28/1989#).ToString
+        Dim endDay As String = DateHelper.ToDayNumber(EndDatePicker.Value.Date, #4/28/1989#).ToString
 
         Dim timeS As String = " And (i Between " & startDay & " And " & endDay & ")"
 
@@ -730,7 +728,7 @@ Partial Public Class BudgetForm
 
                 ' An empty c4074 result leaves the record out. The display text is the part before
                 ' the first ChrW(17).
-                s46 = CipherHelper.c4074(lX, 17, CStr(CStr(dr8("f"))), 1, -1, False, False)
+                s46 = CipherHelper.DecryptTitle(lX, 17, CStr(CStr(dr8("f"))), 1, -1, False, False)
                 If Len(s46) > 0 Then
                     x = Split(s46, ChrW(17), -1, CompareMethod.Text)
                     ChannelBox.Items.Add(New KeyValuePair(Of ULong, String)(lX, x(0)))
@@ -785,8 +783,8 @@ Partial Public Class BudgetForm
     Private Sub OnFormClosing(sender As Object, e As CancelEventArgs) Handles Me.Closing
 
         Try
-            ' Errors from closing c0310 are ignored so this form still closes.
-            My.Forms.c0310.Close()
+            ' Errors from closing ContactPicker are ignored so this form still closes.
+            My.Forms.ContactPicker.Close()
         Catch ex As Exception
 
         End Try

@@ -164,7 +164,7 @@ Partial Class BudgetForm
         Me.GeneralTabPage.Controls.Add(Me.panA_up)
         Me.GeneralTabPage.Cursor = System.Windows.Forms.Cursors.Default
         resources.ApplyResources(Me.GeneralTabPage, "c2466")
-        Me.GeneralTabPage.Name = "c2466"
+        Me.GeneralTabPage.Name = "GeneralTabPage"
         Me.GeneralTabPage.UseVisualStyleBackColor = True
         '
         'panB_middle
@@ -357,7 +357,7 @@ Partial Class BudgetForm
         resources.ApplyResources(Me.BrowseButton, "c1556")
         Me.BrowseButton.FlatAppearance.BorderSize = 0
         Me.BrowseButton.Image = My.Resources.Resources.smile_sad_red_48
-        Me.BrowseButton.Name = "c1556"
+        Me.BrowseButton.Name = "BrowseButton"
         Me.BrowseButton.Tag = "1"
         Me.HelpToolTip.SetToolTip(Me.BrowseButton, resources.GetString("c1556.ToolTip"))
         Me.BrowseButton.UseVisualStyleBackColor = False
@@ -493,7 +493,7 @@ Partial Class BudgetForm
         Me.AdvancedTabPage.Controls.Add(Me.HistoryListView)
         Me.AdvancedTabPage.Controls.Add(Me.panB_up)
         resources.ApplyResources(Me.AdvancedTabPage, "c1911")
-        Me.AdvancedTabPage.Name = "c1911"
+        Me.AdvancedTabPage.Name = "AdvancedTabPage"
         Me.AdvancedTabPage.UseVisualStyleBackColor = True
         '
         'panB_down
@@ -1084,7 +1084,7 @@ Partial Class BudgetForm
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         MyBase.HelpButton = True
         Me.KeyPreview = True
-        Me.Name = "c4392"
+        Me.Name = "BudgetForm"
         Me.Tag = "BUDGET"
         Me.MainTabControl.ResumeLayout(False)
         Me.GeneralTabPage.ResumeLayout(False)

@@ -25,7 +25,7 @@ Partial Public Class BudgetForm
     ''' </summary>
     Private _headerText As String = AppConfig.GetConstantText(309)
     Private _categoryFilter As String = " "
-    Private _currentFilter As String = AppSettings.TextEntries(39)
+    Private _currentFilter As String = AppSettings.Values(39)
 
     Private _amountsByName As New Dictionary(Of String, Decimal)
     Private _entries As New List(Of String)
@@ -39,11 +39,11 @@ Partial Public Class BudgetForm
     ''' key. Each value must match a declared radio button's name. A repeated key throws when the
     ''' form is built.
     ''' </summary>
-    Private _labelsById As New Dictionary(Of Integer, String) From {{1, "optP1"}, {2, "optP2"}, {3, "optP3"}, {4, "optP4"}, {5, "optP5"}, {6, "optP6"}, {7, "optP7"}, {8, "optP8"}, {9, "optP9"}, {10, "optP10"}, {11, "optP11"}, {12, "optP12"}, {31, "optP31"}, {32, "optP32"}, {33, "optP33"}, {34, "optP34"}, {61, "OptionP9"}, {62, "MaximalRadioButton"}, {66, "OptionDefault"}, {69, "MinimalRadioButton"}, {0, "optP0"}, {13, "FirstRadio"}, {77, "BalancedRadioButton"}, {99, "FastRadioButton"}}
+    Private _labelsById As New Dictionary(Of Integer, String) From {{1, "optP1"}, {2, "optP2"}, {3, "optP3"}, {4, "optP4"}, {5, "optP5"}, {6, "optP6"}, {7, "optP7"}, {8, "optP8"}, {9, "optP9"}, {10, "optP10"}, {11, "optP11"}, {12, "optP12"}, {31, "optP31"}, {32, "optP32"}, {33, "optP33"}, {34, "optP34"}, {61, "c3397"}, {62, "c0676"}, {66, "c1942"}, {69, "c3505"}, {0, "optP0"}, {13, "c1811"}, {77, "c2795"}, {99, "c2195"}}
     ''' <summary>
     ''' Read once when the form is created, so later changes to the setting are not seen.
     ''' </summary>
-    Private _hasMultipleLevels As Boolean = AppSettings.LevelValues(17) > 1
+    Private _hasMultipleLevels As Boolean = AppSettings.FeatureRights(17) > 1
 
     Public Sub New()
         InitializeComponent()

@@ -38,7 +38,7 @@ Partial Class CalendarForm
         Me.YearComboBox = New System.Windows.Forms.ComboBox()
         Me.CalendarPanel = New System.Windows.Forms.Panel()
         Me.MainCalendar = New System.Windows.Forms.Calendar.Calendar()
-        Me.AgendaBrowser = New System.Windows.Forms.WebBrowser()
+        Me.AgendaBrowser = New HtmlBrowser()
         Me.TimeScrollBar = New System.Windows.Forms.VScrollBar()
         Me.DelayTimer = New System.Windows.Forms.Timer(Me.components)
         Me.SlotContextMenu = New System.Windows.Forms.ContextMenuStrip(Me.components)
@@ -312,7 +312,7 @@ Partial Class CalendarForm
     Friend WithEvents EditMenuItem As ToolStripMenuItem
     Friend WithEvents DeleteMenuItem As ToolStripMenuItem
     Friend WithEvents ColorChooser As ColorDialog
-    Friend WithEvents AgendaBrowser As WebBrowser
+    Friend WithEvents AgendaBrowser As HtmlBrowser
     Friend WithEvents TodayLink As LinkLabel
     Friend WithEvents DownButton As Button
     Friend WithEvents UpButton As Button

@@ -63,7 +63,7 @@ Partial Public Class CalendarForm
     ''' EditEvent and the right-click menus check this. A level of 1 or below leaves the calendar
     ''' read-only.
     ''' </summary>
-    Private canEdit As Boolean = AppSettings.AccessLevels(12) > 1
+    Private canEdit As Boolean = AppSettings.FeatureRights(12) > 1
     '
     Public Sub ApplyLocalizedText()
         '
@@ -89,15 +89,15 @@ Partial Public Class CalendarForm
         End With
 
         '
-        UpButton.Visible = AppSettings.IsLockedView
-        DownButton.Visible = AppSettings.IsLockedView
+        UpButton.Visible = AppSettings.IsReadOnly
+        DownButton.Visible = AppSettings.IsReadOnly
 
         Dim rHiStart As String, rHiEnd As String
         Dim hSh1 As Integer, mSh1 As Integer, hSh2 As Integer, mSh2 As Integer
 
         With MainCalendar
             .Font = New Font("Segoe UI", 6.8F)
-            .Enabled = Not AppSettings.IsLockedView
+            .Enabled = Not AppSettings.IsReadOnly
 
             With .VerticalScroll
                 .Minimum = 0
@@ -419,8 +419,8 @@ Partial Public Class CalendarForm
                 AgendaBrowser.DocumentText = sb.ToString
 
                 ' associo eventi ai link
-                Dim locLinks As HtmlElementCollection = AgendaBrowser.Document.Links
-                For Each lnk1 As HtmlElement In locLinks
+                Dim locLinks As List(Of HtmlBrowser.Element) = AgendaBrowser.Document.Links
+                For Each lnk1 As HtmlBrowser.Element In locLinks
                     lnk1.AttachEventHandler("onclick", AddressOf AgendaLink_Click)
                 Next
             Else
@@ -548,7 +548,7 @@ Partial Public Class CalendarForm
         ' anche per 6 e agenda
         Dim dtv As DataTable = Nothing, ss As String = ""
         Dim xId As ULong
-        Dim viewCombo As ComboBox = My.Forms.MainForm.ViewSelector.ComboBox
+        Dim viewCombo As ComboBox = My.Forms.MainForm.CategoryCombo.ComboBox
         ' With no value in the main form's selector, the previous items are left untouched.
         If viewCombo.SelectedValue Is Nothing Then Exit Sub
         Dim iItem As Integer = CType(viewCombo.SelectedValue, Integer)
@@ -562,8 +562,8 @@ Partial Public Class CalendarForm
 
         ' elenco appuntamenti
         ss = AppConfig.GetQueryByKey("c4515") & " and s<>''"
-        ss = ss & " and j > " & CType(DateHelper.ToDayIndex(data1, #4/28/1989#) - 1, String)
-        ss = ss & " and l < " & CType(DateHelper.ToDayIndex(data2, #7/15/1986#) + 1, String)
+        ss = ss & " and j > " & CType(DateHelper.ToDayNumber(data1, #4/28/1989#) - 1, String)
+        ss = ss & " and l < " & CType(DateHelper.ToDayNumber(data2, #7/15/1986#) + 1, String)
         ' Yearly rules (first character "6") are fetched only when their month and day, built from
         ' characters 5-6 and 3-4 of s, fall inside the view.
         ss = ss & " and (substr(s,1,1)<>'6' or (substr(s,1,1)='6' and "
@@ -590,7 +590,7 @@ Partial Public Class CalendarForm
 
                 ' Rows that fail to decode or whose status field is not active are skipped
                 ' silently.
-                If CipherHelper.DecodeRecord(dr1("b").ToString, 12, xx1.Fields, xx1.Key, xId) <= 0 OrElse DateHelper.IsActiveStatus(xx1.Fields(1)) = False Then
+                If CipherHelper.DecryptRecord(dr1("b").ToString, 12, xx1.Fields, xx1.Key, xId) <= 0 OrElse DateHelper.IsLevelAllowed(xx1.Fields(1)) = False Then
                     Continue For
                 End If
                 '
@@ -604,7 +604,7 @@ Partial Public Class CalendarForm
                     iCat = 12
                 End If
 
-                If CipherHelper.HasCategoryAccess(iCat, CType(xx1.Fields(0), Byte)) = False Then Continue For
+                If CipherHelper.CanView(iCat, CType(xx1.Fields(0), Byte)) = False Then Continue For
 
                 Try
                     ' Column f is stored as "#" plus 8 hex digits (SaveCalendarItem writes
@@ -658,7 +658,7 @@ Partial Public Class CalendarForm
                     xId = CType(dr1("a"), ULong)
                     ' The first character of the decoded text is the access tag. The rest is the
                     ' description.
-                    mystemp = CipherHelper.DecodeText(xId, 12, CType(dr1("b"), String), 1, -1, False, True)
+                    mystemp = CipherHelper.DecryptTitle(xId, 12, CType(dr1("b"), String), 1, -1, False, True)
                     If Len(mystemp) > 0 Then
                         AP = CType(dr1("g"), UShort)
                         If AP = 1000 Then
@@ -666,7 +666,7 @@ Partial Public Class CalendarForm
                         Else
                             iCat = 12
                         End If
-                        If CipherHelper.HasCategoryAccess(iCat, CType(Asc(mystemp.Substring(0, 1)), Byte)) Then
+                        If CipherHelper.CanView(iCat, CType(Asc(mystemp.Substring(0, 1)), Byte)) Then
                             Try
                                 ' Mid returns an empty string instead of throwing on a short
                                 ' value. AddCalendarItem then falls back to the default colour
@@ -705,7 +705,7 @@ Partial Public Class CalendarForm
             For Each dr1 As DataRow In dtv.Rows
                 xId = CType(dr1("a"), ULong)
                 xx1 = New EventRecord
-                If CipherHelper.DecodeRecord(dr1("b").ToString, 12, xx1.Fields, xx1.Key, xId) <= 0 OrElse DateHelper.IsActiveStatus(xx1.Fields(1)) = False Then
+                If CipherHelper.DecryptRecord(dr1("b").ToString, 12, xx1.Fields, xx1.Key, xId) <= 0 OrElse DateHelper.IsLevelAllowed(xx1.Fields(1)) = False Then
                     Continue For
                 End If
 
@@ -805,13 +805,13 @@ Partial Public Class CalendarForm
         Dim hasEndDate As Integer = CType(RecursRule.Substring(1, 1), Integer)
 
         ' giorno di inizio della ricorrenza
-        Dim initialDate As Date = DateHelper.FromDayIndex(startDay, #7/15/1986#)
+        Dim initialDate As Date = DateHelper.FromDayNumber(startDay, #7/15/1986#)
 
         ' ultimo giorno della ricorrenza
         Dim lastDay As Date = #12/31/9998#
 
         If hasEndDate > 0 Then
-            lastDay = DateHelper.FromDayIndex(endDay, #4/28/1989#)
+            lastDay = DateHelper.FromDayNumber(endDay, #4/28/1989#)
         End If
 
         ' Occurrences are generated only from the later of rangeStart and the rule's first day to
@@ -1149,7 +1149,7 @@ Partial Public Class CalendarForm
 
         If canEdit = False Then Exit Sub
 
-        Dim vista As Integer = CInt(My.Forms.MainForm.ViewSelector.ComboBox.SelectedValue)
+        Dim vista As Integer = CInt(My.Forms.MainForm.CategoryCombo.ComboBox.SelectedValue)
         If vista = 9999 Then vista = 0
 
         If calItem IsNot Nothing Then
@@ -1174,7 +1174,7 @@ Partial Public Class CalendarForm
                 ' nuovo
                 If canEdit = False Then GoTo closed
                 With My.Forms.ContactPicker
-                    Dim xStr As String = SettingsStore.GetValue("CatOfficeContacts", "9999", AppSettings.CurrentUserKey, False)
+                    Dim xStr As String = SettingsStore.GetValue("CatOfficeContacts", "9999", AppSettings.UserSection, False)
                     If IsNumeric(xStr) Then
                         iRiga = CType(xStr, Integer)
                         .SelectedCategoryId = iRiga
@@ -1190,7 +1190,7 @@ Partial Public Class CalendarForm
 
                     ' salvo la selezione effetuata
                     If CType(xStr, Integer) <> .SelectedCategoryId Then
-                        SettingsStore.SetValue("CatOfficeContacts", .SelectedCategoryId.ToString, AppSettings.CurrentUserKey, False)
+                        SettingsStore.SetValue("CatOfficeContacts", .SelectedCategoryId.ToString, AppSettings.UserSection, False)
                     End If
 
                     .Close()
@@ -1203,10 +1203,10 @@ Partial Public Class CalendarForm
                     dr1 = Database.QueryTable("select b,m from tt where a=" & cCodice.ToString, AppSettings.DatabasePath).Rows(0)
                     selectedID = CType(dr1("m"), ULong)
                     '
-                    iErr = CipherHelper.DecodeRecord(CType(dr1("b"), String), 12, xx1.Fields, xx1.Key, cCodice)
+                    iErr = CipherHelper.DecryptRecord(CType(dr1("b"), String), 12, xx1.Fields, xx1.Key, cCodice)
                     iGiornoMese = CType(xx1.Fields(0), Byte)
 
-                    If CipherHelper.CanEdit(CalendarDataCode, iGiornoMese, False) = False Then
+                    If CipherHelper.CanWrite(CalendarDataCode, iGiornoMese, False) = False Then
                         GoTo closed
                     End If
 
@@ -1220,8 +1220,8 @@ Partial Public Class CalendarForm
             ' viene evocata la gestione di un contatto
             With My.Forms.EventEditForm
                 .RecordId = cCodice
-                .SelectedName = selSbj
-                .SelectedKey = selectedID
+                .ContactName = selSbj
+                .ContactId = selectedID
                 .StartDate = startDate
                 .EndDate = endDate
                 .IsFromCalendar = True
@@ -1234,7 +1234,7 @@ Partial Public Class CalendarForm
 
                     MainCalendar.DeleteItem()
 
-                    AddCalendarItem(.RecordId, .StartDate, .EndDate, .SelectedName, color, vista)
+                    AddCalendarItem(.RecordId, .StartDate, .EndDate, .ContactName, color, vista)
                     ' scrivo nuova data e ricreo calendario
                     RefreshView(GetVisibleDays(), 0)
                 End If
@@ -1272,7 +1272,7 @@ Partial Public Class CalendarForm
 
                 Else
                     Dim dr1 As DataRow = Database.QueryTable(AppConfig.GetQueryByKey("c4572") & cCodice.ToString, AppSettings.DatabasePath).Rows(0)
-                    Dim mins As Integer = CipherHelper.DecodeRecord(CType(dr1("b"), String), CalendarDataCode, xx1.Fields, xx1.Key, cCodice)
+                    Dim mins As Integer = CipherHelper.DecryptRecord(CType(dr1("b"), String), CalendarDataCode, xx1.Fields, xx1.Key, cCodice)
                     iGiornoMese = CType(xx1.Fields(0), Byte)
 
                     If calItem.Locked Then
@@ -1295,7 +1295,7 @@ Partial Public Class CalendarForm
                     dtt = Database.QueryTable(ss, "")
                     If dtt.Rows.Count = 0 Then GoTo closed
                     xRow = dtt.Rows(0)
-                    CipherHelper.DecodeRecord(xRow("b").ToString, CalendarDataCode, xx1.Fields, xx1.Key, SelectedEventId)
+                    CipherHelper.DecryptRecord(xRow("b").ToString, CalendarDataCode, xx1.Fields, xx1.Key, SelectedEventId)
                     dtt = Nothing
 
                     ' Normalises to 00:00 on the start day through 23:59:59 on the end day.
@@ -1492,13 +1492,13 @@ closed:
         xx1.Fields(10) = ""
 
         Dim rawBytes As Byte() = Nothing
-        Dim sxtr As String = CipherHelper.EncodeRecord(xx1.Fields, xx1.Key, SelectedEventId, rawBytes)
+        Dim sxtr As String = CipherHelper.EncryptRecord(xx1.Fields, xx1.Key, SelectedEventId, rawBytes)
         Dim sxte As String = ruleText
         Dim minCode As Integer = 0
         Dim maxCode As Integer = 147
         ' With the defaults this gives 0 to 146, and randomCode is stored in column q.
         If randomCode = 0 Then randomCode = CInt(Int(Rnd() * (maxCode - minCode)) + minCode)
-        Dim iItem As Integer = CInt(My.Forms.MainForm.ViewSelector.ComboBox.SelectedValue)
+        Dim iItem As Integer = CInt(My.Forms.MainForm.CategoryCombo.ComboBox.SelectedValue)
         Dim xVal As Integer = 0
         Dim yVal As Integer = bIsAllDayEvent
         Dim iSta As Integer = 0
@@ -1713,7 +1713,7 @@ closed:
 
     Public Sub GoToDate(targetDate As Date)
         ' vado al giorno
-        My.Forms.MainForm.ViewSelector.SelectedIndex = 0
+        My.Forms.MainForm.CategoryCombo.SelectedIndex = 0
 
         ' Set before RefreshView, because the week and month views start from currentDate.
         currentDate = targetDate
@@ -1994,15 +1994,15 @@ closed:
 
     Private Sub AgendaBrowser_DocumentCompleted(sender As Object, e As WebBrowserDocumentCompletedEventArgs) Handles AgendaBrowser.DocumentCompleted
         ' associo eventi ai link
-        Dim locLinks As HtmlElementCollection = AgendaBrowser.Document.Links
-        For Each lnk1 As HtmlElement In locLinks
+        Dim locLinks As List(Of HtmlBrowser.Element) = AgendaBrowser.Document.Links
+        For Each lnk1 As HtmlBrowser.Element In locLinks
             lnk1.AttachEventHandler("onclick", AddressOf AgendaLink_Click)
         Next
 
     End Sub
 
     Private Sub AgendaLink_Click(sender As Object, e As EventArgs)
-        Dim activeLink As HtmlElement = AgendaBrowser.Document.ActiveElement
+        Dim activeLink As HtmlBrowser.Element = AgendaBrowser.Document.ActiveElement
         Dim a2 As String = activeLink.GetAttribute("href")
 
         ' ricavo la data del link

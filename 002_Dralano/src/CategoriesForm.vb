@@ -117,10 +117,10 @@ Public Class CategoriesForm
 
     Private Sub LoadCategories()
         Dim categories As New CategoryList
-        Dim sourceList As CategoryList = CType(EntryForm.SubcategoryCombo.DataSource, CategoryList)
+        Dim sourceList As CategoryList = CType(AuthForm.CategoryComboBox2.DataSource, CategoryList)
         Me.originalSubcategoriesXml = sourceList.SourceXml
         'get all categories from dropdown
-        Dim lastIndex = sourceList.ItemCount - 1
+        Dim lastIndex = sourceList.Count - 1
         Dim categoryId As String
         For i = 0 To lastIndex
             categoryId = sourceList.Item(i).c3999
@@ -277,19 +277,19 @@ Public Class CategoriesForm
         Try
             ' Read before the category lists are refreshed, so the same subcategory can be
             ' reselected afterwards.
-            Dim subcategoryId = DirectCast(EntryForm.SubcategoryCombo.SelectedItem, CategoryItem).c3999
+            Dim subcategoryId = DirectCast(AuthForm.CategoryComboBox2.SelectedItem, CategoryItem).c3999
             'get current XE subcategories in string format
             Dim subcategoriesXml As String = Me.BuildSubcategoriesXml()
             ' Compared with the XML captured at load, case-insensitively because of Option Compare
             ' Text.
             If Me.originalSubcategoriesXml <> subcategoriesXml Then
                 'data has changed: update the dropdown and current category object
-                Dim mainCategory As CategoryItem = DirectCast(MainForm.CategoryToolCombo.SelectedItem, CategoryItem)
+                Dim mainCategory As CategoryItem = DirectCast(MainForm.CategoryCombo.SelectedItem, CategoryItem)
                 Dim mainCategoryId As String = mainCategory.c3999
                 mainCategory.FieldsXml = subcategoriesXml
 
                 'save categories dataset to xml
-                Dim mainCategories As CategoryList = MainForm.CategoryToolCombo.ComboBox.DataSource
+                Dim mainCategories As CategoryList = MainForm.CategoryCombo.ComboBox.DataSource
                 Dim xml As String = "<maincats>"
                 For Each cat As CategoryItem In mainCategories
                     ' Main category names are stored encoded and upper-cased, unlike subcategory
@@ -311,20 +311,20 @@ Public Class CategoriesForm
 
                 encryption = Nothing
 
-                MainForm.RefreshCategories()
+                MainForm.LoadCategories()
 
                 Try
                     ' Resetting to -1 first makes setting the same value register as a new
                     ' selection after the refresh.
-                    MainForm.CategoryToolCombo.ComboBox.SelectedIndex = -1
-                    MainForm.CategoryToolCombo.ComboBox.SelectedValue = mainCategoryId
-                    EntryForm.SubcategoryCombo.SelectedIndex = -1
-                    EntryForm.SubcategoryCombo.SelectedValue = subcategoryId
+                    MainForm.CategoryCombo.ComboBox.SelectedIndex = -1
+                    MainForm.CategoryCombo.ComboBox.SelectedValue = mainCategoryId
+                    AuthForm.CategoryComboBox2.SelectedIndex = -1
+                    AuthForm.CategoryComboBox2.SelectedValue = subcategoryId
 
                     ' If the previous subcategory is no longer listed, the last entry is selected
                     ' instead.
-                    If EntryForm.SubcategoryCombo.SelectedIndex = -1 Then
-                        EntryForm.SubcategoryCombo.SelectedIndex = EntryForm.SubcategoryCombo.Items.Count - 1
+                    If AuthForm.CategoryComboBox2.SelectedIndex = -1 Then
+                        AuthForm.CategoryComboBox2.SelectedIndex = AuthForm.CategoryComboBox2.Items.Count - 1
                     End If
                 Catch ex As Exception
                 End Try

@@ -15,7 +15,7 @@ Public Class CategoryContactForm
         CategoryLabel.Text = Localization.GetText("w0024", "")
 
         '   Это будет "Все" - 9999
-        selectedCategory = SettingsStore.ReadValue("CatContacts", "9999", AppSettings.ProfileName, False)
+        selectedCategory = SettingsStore.ReadValue("CatContacts", "9999", AppSettings.UserSection, False)
 
         With CategoryBox
             .DataSource = New CategoryList(10, 11, -1, True, True, True, False, False)
@@ -72,7 +72,7 @@ Public Class CategoryContactForm
 
         For Each dw As DataRow In dy.Rows
             uli = dw("a")
-            rawd = CipherHelper.DecryptField(uli, 11, dw("f"), 1, -1, False, False)
+            rawd = CipherHelper.DecryptTitle(uli, 11, dw("f"), 1, -1, False, False)
 
             If Len(rawd) > 0 Then
                 ' The decrypted text holds fields separated by Chr(17), and the first field is the

@@ -85,16 +85,16 @@ Public Class CategoryForm
     Private Sub LoadSubcategories()
         Dim n, im As Integer
         Dim ln As System.Windows.Forms.ListViewItem
-        Dim it As CategoryList = NoteForm.SubcategoryComboBox.DataSource
+        Dim it As CategoryList = AuthForm.CategoryComboBox2.DataSource
 
 
-        n = it.ItemCount - 1
+        n = it.Count - 1
         For im = 0 To n
             ' DecodeName reverses XmlConvert.EncodeName, which BuildMainCategoryXml applies to
             ' names.
             ln = New System.Windows.Forms.ListViewItem(System.Xml.XmlConvert.DecodeName(it.Item(im).c1375))
             ln.Tag = it.Item(im).c3999
-            ln.SubItems.Add(it.Item(im).Subcategories)
+            ln.SubItems.Add(it.Item(im).FieldsXml)
             CategoryListView.Items.Add(ln)
         Next
 
@@ -125,11 +125,11 @@ Public Class CategoryForm
         ' looks up or creates the stored row.
         If CategoryType = 16 And ParentId = 0 Then
             'We want to keep the defaults, if we are editing notes.
-            Dim it As CategoryList = MainForm.CategoryComboBox.ComboBox.DataSource
+            Dim it As CategoryList = MainForm.CategoryCombo.ComboBox.DataSource
             For Each ims As CategoryItem In it
                 Dim ln = New System.Windows.Forms.ListViewItem(ims.c1375)
                 ln.Tag = ims.c3999
-                ln.SubItems.Add(ims.Subcategories)
+                ln.SubItems.Add(ims.FieldsXml)
                 CategoryListView.Items.Add(ln)
             Next
 
@@ -161,7 +161,7 @@ Public Class CategoryForm
 
             ' Data saved under another DataVersion is skipped, which leaves the list empty and
             ' originalList as "".
-            If ss(0) = AppSettings.DataVersion.ToString Then
+            If ss(0) = AppSettings.CurrentUserId.ToString Then
                 For i As Integer = 1 To UBound(ss) Step 3
 
                     Dim ln = New System.Windows.Forms.ListViewItem(ss(i + 2))
@@ -505,7 +505,7 @@ Public Class CategoryForm
 
                 Next
 
-                With NoteForm.SubcategoryComboBox
+                With AuthForm.CategoryComboBox2
 
                     .DataSource = Nothing
                     .DataSource = newList
@@ -659,7 +659,7 @@ Public Class CategoryForm
 
             Next
 
-            If Len(hh) > 0 Then hh = AppSettings.DataVersion.ToString & hh
+            If Len(hh) > 0 Then hh = AppSettings.CurrentUserId.ToString & hh
 
         End With
 
@@ -791,7 +791,7 @@ Public Class CategoryForm
 
                 Next
 
-                If Len(BuildColorString) > 0 Then BuildColorString = AppSettings.DataVersion.ToString & BuildColorString
+                If Len(BuildColorString) > 0 Then BuildColorString = AppSettings.CurrentUserId.ToString & BuildColorString
 
             End With
         End If

@@ -69,7 +69,7 @@ Public Class CloudBackupDialog
         ChangePasswordWarningLabel.Text = NewAccountWarningLabel.Text
         TopLevel = True ' --> False makes the next line to useless, form hidden behind parent form
         TopMost = True
-        DateHelper.ApplyFormStyle(Me, 20)
+        DateHelper.RoundCorners(Me, 20)
     End Sub
     Private Sub CancelButtons_Click(sender As Object, e As EventArgs) Handles LoginCancelButton.Click, NewAccountCancelButton.Click, RestoreCancelButton.Click, ChangePasswordCancelButton.Click
         DialogResult = System.Windows.Forms.DialogResult.Cancel
@@ -163,7 +163,7 @@ Public Class CloudBackupDialog
         Dim passphrase As String = ResetPasswordBox.Text
         ' This minimum is lower than the 8 characters the TextChanged handler needs to enable
         ' ResetOkButton, so the button state is the stricter gate.
-        If DateHelper.CharCount(passphrase) < 3 Then
+        If Len(passphrase) < 3 Then
             message = Localization.GetText("w2628", "").Replace("[\nNotWipedFiles]", "\nNotWipedFiles") ' You passphrase must have at least 3 characters.\n (Ten PW chars or more are recommended.)
             Return message
         End If

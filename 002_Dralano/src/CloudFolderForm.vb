@@ -42,7 +42,7 @@ Public Class CloudFolderForm
         PathTextBox.Visible = False
         BrowseButton.Visible = False
 
-        DateHelper.SetRoundedCorners(Me, 15)
+        DateHelper.RoundCorners(Me, 15)
 
         If AppSettings.DataFolder <> "" Then
             customFolder = AppSettings.DataFolder

@@ -33,11 +33,11 @@ Module ComboBoxBinder
         settingsText = encryption.DecryptWithMetadata(row("b").ToString, 11, row("a"))
         parts = Split(settingsText, AppSettings.chr17)
         ' The first field must equal the current OwnerId, or no stored entries are added.
-        If AppSettings.OwnerId.ToString = parts(0) Then
+        If AppSettings.CurrentUserId.ToString = parts(0) Then
           ' The remaining fields come in groups of three: key, flag, display text.
           ' Non-administrators see only groups whose flag is "0".
           For index = 1 To UBound(parts) Step 3
-            If AppSettings.IsAdministrator Or parts(index + 1) = "0" Then
+            If AppSettings.IsAdmin Or parts(index + 1) = "0" Then
               ' A key that repeats an earlier one makes Add throw.
               items.Add(parts(index), parts(index + 2))
             End If
@@ -90,12 +90,12 @@ Module ComboBoxBinder
     table = Database.QueryTable(query, "")
     For Each row As DataRow In table.Rows
       recordKey = row("a")
-      recordText = CipherHelper.DecryptRecord(recordKey, 11, row("f"), 1, -1, False, True)
+      recordText = CipherHelper.DecryptTitle(recordKey, 11, row("f"), 1, -1, False, True)
       If Len(recordText) > 0 Then
         ' The first decrypted character is the permission byte. The rest splits on chr17, and its
         ' first field is the display text.
         permissionByte = Asc(recordText.Substring(0, 1))
-        If CipherHelper.HasPermission(permission, permissionByte) Then
+        If CipherHelper.CanView(permission, permissionByte) Then
           parts = Split(recordText.Substring(1), AppSettings.chr17)
           items.Add(recordKey, parts(0))
         End If

@@ -35,9 +35,9 @@ Public Partial Class ContactForm
     ''' Appending "\" and then collapsing "\\" leaves exactly one trailing backslash: "C:\Data" and
     ''' "C:\Data\" both become "C:\Data\".
     ''' </summary>
-    Private DataFolder As String = (AppSettings.c3952 & "\").Replace("\\", "\")
-    Private SecondFolder As String = (AppSettings.c4376 & "\").Replace("\\", "\")
-    Private ThirdFolder As String = (AppSettings.c0836 & "\").Replace("\\", "\")
+    Private DataFolder As String = (AppSettings.EncryptedFolder & "\").Replace("\\", "\")
+    Private SecondFolder As String = (AppSettings.TempFolder & "\").Replace("\\", "\")
+    Private ThirdFolder As String = (AppSettings.DocumentsFolder & "\").Replace("\\", "\")
     Private StatusText As String = ""
 
     Private RecordCache As Dictionary(Of ULong, ContactForm.ContactRecord) = New Dictionary(Of ULong, ContactForm.ContactRecord)
@@ -84,9 +84,9 @@ Public Partial Class ContactForm
         RenameMenuItem.Text = Localization.GetText("w0434", "")
         SaveMenuItem.Text = Localization.GetText("w4082", "")
 
-        DeleteMenuItem.Enabled = Not (AppSettings.c3749)
-        EditMenuItem.Enabled = Not (AppSettings.c3749)
-        RenameMenuItem.Enabled = Not (AppSettings.c3749)
+        DeleteMenuItem.Enabled = Not (AppSettings.IsReadOnly)
+        EditMenuItem.Enabled = Not (AppSettings.IsReadOnly)
+        RenameMenuItem.Enabled = Not (AppSettings.IsReadOnly)
     End Sub
     Private Sub AddButton_Click(sender As Object, e As EventArgs) Handles AddressAddButton.Click, EmailAddButton.Click, MessengerAddButton.Click, CustomAddButton.Click, WebsitesAddButton.Click, VoipAddButton.Click, PhoneAddButton.Click, RelationsAddButton.Click, DatesAddButton.Click
         Dim addButton As Button = DirectCast(sender, Button)
@@ -118,14 +118,14 @@ Public Partial Class ContactForm
     Private Sub ContactForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.DoubleBuffered = True
         SetClientSizeCore(843, 566)
-        DateHelper.c1872(Me, 20)
+        DateHelper.RoundCorners(Me, 20)
         LocalizeControls()
 
         With Me.CategoryList
             IsLoading = True
             .DataSource = New CategoryList(10, 11, -1, False, False, True, False, False)
             ' Display and value members are set only when the list has items.
-            If CType(.DataSource, CategoryList).ItemCount() > 0 Then
+            If CType(.DataSource, CategoryList).Count > 0 Then
                 .DisplayMember = "c1375"
                 .ValueMember = "c3999"
             End If
@@ -183,7 +183,7 @@ Public Partial Class ContactForm
 
         Dim templateId As ULong = Database.FindId("d=0 and p=9 and q=11", "")
         If templateId = 0 Then
-            templateId = AppSettings.c4488(0)
+            templateId = AppSettings.ResetListConfig(0)
         End If
         Dim retries As Integer = 0
 
@@ -204,7 +204,7 @@ Public Partial Class ContactForm
                 ' yields a single empty entry and any index above 0 fails.
                 FieldTemplates = Split(templateText, ChrW(17))
             Catch ex As Exception
-                AppSettings.c4488(0)
+                AppSettings.ResetListConfig(0)
                 retries += 1
                 If retries < 0 Then Continue Do
             End Try
@@ -223,8 +223,8 @@ Public Partial Class ContactForm
                     ' Only the first row is read. Categories and archive state are taken only when
                     ' decryption succeeds and the check on slot 1 passes; otherwise they stay ""
                     ' and 0.
-                    If CipherHelper.c0093(contactRow.Item("b").ToString, 11, Record.c3767, Record.c2018, ContactId) > 0 Then
-                        If DateHelper.c4136(Record.c3767(1)) Then
+                    If CipherHelper.DecryptRecord(contactRow.Item("b").ToString, 11, Record.c3767, Record.c2018, ContactId) > 0 Then
+                        If DateHelper.IsLevelAllowed(Record.c3767(1)) Then
                             categoryText = contactRow.Item("s").ToString
                             archivedState = CInt(contactRow.Item("d"))
                         End If
@@ -532,7 +532,7 @@ Public Partial Class ContactForm
                 If .GetItemChecked(i) Then
                     ' The result is a list of values separated by spaces, e.g. "12 40"; the
                     ' leading space is trimmed below.
-                    categories += " " & categorySource.c0523(i, "-1")
+                    categories += " " & categorySource.GetValueAt(i, "-1")
                 End If
             Next
         End With
@@ -588,13 +588,13 @@ Public Partial Class ContactForm
                 If eventId = 0 Then
                     eventId = Database.GetNowStamp()
                 End If
-                Dim startValue As String = CStr(DateHelper.c0786(BirthdayPicker.Value, #3/20/1997#))
-                Dim periodValue As String = CStr(DateHelper.c2868(BirthdayPicker.Value, #7/15/1986#))
+                Dim startValue As String = CStr(DateHelper.ToTimeIndex(BirthdayPicker.Value, #3/20/1997#))
+                Dim periodValue As String = CStr(DateHelper.ToDayNumber(BirthdayPicker.Value, #7/15/1986#))
 
                 Dim eventText As String = Chr(CInt(Record.c3767(0))) & Chr(CInt(Record.c3767(1))) & DisplayNameBox.Text & ": " & Localization.GetText("w2194", "Birthday")
-                Dim eventCipher As String = CipherHelper.c2530(eventText, eventId, CInt(Record.c3767(0)), Nothing)
+                Dim eventCipher As String = CipherHelper.EncryptField(eventText, eventId, CInt(Record.c3767(0)), Nothing)
 
-                Dim endValue As String = CStr(DateHelper.c2868(#12/7/2452#, #4/28/1989#))
+                Dim endValue As String = CStr(DateHelper.ToDayNumber(#12/7/2452#, #4/28/1989#))
                 Dim eventColor As String = "#FFFF8000"
                 ' The repeat code is "61" followed by day and month, two digits each, so a
                 ' birthday on 5 March gives "610503".
@@ -645,11 +645,11 @@ Public Partial Class ContactForm
                     If IsNumeric(entryFields(3)) Then entryId = CULng(entryFields(3))
                     Dim entryDate As Date = CDate(entryFields(1))
 
-                    Dim startValue As String = CStr(DateHelper.c0786(entryDate, #3/20/1997#))
-                    Dim periodValue As String = CStr(DateHelper.c2868(entryDate, #7/15/1986#))
+                    Dim startValue As String = CStr(DateHelper.ToTimeIndex(entryDate, #3/20/1997#))
+                    Dim periodValue As String = CStr(DateHelper.ToDayNumber(entryDate, #7/15/1986#))
 
                     Dim entryText As String = Chr(CInt(Record.c3767(0))) & Chr(CInt(Record.c3767(1))) & DisplayNameBox.Text & ": " & entryFields(0)
-                    Dim entryCipher As String = CipherHelper.c2530(entryText, entryId, CInt(Record.c3767(0)), Nothing)
+                    Dim entryCipher As String = CipherHelper.EncryptField(entryText, entryId, CInt(Record.c3767(0)), Nothing)
 
                     entryId = Database.FindId(entryId, "")
                     If entryId = 0 Then entryId = Database.GetNowStamp()
@@ -673,7 +673,7 @@ Public Partial Class ContactForm
                         Dim eventColor As String = "#FFFFFF80"
                         ' This uses the same day-month repeat code as the birthday event.
                         Dim repeatCode As String = "61" & Format(entryDate.Day, "00") & Format(entryDate.Month, "00")
-                        Dim endValue As String = CStr(DateHelper.c2868(#12/7/2452#, #4/28/1989#))
+                        Dim endValue As String = CStr(DateHelper.ToDayNumber(#12/7/2452#, #4/28/1989#))
                         recordHash = Database.ComputeRecordHash(entryId, timestamp, entryCipher, eventColor, repeatCode, "", "", "")
                         With sql
                             .Append(AppConfig.GetQueryByKey("c4558"))
@@ -699,8 +699,8 @@ Public Partial Class ContactForm
             ' The summary is the tag and heir status as one character each, then the display name,
             ' ChrW(17) and the e-mail rows. It is encrypted separately from the full record.
             Dim summaryText As String = Chr(CInt(Record.c3767(0))) & Chr(CInt(Record.c3767(1))) & Record.c3767(3) & ChrW(17) & Record.c3767(21)
-            Dim summaryCipher As String = CipherHelper.c2530(summaryText, Me.ContactId, CInt(Record.c3767(0)), Nothing)
-            Dim recordCipher As String = CipherHelper.c2567(Record.c3767, Record.c2018, Me.ContactId, Nothing)
+            Dim summaryCipher As String = CipherHelper.EncryptField(summaryText, Me.ContactId, CInt(Record.c3767(0)), Nothing)
+            Dim recordCipher As String = CipherHelper.EncryptRecord(Record.c3767, Record.c2018, Me.ContactId, Nothing)
 
             ' The hash covers both ciphers and the categories, so it must follow their computation
             ' and use the same timestamp as the save.
@@ -744,7 +744,7 @@ Public Partial Class ContactForm
     End Sub
 
     Private Sub MainTabs_DrawItem(sender As Object, e As DrawItemEventArgs) Handles MainTabs.DrawItem
-        DateHelper.c3346(MainTabs, e, Nothing)
+        DateHelper.DrawTab(MainTabs, e, Nothing)
     End Sub
 
     ''' <summary>

@@ -30,7 +30,7 @@ Public Class ContactPicker
         ' Also rebinds when the contact list is empty, so the current category still loads its
         ' contacts. The choice is saved as the default first.
         If SelectedCategoryId <> i Or ContactList.Items.Count = 0 Then
-            SettingsStore.c2453("CatOfficeContacts", s, AppSettings.c0633, False)
+            SettingsStore.c2453("CatOfficeContacts", s, AppSettings.UserSection, False)
             SelectedCategoryId = i
             ContactList.DataSource = Nothing
             ContactList.SelectedIndex = -1

@@ -39,7 +39,7 @@ Partial Class ContactsForm
         Me.MainTabs = New System.Windows.Forms.TabControl()
         Me.DetailsTab = New System.Windows.Forms.TabPage()
         Me.DetailsPanel = New System.Windows.Forms.Panel()
-        Me.DetailsBrowser = New System.Windows.Forms.WebBrowser()
+        Me.DetailsBrowser = New HtmlBrowser()
         Me.FilesTab = New System.Windows.Forms.TabPage()
         Me.FilesView = New Dralano.FileManagerPanel()
         Me.ToolbarPanel.SuspendLayout()
@@ -353,6 +353,6 @@ Partial Class ContactsForm
     Friend WithEvents DetailsTab As TabPage
     Friend WithEvents FilesTab As TabPage
     Friend WithEvents DetailsPanel As Panel
-    Friend WithEvents DetailsBrowser As WebBrowser
+    Friend WithEvents DetailsBrowser As HtmlBrowser
     Friend WithEvents FilesView As FileManagerPanel
 End Class

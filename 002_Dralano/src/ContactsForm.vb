@@ -52,7 +52,7 @@ Public Class ContactsForm
     '* Fields list for export
     Private _exportFields() As String = Nothing
     '**** Current user has permission 'export and share data'
-    Private _canExport As Boolean = AppSettings.c2468(11) > 1
+    Private _canExport As Boolean = AppSettings.FeatureRights(11) > 1
     Private _filesTabCaption As String = "" 'Files tab caption
 
     Public Sub New()
@@ -69,7 +69,7 @@ Public Class ContactsForm
 
     Public Sub ApplyLocalizedText()
 
-        ToolbarPanel.Visible = Not AppSettings.c3749
+        ToolbarPanel.Visible = Not AppSettings.IsReadOnly
 
         LocalizeExportFields()
         '* Обновляем тултипы кнопок
@@ -178,7 +178,7 @@ Public Class ContactsForm
         Dim newItem As ListViewItem = Nothing
         Dim counter As Integer = 0
 
-        GroupFilter = MainForm.c2416(False)
+        GroupFilter = MainForm.GetSelectedId(False)
         ContactList.Items.Clear()
         ' The archive view swaps the archive button to a restore icon and tooltip.
         _archiveView = (GroupFilter = 9998)
@@ -238,7 +238,7 @@ Public Class ContactsForm
             ' The decoded text's first character is the icon kind, kept on the item. The rest is
             ' Chr(17)-separated, and its first field is the list text. Rows that decode to an
             ' empty string are left out of the list.
-            recordText = CipherHelper.c4074(recordId, 11, CStr(row.Item("f")), 1, -1, False, True)
+            recordText = CipherHelper.DecryptTitle(recordId, 11, CStr(row.Item("f")), 1, -1, False, True)
             If Len(recordText) > 0 Then
                 recordKind = CByte(Asc(recordText.Substring(0, 1)))
 
@@ -347,9 +347,9 @@ Public Class ContactsForm
         '* Current record data (old)
         Dim contact As New CipherHelper.ContactRecord
 
-        ' The details are drawn only when the record decrypts and its category field passes c4136.
+        ' The details are drawn only when the record decrypts and its category field passes IsLevelAllowed.
         ' Otherwise the browser is reset to the blank template.
-        If CipherHelper.c0093(row.Item("b").ToString, 11, contact.c3767, contact.c2018, SelectedContactId) > 0 AndAlso DateHelper.c4136(contact.c3767(1)) Then
+        If CipherHelper.DecryptRecord(row.Item("b").ToString, 11, contact.c3767, contact.c2018, SelectedContactId) > 0 AndAlso DateHelper.IsLevelAllowed(contact.c3767(1)) Then
             _contactLabels = row.Item("s").ToString
             _contactCategory = CInt(contact.c3767(1))
 
@@ -416,20 +416,20 @@ Public Class ContactsForm
                     End If
                     ' A heading that ends with ", " came from the family name being the last part
                     ' added, so the trailing comma and space are removed.
-                    If html.Item(html.Length - 2) = "," Then
+                    If html.Chars(html.Length - 2) = "," Then
                         html.Remove(html.Length - 2, 2)
                     End If
                     html.Append("</h3>")
                 End If
 
-                Dim categories As CategoryList = CType(MainForm.c4300.ComboBox.DataSource, CategoryList)
+                Dim categories As CategoryList = CType(MainForm.CategoryCombo.ComboBox.DataSource, CategoryList)
                 ' Label ids are separated by spaces. An id that fails the lookup is skipped, and
                 ' no names at all show the localized placeholder.
                 Dim labelIds() As String = Split(Trim(_contactLabels), " ")
                 Dim labelNames As String = ""
                 For _i = 0 To labelIds.Length - 1
                     Try
-                        labelNames += ", " & HtmlText(categories.c2625(labelIds(_i)))
+                        labelNames += ", " & HtmlText(categories.GetDisplayName(labelIds(_i)))
                     Catch exComboRemoveFavorite As Exception
                     End Try
                 Next
@@ -740,7 +740,7 @@ Public Class ContactsForm
         End If
         Dim selectedItem As ListViewItem = ContactList.SelectedItems(0)
         ' Editing stops without a message when c4001 rejects the item's kind or c2799 is set.
-        If Not CipherHelper.c4001(11, CByte(selectedItem.SubItems(0).Tag), False) Or AppSettings.c2799 = True Then
+        If Not CipherHelper.CanWrite(11, CByte(selectedItem.SubItems(0).Tag), False) Or AppSettings.IsReadOnly = True Then
             Exit Sub
         End If
         Dim contactDialog As New ContactForm
@@ -749,7 +749,7 @@ Public Class ContactsForm
             With contactDialog
                 ' This is read from MainForm before the dialog opens and can still be 9999, unlike
                 ' GroupFilter, which LoadContacts has already turned from 9999 into 0.
-                Dim previousFilter As Integer = MainForm.c2416(False)
+                Dim previousFilter As Integer = MainForm.GetSelectedId(False)
                 Me.Cursor = Cursors.WaitCursor
                 If GroupFilter = 9999 Then
                     .NextKey = 0
@@ -794,7 +794,7 @@ Public Class ContactsForm
             Exit Sub
         End If
         Dim selectedItem As ListViewItem = ContactList.SelectedItems(0)
-        If Not CipherHelper.c4001(11, CByte(selectedItem.SubItems(0).Tag), False) Then
+        If Not CipherHelper.CanWrite(11, CByte(selectedItem.SubItems(0).Tag), False) Then
             Exit Sub
         End If
         With ContactList
@@ -832,7 +832,7 @@ Public Class ContactsForm
                 If .Items.Count = 0 Then
                     LoadContacts()
                 End If
-                MainForm.c1803.Enabled = Not _archiveView
+                MainForm.StopButton.Enabled = Not _archiveView
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
             End Try
@@ -861,7 +861,7 @@ Public Class ContactsForm
 
         ' The MainForm selection is set to index 0 before searching. The match is by id string,
         ' and nothing is selected when the id is not in the list.
-        MainForm.c4300.SelectedIndex = 0
+        MainForm.CategoryCombo.SelectedIndex = 0
         With ContactList
             If .Items.Count > 0 Then
                 For j = 0 To .Items.Count - 1
@@ -903,7 +903,7 @@ Public Class ContactsForm
         '*** write title
         lst = Localization.GetText("w2856", "")
 
-        groupFilterValue = MainForm.c2416(False)
+        groupFilterValue = MainForm.GetSelectedId(False)
         Select Case groupFilterValue
             Case 0
                 '* Только для контактов без категории
@@ -937,7 +937,7 @@ Public Class ContactsForm
 
         For Each row As DataRow In table.Rows
             contact = New CipherHelper.ContactRecord
-            If CipherHelper.c0093(row.Item("b").ToString, 11, contact.c3767, contact.c2018, SelectedContactId) > 0 AndAlso DateHelper.c4136(contact.c3767(1)) Then
+            If CipherHelper.DecryptRecord(row.Item("b").ToString, 11, contact.c3767, contact.c2018, SelectedContactId) > 0 AndAlso DateHelper.IsLevelAllowed(contact.c3767(1)) Then
                 For i = 21 To 30
                     If contact.c3767(i) <> "" Then
                         itemCount = Split(contact.c3767(i), Chr(17)).Length
@@ -955,7 +955,7 @@ Public Class ContactsForm
 
         For Each row As DataRow In table.Rows
             contact = New CipherHelper.ContactRecord
-            If CipherHelper.c0093(row.Item("b").ToString, 11, contact.c3767, contact.c2018, SelectedContactId) > 0 AndAlso DateHelper.c4136(contact.c3767(1)) Then
+            If CipherHelper.DecryptRecord(row.Item("b").ToString, 11, contact.c3767, contact.c2018, SelectedContactId) > 0 AndAlso DateHelper.IsLevelAllowed(contact.c3767(1)) Then
                 For i = 0 To values.Length - 1
                     values(i) = ""
                 Next
@@ -1219,7 +1219,7 @@ Public Class ContactsForm
                     Dim currentRow() As String = _csv.ReadFields()
 
                     lastNumber = ""
-                    MainForm.c2703.Text = "Record " & n.ToString
+                    MainForm.StatusLabel2.Text = "Record " & n.ToString
 
                     MainForm.Refresh()
 
@@ -1234,7 +1234,7 @@ Public Class ContactsForm
                         For fieldIdx = 0 To contact.c3767.Length - 1
                             contact.c3767(fieldIdx) = ""
                         Next
-                        contact.c3767(0) = AppSettings.c1477.ToString
+                        contact.c3767(0) = AppSettings.DefaultTag.ToString
                         contact.c3767(1) = "0"
                     End If
 
@@ -1520,10 +1520,10 @@ Public Class ContactsForm
                         ' the display name, Chr(17), then the e-mail field. It is saved in column
                         ' f, which LoadContacts decodes for the list. The full record goes to
                         ' column b, which ShowContactDetails decodes.
-                        Dim listText As String = Chr(AppSettings.c1477) & Chr(CInt(contact.c3767(1))) & contact.c3767(3) & Chr(17) & contact.c3767(21)
+                        Dim listText As String = Chr(AppSettings.DefaultTag) & Chr(CInt(contact.c3767(1))) & contact.c3767(3) & Chr(17) & contact.c3767(21)
 
-                        recordSummary = CipherHelper.c2530(listText, id, -1, Nothing)
-                        recordBody = CipherHelper.c2567(contact.c3767, contact.c2018, id, Nothing)
+                        recordSummary = CipherHelper.EncryptField(listText, id, -1, Nothing)
+                        recordBody = CipherHelper.EncryptRecord(contact.c3767, contact.c2018, id, Nothing)
                         ' Column i stores the UTF-16 code of the lower-cased first character of
                         ' the name, for example "a" gives 97. LoadContacts compares against the
                         ' same kind of code sent by AlphabetLabel_MouseUp.
@@ -1538,7 +1538,7 @@ Public Class ContactsForm
                         ' loop in one transaction together with the group labels.
                         If n Mod 100 = 0 Then
                             '*** every 100 records do insert
-                            MainForm.c2703.Text = Localization.GetText("w4087", "") & "..."
+                            MainForm.StatusLabel2.Text = Localization.GetText("w4087", "") & "..."
                             MainForm.Refresh()
 
                             If nsql.ToString.Length > 0 Then
@@ -1569,7 +1569,7 @@ Public Class ContactsForm
         MessageBox.Show(Localization.GetText("w2674", "").Replace("[1]", (n - 1).ToString), "Imported " & (n - 1).ToString & " records")
         LoadContacts()
 
-        MainForm.c2703.Text = Localization.GetText("w0155", "") & ": " & AppSettings.c3971
+        MainForm.StatusLabel2.Text = Localization.GetText("w0155", "") & ": " & AppSettings.DatabasePath
 
     End Sub
 
@@ -1585,7 +1585,7 @@ Public Class ContactsForm
             id = CULng(_r.Item("a"))
             labelsText = cipher.DecryptWithMetadata(_r.Item("b").ToString, 11, id)
             If labelsText <> "" Then
-                If Split(labelsText, Chr(17))(0) <> AppSettings.c2744.ToString Then
+                If Split(labelsText, Chr(17))(0) <> AppSettings.CurrentUserId.ToString Then
                     id = 0
                 End If
             End If
@@ -1594,7 +1594,7 @@ Public Class ContactsForm
         ' When id ends at 0, a new list is started that holds only c2744, and it is saved under a
         ' fresh id below.
         If id = 0 Then
-            labelsText = AppSettings.c2744.ToString
+            labelsText = AppSettings.CurrentUserId.ToString
         End If
         For i = 0 To labelNames.Count - 1
             ' The label list is a Chr(17)-separated string: a leading c2744 field followed by
@@ -1656,6 +1656,6 @@ Public Class ContactsForm
     ''' MainTabs uses OwnerDrawFixed, so the tab captions appear only through this handler.
     ''' </summary>
     Private Sub MainTabs_DrawItem(sender As Object, e As DrawItemEventArgs) Handles MainTabs.DrawItem
-        DateHelper.c3346(MainTabs, e, Color.White)
+        DateHelper.DrawTab(MainTabs, e, Color.White)
     End Sub
 End Class

@@ -70,7 +70,7 @@ Partial Class CustomerForm
         Me.RightSplitter = New System.Windows.Forms.SplitContainer()
         Me.DetailPanel = New System.Windows.Forms.Panel()
         Me.NoteContainerPanel = New System.Windows.Forms.Panel()
-        Me.NoteBrowser = New System.Windows.Forms.WebBrowser()
+        Me.NoteBrowser = New HtmlBrowser()
         Me.NoteTextBox = New System.Windows.Forms.TextBox()
         Me.DetailToolbarPanel = New System.Windows.Forms.Panel()
         Me.SelectedDateLabel = New System.Windows.Forms.Label()
@@ -970,6 +970,6 @@ Partial Class CustomerForm
     Friend WithEvents ContactSelectPanel As Panel
     Friend WithEvents ContactComboBox As ComboBox
     Friend WithEvents YearComboBox As ComboBox
-    Friend WithEvents NoteBrowser As WebBrowser
+    Friend WithEvents NoteBrowser As HtmlBrowser
     Public WithEvents cmdAddContact As Button
 End Class

@@ -1,5 +1,7 @@
 Option Compare Text
 
+Imports Dralano.Database
+
 Public Class CustomerForm
     Public SelectedContactId As UInt64 = 0
     Public SelectedRecordId As UInt64 = 0
@@ -33,7 +35,7 @@ Public Class CustomerForm
     ''' Evaluated once when the form is created. Later access changes are not picked up by this
     ''' form.
     ''' </summary>
-    Dim _canEdit As Boolean = AccessLevels(30) > 1
+    Dim _canEdit As Boolean = FeatureRights(30) > 1
     Dim _currentEntry As ConsultationEntry = Nothing
     Dim _loading As Boolean = True
     ''' <summary>
@@ -42,7 +44,7 @@ Public Class CustomerForm
     ''' </summary>
     Dim _documentsPath As String = (DocumentsFolder & "\").Replace("\\", "\")
     Dim _tempPath As String = (TempFolder & "\").Replace("\\", "\")
-    Dim _exportPath As String = (ExportFolder & "\").Replace("\\", "\")
+    Dim _exportPath As String = (ExportPath & "\").Replace("\\", "\")
     Dim _lastPath As String = ""
     Dim _entries As New Dictionary(Of UInt64, ConsultationEntry)
     Dim _entryCount As Integer = 0
@@ -77,12 +79,12 @@ Public Class CustomerForm
         End With
 
         ConsultHeaderPanel.Visible = True
-        AddConsultButton.Visible = AccessLevels(30) > 1
+        AddConsultButton.Visible = FeatureRights(30) > 1
         EditButton.Visible = AddConsultButton.Visible
         AddPlanningButton.Visible = AddConsultButton.Visible
-        AddServiceButton.Visible = AccessLevels(37) > 1
+        AddServiceButton.Visible = FeatureRights(37) > 1
 
-        ServicesHostPanel.Visible = AccessLevels(32) > 0
+        ServicesHostPanel.Visible = FeatureRights(32) > 0
 
         With ServiceGrid
             With .FileList
@@ -114,7 +116,7 @@ Public Class CustomerForm
 
         If Not IO.Directory.Exists(_documentsPath) Then MkDir(_documentsPath)
 
-        ServicesContainer.Visible = AccessLevels(37) > 0
+        ServicesContainer.Visible = FeatureRights(37) > 0
         With ServiceListView
             .Columns.Clear()
 
@@ -164,7 +166,7 @@ Public Class CustomerForm
         ComboBoxBinder.BindLookupList(YearComboBox)
 
         _loading = False
-        Dim savedCategory As String = SettingsStore.ReadValue("CatOfficeContacts", "9999", CurrentUser, False)
+        Dim savedCategory As String = SettingsStore.ReadValue("CatOfficeContacts", "9999", UserSection, False)
         If IsNumeric(savedCategory) Then
             _categoryId = CInt(savedCategory)
             ' A stored -1 is treated like the 9999 "nothing selected" value.
@@ -189,7 +191,7 @@ Public Class CustomerForm
     End Sub
     ''' <summary>
     ''' mode 0 is view, 1 is edit of the selected note, and 2 is a new note. Mode 1 falls back to 0
-    ''' when no date is selected or the note's access tag fails HasAccess.
+    ''' when no date is selected or the note's access tag fails CanWrite.
     ''' </summary>
     Private Sub SetEditMode(mode As Integer)
         Dim tbgColor As Color
@@ -200,7 +202,7 @@ Public Class CustomerForm
                 mode = 0
             Else
                 Dim accessLevel As Integer = CInt(NoteTextBox.Tag)
-                If Not HasAccess(30, accessLevel, False) Then mode = 0
+                If Not CipherHelper.CanWrite(30, accessLevel, False) Then mode = 0
             End If
         End If
 
@@ -297,7 +299,7 @@ Public Class CustomerForm
         Dim categoryId As Integer = CInt(selectedValue)
         ' The chosen category is written to settings only when it differs from the current one.
         If _categoryId <> categoryId Then
-            SettingsStore.WriteValue("CatOfficeContacts", selectedValue, AppSettings.CurrentUser, False)
+            SettingsStore.WriteValue("CatOfficeContacts", selectedValue, AppSettings.UserSection, False)
         End If
         _categoryId = categoryId
         ContactComboBox.ForeColor = Color.White
@@ -358,10 +360,10 @@ Public Class CustomerForm
         DateListView.Items.Clear()
         Dim i2 As ListViewItem
         For Each r1 As DataRow In table.Rows
-            Dim d1 As Date = ToConsultDate(CInt(r1("k")), #3/20/1997#)
+            Dim d1 As Date = FromTimeIndex(CInt(r1("k")), #3/20/1997#)
             i2 = DateListView.Items.Add(d1.ToShortDateString)
             With i2.SubItems(0)
-                ' This 1 is the access level that ConsultationListView_Click passes to HasAccess.
+                ' This 1 is the access level that ConsultationListView_Click passes to CanWrite.
                 .Tag = 1
             End With
             i2.SubItems.Add(d1.ToString("yyyyMMdd"))
@@ -378,7 +380,7 @@ Public Class CustomerForm
         ConsultationListView.Items.Clear()
         Dim i2 As ListViewItem
         For Each r1 As DataRow In table.Rows
-            Dim d1 As Date = ToConsultDate(CInt(r1("k")), #3/20/1997#)
+            Dim d1 As Date = FromTimeIndex(CInt(r1("k")), #3/20/1997#)
             i2 = ConsultationListView.Items.Add(d1.ToShortDateString & " " & d1.ToString("HH:mm"))
             With i2.SubItems(0)
                 .Tag = 1
@@ -389,9 +391,9 @@ Public Class CustomerForm
         ConsultationListView.Refresh()
     End Sub
     Private Sub AddPlanningButton_Click(sender As Object, e As EventArgs) Handles AddPlanningButton.Click
-        ' Adding a planning entry requires bit 4 of AccessLevels(30). Deleting a note requires bit
+        ' Adding a planning entry requires bit 4 of FeatureRights(30). Deleting a note requires bit
         ' 8.
-        If (AccessLevels(30) And 4) = 0 Or IsReadOnly Then Exit Sub
+        If (FeatureRights(30) And 4) = 0 Or IsReadOnly Then Exit Sub
         With EventEditForm
             .RecordId = 0
             .ContactName = _contactName
@@ -399,7 +401,7 @@ Public Class CustomerForm
             .ShowDialog()
             If .DialogResult = DialogResult.OK Then
                 Dim itmX As ListViewItem
-                itmX = ConsultationListView.Items.Add(.EventDate.ToShortDateString & " " & .EventDate.ToString("HH:mm"))
+                itmX = ConsultationListView.Items.Add(.StartDate.ToShortDateString & " " & .StartDate.ToString("HH:mm"))
                 itmX.SubItems(0).Tag = 1
                 itmX.Tag = .RecordId
             End If
@@ -409,7 +411,7 @@ Public Class CustomerForm
     Private Sub ConsultationListView_Click(sender As Object, e As EventArgs) Handles ConsultationListView.Click
         If ConsultationListView.SelectedItems.Count = 0 Then Exit Sub
         Dim selectedItem As ListViewItem = ConsultationListView.SelectedItems(0)
-        If Not HasAccess(30, selectedItem.SubItems(0).Tag, False) Then Exit Sub
+        If Not CipherHelper.CanWrite(30, selectedItem.SubItems(0).Tag, False) Then Exit Sub
 
         With EventEditForm
             .RecordId = CULng(selectedItem.Tag)
@@ -424,7 +426,7 @@ Public Class CustomerForm
             If CDec(.RecordId) = 0 Then
                 ConsultationListView.Items.Remove(selectedItem)
             Else
-                selectedItem.Text = .EventDate.ToShortDateString & " " & .EventDate.ToString("HH:mm")
+                selectedItem.Text = .StartDate.ToShortDateString & " " & .StartDate.ToString("HH:mm")
             End If
             .Close()
         End With
@@ -453,7 +455,7 @@ Public Class CustomerForm
 
             For Each r1 As DataRow In dt.Rows
                 CipherHelper.DecryptRecord(r1("b").ToString, 30, cc30.Fields, cc30.Nonce, CULng(r1("a")))
-                html.Append("<p><span style=""background-color:#ffff77;"">" & ToConsultDate(CInt(r1("k")), #3/20/1997#).ToShortDateString & "</span></p>")
+                html.Append("<p><span style=""background-color:#ffff77;"">" & FromTimeIndex(CInt(r1("k")), #3/20/1997#).ToShortDateString & "</span></p>")
                 html.Append("<p style=""font-family:'Segoe UI',Verdana;margin:5px,30px,5px,10px;"">")
                 ' Line breaks become <br /> so the note text keeps its lines in the browser view.
                 html.Append(cc30.Fields(2).Replace(vbCrLf, "<br />"))
@@ -492,12 +494,12 @@ Public Class CustomerForm
             ' NoteTextBox.Tag keeps its previous value.
             Dim r1 As DataRow = QueryTable(sql, DatabasePath).Rows(0)
             CipherHelper.DecryptRecord(r1("b").ToString, 30, cc30.Fields, cc30.Nonce, recordId)
-            ConsultDatePicker.Value = ToConsultDate(CInt(r1("k")), #3/20/1997#)
+            ConsultDatePicker.Value = FromTimeIndex(CInt(r1("k")), #3/20/1997#)
             SelectedDateLabel.Text = ConsultDatePicker.Value.ToShortDateString
             SelectedDateLabel.Tag = recordId
             NoteTextBox.Text = cc30.Fields(2)
             ' The note's access level is kept here. SetEditMode, EditRecord and the service row
-            ' handlers check it with HasAccess.
+            ' handlers check it with CanWrite.
             NoteTextBox.Tag = CInt(cc30.Fields(0))
         Catch ex As Exception
             NoteTextBox.Text = ""
@@ -506,7 +508,7 @@ Public Class CustomerForm
     End Sub
 
     Private Sub AddConsultButton_Click(sender As Object, e As EventArgs) Handles AddConsultButton.Click
-        If AccessLevels(30) = 0 Or IsReadOnly Then Exit Sub
+        If FeatureRights(30) = 0 Or IsReadOnly Then Exit Sub
 
 
         cc30 = New CipherHelper.ContactMessage
@@ -539,7 +541,7 @@ Public Class CustomerForm
     Private Sub EditRecord(sender As Object, e As EventArgs) Handles DateListView.DoubleClick, EditButton.Click
         If DateListView.SelectedIndices.Count = 0 Then Exit Sub
         Dim accessLevel As Integer = CInt(NoteTextBox.Tag)
-        If HasAccess(30, accessLevel, False) Then
+        If CipherHelper.CanWrite(30, accessLevel, False) Then
             ConsultDatePicker.Visible = True
             SetEditMode(1)
             NoteTextBox.Focus()
@@ -550,7 +552,7 @@ Public Class CustomerForm
     End Sub
 
     Private Sub OkButton_Click(sender As Object, e As EventArgs) Handles OkButton.Click
-        DataChanged = True
+        IsModified = True
         With MainForm
             .AutoLockTimer.Enabled = True
             .AlignCenterButton.Enabled = True
@@ -569,9 +571,9 @@ Public Class CustomerForm
 
         cc30.Fields(2) = NoteTextBox.Text
         Dim encrypted As String = CipherHelper.EncryptRecord(cc30.Fields, cc30.Nonce, SelectedRecordId, Nothing)
-        ' The date is stored as a day number relative to 3/20/1997. ToConsultDate uses the same
+        ' The date is stored as a time index relative to 3/20/1997. FromTimeIndex uses the same
         ' base date to read it back.
-        Dim dayNumber As Integer = FromConsultDate(ConsultDatePicker.Value, #3/20/1997#)
+        Dim dayNumber As Integer = ToTimeIndex(ConsultDatePicker.Value, #3/20/1997#)
         Dim timestamp As Int64 = GetTimestamp(0)
         Dim hash As String = ComputeRecordHash(SelectedRecordId, timestamp, encrypted, "", "", "", "", "")
         Dim saveSql As String = BuildSaveSql("b='" & encrypted & "',t='" & hash & "',j=" & SelectedContactId.ToString & ",k=" & dayNumber.ToString, SelectedRecordId, 30, 0, timestamp)
@@ -612,7 +614,7 @@ Public Class CustomerForm
         ServiceGrid.LoadStoredFiles(SelectedRecordId, 30, SelectedContactId, 1000)
     End Sub
     Private Sub DeleteRecordButton_Click(sender As Object, e As EventArgs) Handles DeleteRecordButton.Click
-        If (AccessLevels(30) And 8) = 0 Then Exit Sub
+        If (FeatureRights(30) And 8) = 0 Then Exit Sub
         If DateListView.SelectedIndices.Count = 0 Then Exit Sub
         Dim dateText As String = DateListView.SelectedItems(0).Text
         Dim s1 As String = GetText("w4570", "").Replace("1970-04-01", dateText)
@@ -642,7 +644,7 @@ Public Class CustomerForm
 
     Private Sub ServiceListView_ItemSelectionChanged(sender As Object, e As ListViewItemSelectionChangedEventArgs) Handles ServiceListView.ItemSelectionChanged
         ' Level 1 for services is view only, so no row buttons appear.
-        If AccessLevels(37) = 1 Then Exit Sub
+        If FeatureRights(37) = 1 Then Exit Sub
         If ServiceListView.SelectedIndices.Count = 0 Then
             RowActionsPanel.Visible = False
             Exit Sub
@@ -680,8 +682,8 @@ Public Class CustomerForm
             cc37 = New CipherHelper.ServiceMessage
             i1 = CipherHelper.DecryptRecord(r1("b").ToString, 37, cc37.Fields, cc37.Nonce, recordId)
             If i1 > 0 Then
-                If DateHelper.IsActive(cc37.Fields(1)) Then
-                    dc1 = ToServiceDate(CInt(r1("i")), #4/28/1989#)
+                If DateHelper.IsLevelAllowed(cc37.Fields(1)) Then
+                    dc1 = FromDayNumber(CInt(r1("i")), #4/28/1989#)
                     i2 = ServiceListView.Items.Add(dc1.ToShortDateString)
                     With i2.SubItems(0)
                         .Tag = CByte(cc37.Fields(0))
@@ -728,7 +730,7 @@ Public Class CustomerForm
         End If
     End Sub
     Private Sub AddServiceButton_Click(sender As Object, e As EventArgs) Handles AddServiceButton.Click
-        If AccessLevels(37) = 0 Then Exit Sub
+        If FeatureRights(37) = 0 Then Exit Sub
         ServiceListView.SelectedItems.Clear()
         RowActionsPanel.Visible = False
         With ServiceAddForm
@@ -763,7 +765,7 @@ Public Class CustomerForm
     Private Sub EditServiceRow(sender As Object, e As EventArgs) Handles EditRowButton.Click
         If ServiceListView.SelectedIndices.Count = 0 Then Exit Sub
         Dim accessLevel As Integer = CInt(NoteTextBox.Tag)
-        If Not HasAccess(37, accessLevel, False) Then Exit Sub
+        If Not CipherHelper.CanWrite(37, accessLevel, False) Then Exit Sub
 
         Dim itmX As ListViewItem = ServiceListView.SelectedItems(0)
         Dim tagText As String = itmX.Tag.ToString
@@ -824,7 +826,7 @@ Public Class CustomerForm
     Private Sub DeleteServiceRow(sender As Object, e As EventArgs) Handles DeleteRowButton.Click
         If ServiceListView.SelectedIndices.Count = 0 Then Exit Sub
         Dim accessLevel As Integer = CInt(NoteTextBox.Tag)
-        If Not HasAccess(37, accessLevel, False) Then Exit Sub
+        If Not CipherHelper.CanWrite(37, accessLevel, False) Then Exit Sub
 
         Dim itmX As ListViewItem = ServiceListView.SelectedItems(0)
         Dim s1 As String = GetText(4562, "")
@@ -849,7 +851,7 @@ Public Class CustomerForm
     ''' </summary>
     Private Sub DeleteRemovedServices()
         Dim accessLevel As Integer = CInt(NoteTextBox.Tag)
-        If Not HasAccess(37, accessLevel, False) Then Exit Sub
+        If Not CipherHelper.CanWrite(37, accessLevel, False) Then Exit Sub
 
         Try
             Dim removedIds As String = ServiceListView.Tag.ToString
@@ -937,7 +939,7 @@ Public Class CustomerForm
                     Dim hash As String = ComputeRecordHash(recordId, timestamp, encrypted, encryptedAmount, "", "", "", "")
                     sql.Append("update tt set e=" & timestamp.ToString)
                     sql.Append(",b='" & encrypted & "',f='" & encryptedAmount & "'")
-                    sql.Append(",i=" & FromServiceDate(CDate(itmY.Text), #4/28/1989#).ToString)
+                    sql.Append(",i=" & ToDayNumber(CDate(itmY.Text), #4/28/1989#).ToString)
                     sql.Append(",j=" & No1of3.ToString)
                     sql.Append(",k=" & parts(2))
                     sql.Append(",t='" & hash & "'")

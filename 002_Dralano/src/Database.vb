@@ -119,7 +119,7 @@ Public Class Database
         Dim sSQLstring As String = "select " & sField & " as fld from tt where d=0 and " & whereClause & " limit 1;"
 
         Try
-            Dim tbl As DataRow = QueryTable(sSQLstring, dataSource)(0)
+            Dim tbl As DataRow = QueryTable(sSQLstring, dataSource).Rows(0)
             QueryScalar = tbl("fld").ToString
         Catch ex As Exception
             QueryScalar = ""
@@ -334,7 +334,7 @@ Public Class Database
                                           & "', f='" & CryptoSysPKI.Cnv.ToBase64(helper.GenerateRandomBytes(rnd.Next(23, 80), 4)) _
                                           & "' where a=" & CType(row("a"), ULong) & ";")
                 If count Mod interval = 0 Or count = tbl.Rows.Count Then
-                    My.Forms.ProgressForm.labMsg.Text = Localization.GetText("w4088", "") & " " & count - interval + 1 & " - " & count & " (" & Localization.GetText("w0017", "") & ":" & tbl.Rows.Count & ")"
+                    My.Forms.WaitMessageForm.labMsg.Text = Localization.GetText("w4088", "") & " " & count - interval + 1 & " - " & count & " (" & Localization.GetText("w0017", "") & ":" & tbl.Rows.Count & ")"
                     Application.DoEvents()
                     Execute(sb.ToString, False)
                     sb.Clear()
@@ -520,12 +520,12 @@ Public Class Database
         Dim recordId As ULong = 0
         Dim e As Long = GetTimestamp()
         Dim tbl As DataTable = QueryTable(sSQLstring)
-        My.Forms.ProgressForm.labMsg.Text = ""
-        My.Forms.ProgressForm.Show()
+        My.Forms.WaitMessageForm.labMsg.Text = ""
+        My.Forms.WaitMessageForm.Show()
         Dim counter As Integer = 1
         Dim total As Integer = tbl.Rows.Count
         For Each row As DataRow In tbl.Rows
-            My.Forms.ProgressForm.labMsg.Text = "Update record: " & counter & " / " & total
+            My.Forms.WaitMessageForm.labMsg.Text = "Update record: " & counter & " / " & total
             Application.DoEvents()
             counter += 1
             recordId = row("a")
@@ -536,11 +536,11 @@ Public Class Database
             End If
         Next
 
-        My.Forms.ProgressForm.labMsg.Text = ""
+        My.Forms.WaitMessageForm.labMsg.Text = ""
 
         Debug.Print(b.ToString)
         Application.DoEvents()
-        My.Forms.ProgressForm.Close()
+        My.Forms.WaitMessageForm.Close()
 
     End Sub
 

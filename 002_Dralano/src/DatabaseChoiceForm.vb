@@ -37,7 +37,7 @@ Public Class DatabaseChoiceForm
         End If
     End Sub
     Private Sub Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        DateHelper.ApplyStyle(Me, 15)
+        DateHelper.RoundCorners(Me, 15)
         LocalizeTexts()
     End Sub
     Private Sub ChoiceButton_Click(sender As Object, e As EventArgs) Handles CreateDatabaseButton.Click, OpenDatabaseButton.Click, RestoreCloudButton.Click

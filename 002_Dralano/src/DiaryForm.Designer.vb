@@ -32,7 +32,7 @@ Partial Class DiaryForm
         Me.panRight = New System.Windows.Forms.Panel()
         Me.EntryViewLayout = New System.Windows.Forms.TableLayoutPanel()
         Me.DateTextBox = New System.Windows.Forms.TextBox()
-        Me.EntryBrowser = New System.Windows.Forms.WebBrowser()
+        Me.EntryBrowser = New HtmlBrowser()
         Me.HeaderPanel = New System.Windows.Forms.Panel()
         Me.tlpHeaderButtons = New System.Windows.Forms.TableLayoutPanel()
         Me.AddButton = New System.Windows.Forms.Button()
@@ -201,7 +201,7 @@ Partial Class DiaryForm
         Me.Controls.Add(Me.SidePanel)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         Me.KeyPreview = True
-        Me.Name = "c0789"
+        Me.Name = "DiaryForm"
         Me.Tag = "DIARY"
         Me.SidePanel.ResumeLayout(False)
         Me.MonthSelectorLayout.ResumeLayout(False)
@@ -226,7 +226,7 @@ Partial Class DiaryForm
     Friend WithEvents HeaderPanel As Panel
     Friend WithEvents EntryViewLayout As TableLayoutPanel
     Friend WithEvents DateTextBox As TextBox
-    Friend WithEvents EntryBrowser As WebBrowser
+    Friend WithEvents EntryBrowser As HtmlBrowser
     Friend WithEvents tlpHeaderButtons As TableLayoutPanel
     Public WithEvents DeleteButton As Button
     Public WithEvents EditButton As Button

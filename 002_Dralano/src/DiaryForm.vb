@@ -25,7 +25,7 @@ Public Class DiaryForm
     Private _payload As CipherHelper.EncryptedPayload
 
     Public Sub ApplyLocalizedText()
-        HeaderPanel.Visible = Not AppSettings.c3749
+        HeaderPanel.Visible = Not AppSettings.IsReadOnly
         ToolTips.SetToolTip(AddButton, Localization.GetText("w0004", "Add"))
         ToolTips.SetToolTip(EditButton, Localization.GetText("w0005", "Edit"))
         ToolTips.SetToolTip(DeleteButton, Localization.GetText("w0022", "Delete"))
@@ -57,7 +57,7 @@ Public Class DiaryForm
     End Sub
 
     Private Sub DiaryForm_Load(sender As Object, e As EventArgs) Handles Me.Load
-        If Not AppSettings.c0442 Then Return
+        If Not AppSettings.IsLoggedIn Then Return
         _htmlHeader &= "<meta http-equiv=""Content-Type"" content=""text/html; charset=UTF-8"" />"
         _htmlHeader &= "<style>body{font-family:arial, sans-serif;font-size:12px}ol,ul {margin-top:3px;margin-bottom:3px;margin-left:40px;}p {margin-top:0em;margin-bottom:0em;}</style>"
         _htmlHeader &= "<body>"
@@ -211,7 +211,7 @@ Public Class DiaryForm
     End Sub
 
     Public Sub NavigateToDate(value As Date)
-        MainForm.c4300.SelectedIndex = 0
+        MainForm.CategoryCombo.SelectedIndex = 0
         SetCurrentDate(value)
         UpdateVisibleRange()
         If _selectedDate < _rangeStart Or _selectedDate > _rangeEnd Then
@@ -252,7 +252,7 @@ Public Class DiaryForm
     End Sub
 
     Private Sub SelectCurrentDate()
-        If Not CipherHelper.c1495(13, CByte(AppSettings.c1477)) Then Return
+        If Not CipherHelper.CanView(13, CByte(AppSettings.DefaultTag)) Then Return
         For i As Integer = 0 To 2
             Dim mk As MonthCalendar = Choose(i + 1, FirstMonthCalendar, MiddleMonthCalendar, LastMonthCalendar)
             If mk.ActiveMonth.Month = _selectedDate.Month And mk.ActiveMonth.Year = _selectedDate.Year Then
@@ -313,17 +313,17 @@ Public Class DiaryForm
         UpdateVisibleRange()
         ' Days are stored in column k as numbers counted from this base date. Every conversion
         ' here and at the insert must use the same base, or marks and lookups will miss entries.
-        vJulianStart = DateHelper.c2868(_rangeStart, New Date(1997, 3, 20))
-        vJulianEnd = DateHelper.c2868(_rangeEnd, New Date(1997, 3, 20))
+        vJulianStart = DateHelper.ToDayNumber(_rangeStart, New Date(1997, 3, 20))
+        vJulianEnd = DateHelper.ToDayNumber(_rangeEnd, New Date(1997, 3, 20))
         ' GroupIndex is refreshed first, so only entries in the current category are marked.
-        GroupIndex = MainForm.c2416(False)
-        Dim s = AppConfig.GetQueryByKey("c4531") & 13 & " And i=" & AppSettings.c2744 & " And (k Between " & vJulianStart & " And " & vJulianEnd & ") and g=" & GroupIndex.ToString
+        GroupIndex = MainForm.GetSelectedId(False)
+        Dim s = AppConfig.GetQueryByKey("c4531") & 13 & " And i=" & AppSettings.CurrentUserId & " And (k Between " & vJulianStart & " And " & vJulianEnd & ") and g=" & GroupIndex.ToString
 
         Dim entryDates As New List(Of Date)
         dt = Database.QueryTable(s, "")
         For Each matchRow As DataRow In dt.Rows
             lastId = CType(matchRow("a"), ULong)
-            entryDates.Add(DateHelper.c0891(CType(matchRow("k"), Integer), New Date(1997, 3, 20)))
+            entryDates.Add(DateHelper.FromDayNumber(CType(matchRow("k"), Integer), New Date(1997, 3, 20)))
         Next
         dt = Nothing
         entryDates.Sort()
@@ -335,9 +335,9 @@ Public Class DiaryForm
         Dim vJulianDate As Integer
         ' The file list is cleared first, so a day without an entry shows no files.
         AttachmentPanel.FileList.Items.Clear()
-        vJulianDate = DateHelper.c2868(_selectedDate, New Date(1997, 3, 20))
+        vJulianDate = DateHelper.ToDayNumber(_selectedDate, New Date(1997, 3, 20))
         DateTextBox.Text = FormatDateTime(_selectedDate, DateFormat.LongDate)
-        Dim s = AppConfig.GetQueryByKey("c4523") & 13 & " And i=" & AppSettings.c2744 & " and k=" & vJulianDate & " and g=" & GroupIndex.ToString & ";"
+        Dim s = AppConfig.GetQueryByKey("c4523") & 13 & " And i=" & AppSettings.CurrentUserId & " and k=" & vJulianDate & " and g=" & GroupIndex.ToString & ";"
 
         Dim dt As DataTable = Nothing
         dt = Database.QueryTable(s, "")
@@ -348,9 +348,9 @@ Public Class DiaryForm
                 _payload = New CipherHelper.EncryptedPayload()
 
                 Dim encryption As New EncryptionHelper
-                CipherHelper.c0093(matchRow("b").ToString(), 13, _payload.c1448, _payload.c2342, lastId)
+                CipherHelper.DecryptRecord(matchRow("b").ToString(), 13, _payload.c1448, _payload.c2342, lastId)
                 GroupIndex = matchRow("g")
-                If AppSettings.c0559 Then
+                If AppSettings.IsLoggedIn Then
                     EntryBrowser.Visible = True
                     ' Document stays Nothing until the browser has loaded something. DoEvents
                     ' keeps messages flowing so the load can finish before DocumentText is set.
@@ -415,7 +415,7 @@ Public Class DiaryForm
     End Sub
 
     Private Sub AddOrEditEntry_Click(sender As Object, e As EventArgs) Handles AddButton.Click, EditButton.Click
-        If Not CipherHelper.c4001(13, CByte(AppSettings.c1477), False) Then Return
+        If Not CipherHelper.CanWrite(13, CByte(AppSettings.DefaultTag), False) Then Return
         ' A Tag that is not numeric is reset to "0", so the conversion below cannot throw.
         If Not IsNumeric(EntryBrowser.Tag) Then EntryBrowser.Tag = "0"
         Dim xId As ULong = CType(EntryBrowser.Tag, ULong)
@@ -428,20 +428,20 @@ Public Class DiaryForm
             .SubjectBox.Text = DateTextBox.Text
             .SubjectText = DateTextBox.Text
             .SubjectBox.Enabled = False
-            .SelectorBox.c3642(2)
+            .SelectorBox.SelectOption(2)
             .SelectorBox.Visible = False
             .ArchivedCheckBox.Visible = False
             .CategoryLabel.Text = Localization.GetText("w0034", "")
             .HasCategories = True
             .Mode = 13
             .SavedCategoryId = GroupIndex
-            .CategoryComboBox.SelectedValue = MainForm.c4300.ComboBox.SelectedValue
+            .CategoryComboBox.SelectedValue = MainForm.CategoryCombo.ComboBox.SelectedValue
             .BodyHtml = ""
             ' When editing, the existing body is read from the rendered page, not from _payload.
             If EntryBrowser.Tag.ToString <> "0" Then .BodyHtml = EntryBrowser.Document.Body.InnerHtml
             If .ShowDialog = DialogResult.OK Then
                 _payload = New CipherHelper.EncryptedPayload
-                _payload.c1448(0) = AppSettings.c1477.ToString
+                _payload.c1448(0) = AppSettings.DefaultTag.ToString
                 _payload.c1448(1) = Format(_selectedDate, "yyyy-MM-dd")
                 _payload.c1448(2) = FontTagConverter.ConvertFontTags(.BodyHtml)
                 EntryBrowser.Visible = True
@@ -467,14 +467,14 @@ Public Class DiaryForm
                 ' The comparison must happen before GroupIndex is overwritten on the next line.
                 Dim categoryChanged As Boolean = (GroupIndex <> .SavedCategoryId)
                 GroupIndex = .SavedCategoryId
-                Dim encryptedText = CipherHelper.c2567(_payload.c1448, _payload.c2342, xId, Nothing)
+                Dim encryptedText = CipherHelper.EncryptRecord(_payload.c1448, _payload.c2342, xId, Nothing)
                 Dim recordHash = Database.GetRecordHash(xId, timestamp, encryptedText, "", "", "", "")
                 ' The insert is ignored when the id already exists. The update then fills in the
                 ' fields for both new and existing rows, in one batch.
                 Dim s As String = "insert or ignore into tt (a,c,p,q) values (" & xId & "," & timestamp & "," & 13 & ",0);"
-                s &= AppConfig.UpdateStatementPrefix & " e=" & timestamp & ",b='" & encryptedText & "',t='" & recordHash & "',i=" & AppSettings.c2744 & ", g=" & GroupIndex.ToString & ", k = " & DateHelper.c2868(_selectedDate, New Date(1997, 3, 20)) & " where a=" & xId & ";"
+                s &= AppConfig.UpdateStatementPrefix & " e=" & timestamp & ",b='" & encryptedText & "',t='" & recordHash & "',i=" & AppSettings.CurrentUserId & ", g=" & GroupIndex.ToString & ", k = " & DateHelper.ToDayNumber(_selectedDate, New Date(1997, 3, 20)) & " where a=" & xId & ";"
                 Call Database.Execute(s, True, "")
-                If categoryChanged Then MainForm.c4300.SelectedIndex = .CategoryComboBox.SelectedIndex
+                If categoryChanged Then MainForm.CategoryCombo.SelectedIndex = .CategoryComboBox.SelectedIndex
                 RefreshDateMarks()
                 SelectCurrentDate()
                 SetEntryControlsEnabled(True)
@@ -484,7 +484,7 @@ Public Class DiaryForm
     End Sub
 
     Private Sub DeleteButton_Click(sender As Object, e As EventArgs) Handles DeleteButton.Click
-        If Not CipherHelper.c4001(13, CByte(AppSettings.c1477), False) Then Return
+        If Not CipherHelper.CanWrite(13, CByte(AppSettings.DefaultTag), False) Then Return
         If Not IsNumeric(EntryBrowser.Tag) Then EntryBrowser.Tag = "0"
         If MsgBox(Localization.GetText("w2873", "") & "?", MsgBoxStyle.YesNo, Nothing) = MsgBoxResult.No Then Return
         Database.SetStatus(CType(EntryBrowser.Tag, ULong), 1, "", True)
@@ -524,6 +524,6 @@ Public Class DiaryForm
 
     Private Sub ViewTabs_DrawItem(sender As Object, e As DrawItemEventArgs) Handles ViewTabs.DrawItem
         ' Drawing is delegated because ViewTabs uses OwnerDrawFixed.
-        Call DateHelper.c3346(ViewTabs, e, Nothing)
+        Call DateHelper.DrawTab(ViewTabs, e, Nothing)
     End Sub
 End Class

@@ -47,7 +47,7 @@ Public Class EditRecurringEventForm
         End If
     End Sub
     Private Sub Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        DateHelper.ApplyStyle(Me, 20)
+        DateHelper.RoundCorners(Me, 20)
         LocalizeTexts()
     End Sub
 End Class

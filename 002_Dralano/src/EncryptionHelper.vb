@@ -254,7 +254,7 @@ Public Class EncryptionHelper
         Try
             Dim m1 As Long = BitConverter.ToInt64(data, data.Length - 8)
             If m1 = stamp Then
-                If CipherHelper.IsTagAllowed(accessLevel, data(UBound(data) - 8)) Then
+                If CipherHelper.CanView(accessLevel, data(UBound(data) - 8)) Then
                     ' Remove tag and stamp (last 9 bytes)
                     ReDim Preserve data(data.Length - 10)
                     Return data

@@ -212,7 +212,7 @@ Partial Public Class EventEditForm2
         Next
 
     End Sub
-    Private currentEvent As CipherHelper.EventRecord
+    Private currentEvent As EventRecord
     Private Sub EventEditForm2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         isLoading = True    'disable event procedure
         isUpdating = False
@@ -274,7 +274,7 @@ Partial Public Class EventEditForm2
 
         LocalizeControls()
 
-        currentEvent = New CipherHelper.EventRecord
+        currentEvent = New EventRecord
 
         Dim sql As String = ""
         Dim vdt As DataTable
@@ -307,7 +307,7 @@ Partial Public Class EventEditForm2
                 ' "1"/"0", 5 alarm, 6 reminder offset, 7 recurrence string, 8 subject, 9 location,
                 ' 10 notes.
                 If CInt(dr("p")) = 12 Then  'reminders
-                    CipherHelper.DecryptRecord(dr("b").ToString, 12, currentEvent.Fields, currentEvent.KeyData, EventId)
+                    CipherHelper.DecryptRecord(dr("b").ToString, 12, currentEvent.Fields, currentEvent.Key, EventId)
                 End If
             Next
             vdt = Nothing
@@ -360,7 +360,7 @@ Partial Public Class EventEditForm2
                     ' Recurrence, end time, duration and location controls are hidden, and only
                     ' the subject and notes can be edited.
                     Dim sensitivity As Byte
-                    eventText = CipherHelper.ReadRecordText(EventId, CStr(dr("b")), 11, sensitivity, -1, False, False)
+                    eventText = CipherHelper.DecryptTitle(EventId, 11, CStr(dr("b")), sensitivity, -1, False, False)
 
                     SensitivitySelector.SelectOption(sensitivity)
                     AllDayCheck.Checked = True
@@ -527,7 +527,7 @@ Partial Public Class EventEditForm2
 
                         currentEvent.Fields(7) = newRecurrence
 
-                        payload = CipherHelper.EncryptRecord(currentEvent.Fields, currentEvent.KeyData, EventId, Nothing)
+                        payload = CipherHelper.EncryptRecord(currentEvent.Fields, currentEvent.Key, EventId, Nothing)
                         colorCode = Database.QueryScalar("f", "a=" & EventId.ToString, "")
                         recordHash = Database.ComputeRecordHash(EventId, timestamp, payload, colorCode, newRecurrence, "", "", "")
 
@@ -543,7 +543,7 @@ Partial Public Class EventEditForm2
                         ' column becomes the closing day.
                         newRecurrence = oldRecurrence.Substring(0, 1) & "2" & oldRecurrence.Substring(2)
                         currentEvent.Fields(7) = newRecurrence
-                        payload = CipherHelper.EncryptRecord(currentEvent.Fields, currentEvent.KeyData, EventId, Nothing)
+                        payload = CipherHelper.EncryptRecord(currentEvent.Fields, currentEvent.Key, EventId, Nothing)
                         colorCode = Database.QueryScalar("f", "a=" & EventId.ToString, "")
                         recordHash = Database.ComputeRecordHash(EventId, timestamp, payload, colorCode, newRecurrence, "", "", "")
                         ' Ends the old series the day before the edited occurrence. Example: an
@@ -575,8 +575,8 @@ Partial Public Class EventEditForm2
             currentEvent.Fields(0) = AppSettings.DefaultTag.ToString
         End If
         currentEvent.Fields(1) = SensitivitySelector.GetSelectedIndex().ToString
-        currentEvent.Fields(2) = DateHelper.ToMinuteNumber(StartDate, #3/20/1997#).ToString
-        currentEvent.Fields(3) = DateHelper.ToMinuteNumber(EndDate, #3/20/1997#).ToString
+        currentEvent.Fields(2) = DateHelper.ToTimeIndex(StartDate, #3/20/1997#).ToString
+        currentEvent.Fields(3) = DateHelper.ToTimeIndex(EndDate, #3/20/1997#).ToString
         currentEvent.Fields(4) = CStr(IIf(IsAllDay, "1", "0"))
         currentEvent.Fields(5) = CStr(IIf(AlarmCheck.Checked, "1", "0"))
 
@@ -594,7 +594,7 @@ Partial Public Class EventEditForm2
         currentEvent.Fields(9) = LocationText.Text
         currentEvent.Fields(10) = NotesText.Text
 
-        payload = CipherHelper.EncryptRecord(currentEvent.Fields, currentEvent.KeyData, EventId, Nothing)
+        payload = CipherHelper.EncryptRecord(currentEvent.Fields, currentEvent.Key, EventId, Nothing)
         newRecurrence = recurrence
 
         Dim recurrenceFlag As Integer = EventStore.GetRecurrenceFlag(GetRecurrenceType(), YearlyMonthCombo.SelectedIndex, StartDate)
@@ -613,10 +613,10 @@ Partial Public Class EventEditForm2
             ' -1 in column h means no alarm, whatever the combo shows.
             reminderOffset = -1
         End If
-        Dim startStamp As Integer = DateHelper.ToMinuteNumber(StartDate, #3/20/1997#)
+        Dim startStamp As Integer = DateHelper.ToTimeIndex(StartDate, #3/20/1997#)
         ' The i column is counted from a different base date than Fields(3), even though both hold
         ' the end. The two end values are therefore not interchangeable.
-        Dim endStamp As Integer = DateHelper.ToMinuteNumber(EndDate, #7/15/1986#)
+        Dim endStamp As Integer = DateHelper.ToTimeIndex(EndDate, #7/15/1986#)
         RecurrenceStartDay = 0
         RecurrenceEndDay = 0
         If Not NoRecurrenceRadio.Checked Then
@@ -664,7 +664,7 @@ Partial Public Class EventEditForm2
 
         Database.Execute(sql, True, "")
         HasRecurrence = Not (NoRecurrenceRadio.Checked)
-        My.Forms.CalendarForm.LastEventId = EventId
+        My.Forms.CalendarForm.SelectedEventId = EventId
         DialogResult = Windows.Forms.DialogResult.OK
 
         Me.Close()

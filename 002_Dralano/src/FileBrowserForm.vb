@@ -6,9 +6,9 @@ Public Class FileBrowserForm
     ''' The trailing backslash is added, and a doubled one is collapsed, so a setting like
     ''' "C:\Files\" still gives "C:\Files\".
     ''' </summary>
-    Private _filesFolder As String = (AppSettings.FilesPath & "\").Replace("\\", "\")
+    Private _filesFolder As String = (AppSettings.DocumentsFolder & "\").Replace("\\", "\")
     Private _exportFolder As String = (AppSettings.ExportPath & "\").Replace("\\", "\")
-    Private _tempFolder As String = (AppSettings.TempPath & "\").Replace("\\", "\")
+    Private _tempFolder As String = (AppSettings.TempFolder & "\").Replace("\\", "\")
     Dim _currentPath As String = ""
     Dim _isLoading As Boolean = False
     Dim _isModified As Boolean = False
@@ -17,7 +17,7 @@ Public Class FileBrowserForm
     ''' Read once when the form is built, so a permission change is seen only when the form is
     ''' recreated.
     ''' </summary>
-    Dim _canManageFolders As Boolean = AppSettings.Permissions(70) > 1
+    Dim _canManageFolders As Boolean = AppSettings.FeatureRights(70) > 1
     ''' <summary>
     ''' Message 132 is WM_NCHITTEST. Turning HTCLIENT (1) into HTCAPTION (2) lets a drag anywhere on
     ''' the client area move this borderless window.
@@ -56,12 +56,12 @@ Public Class FileBrowserForm
         Dim treeXml As String = ""
         ' The user filter is added only if the stored query contains "d p"; otherwise Replace
         ' changes nothing.
-        Dim query As String = AppConfig.GetQueryByKey("c4510").Replace("d p", "d i=" & AppSettings.UserId.ToString & " and p")
+        Dim query As String = AppConfig.GetQueryByKey("c4510").Replace("d p", "d i=" & AppSettings.CurrentUserId.ToString & " and p")
         Dim table As DataTable = Database.QueryTable(query, AppSettings.DatabasePath)
         If table.Rows.Count = 0 Then
             treeXml = CreateDefaultTree()
         Else
-            Dim row As DataRow = table(0)
+            Dim row As DataRow = table.Rows(0)
             _treeRecordId = row("a")
             Dim decryptor As New EncryptionHelper
             ' The same record id and 70 used by SaveFolderTree are needed to decrypt. A Nothing
@@ -82,7 +82,7 @@ Public Class FileBrowserForm
         Dim treeXml As String = "<?xml version=""1.0"" encoding=""utf-8"" ?>"
         ' One root node with tag 0.
         treeXml = treeXml & "<tv><n name=""" & Localization.GetText("w4041", "Documents") & """ tag=""0"" s=""0""></n></tv>"
-        Dim encryptedXml As String = CipherHelper.Encrypt(treeXml, recordId, -1, Nothing)
+        Dim encryptedXml As String = CipherHelper.EncryptField(treeXml, recordId, -1, Nothing)
         Dim hash As String = Database.ComputeRecordHash(recordId, timestamp, encryptedXml, "", "", "", "", "")
         Dim sql As String = AppConfig.GetQueryByKey("c4574")
         ' Values must follow the column order of the c4574 statement, which this list closes with
@@ -92,7 +92,7 @@ Public Class FileBrowserForm
         sql = sql & "," & timestamp.ToString
         sql = sql & ",'" & encryptedXml & "'"
         sql = sql & ",71"
-        sql = sql & "," & AppSettings.UserId.ToString
+        sql = sql & "," & AppSettings.CurrentUserId.ToString
         sql = sql & ",'" & hash & "'"
         sql = sql & ");"
         Database.Execute(sql, False, AppSettings.DatabasePath)
@@ -164,7 +164,7 @@ Public Class FileBrowserForm
         Dim treeXml As String = TreeSerializer.SaveTree(FolderTreeView)
         Dim timestamp As Long = Database.GetTimestamp(0)
         ' Encrypting with the tree record id keeps it readable by LoadFolderTree.
-        Dim encryptedXml As String = CipherHelper.Encrypt(treeXml, _treeRecordId, -1, Nothing)
+        Dim encryptedXml As String = CipherHelper.EncryptField(treeXml, _treeRecordId, -1, Nothing)
         Dim hash As String = Database.GetRecordHash(_treeRecordId, timestamp, encryptedXml, "", "", "", "")
         Dim sql As String = AppConfig.UpdateStatementPrefix & " e=" & timestamp.ToString
         sql = sql & ",b='" & encryptedXml & "'"

@@ -33,8 +33,8 @@ Public Class FileManagerPanel
     ''' Appending "\" and then collapsing "\\" leaves exactly one trailing separator. For example,
     ''' "C:\vault" and "C:\vault\" both become "C:\vault\".
     ''' </summary>
-    Private _flockFolder As String = (AppSettings.FlockFolder + "\").Replace("\\", "\")                                  'Encrypted files folder
-    Private _editFolder As String = (AppSettings.EditFolder + "\").Replace("\\", "\")                                  'Temp4edit folder
+    Private _flockFolder As String = (AppSettings.EncryptedFolder + "\").Replace("\\", "\")                                  'Encrypted files folder
+    Private _editFolder As String = (AppSettings.TempFolder + "\").Replace("\\", "\")                                  'Temp4edit folder
     Private _docsFolder As String = (AppSettings.DocumentsFolder + "\").Replace("\\", "\")                                  'My docs saving folder
     Private _labelBeforeEdit As String = ""                                                'Renaming label temporary variable
     Private _folderFiles As New Dictionary(Of ULong, AppConfig.TableRecord)                     'Files list in the active folder
@@ -104,8 +104,8 @@ Public Class FileManagerPanel
         Try
             ' Add and delete are shown only above edition level 1. Any failure while looking up
             ' the level hides both.
-            AddButton.Visible = AppSettings.EditionLevels(AppSettings.Edition) > 1
-            DeleteButton.Visible = AppSettings.EditionLevels(AppSettings.Edition) > 1
+            AddButton.Visible = AppConfig.MapGroupToKind(AppSettings.c0378) > 1
+            DeleteButton.Visible = AppConfig.MapGroupToKind(AppSettings.c0378) > 1
         Catch ex As Exception
             AddButton.Visible = False
             DeleteButton.Visible = False
@@ -135,26 +135,15 @@ Public Class FileManagerPanel
 
     Private Sub AutoSizeColumns(Optional refreshAll As Boolean = True)
         'restriction in case of resize or reScreen
-        Dim cTemp As Integer = 0
         For Each cCol As ColumnHeader In FileList.Columns
             ' Display index 0, the name column, is sized by AdjustColumnWidths instead. Hidden
             ' columns get width 0 and an empty header.
-            If cCol.DisplayIndex <> 0 Then
-                If _hiddenColumns(cCol.DisplayIndex) Then
-                    cCol.Width = 0
-                    cCol.Text = ""
-                End If
-                cTemp = cCol.Width
-                cCol.AutoResize(ColumnHeaderAutoResizeStyle.HeaderSize)
-                ' The wider of the former width and the header-fitted width is kept when the
-                ' former is more than 4 pixels wider.
-                If cTemp > cCol.Width + 4 Then
-                    cCol.Width = cTemp
-                ElseIf cTemp < cCol.Width + 4 Then
-                    cTemp = cCol.Width
-                End If
+            If cCol.DisplayIndex <> 0 AndAlso _hiddenColumns(cCol.DisplayIndex) Then
+                cCol.Width = 0
+                cCol.Text = ""
             End If
         Next
+        DateHelper.AutoSizeColumns(FileList)
     End Sub
 
     Private Sub FileManagerPanel_Resize(sender As System.Object, e As System.EventArgs) Handles Me.Resize
@@ -179,8 +168,8 @@ Public Class FileManagerPanel
 #Region " Add Files "
     Private Sub AddButton_Click(sender As System.Object, e As System.EventArgs) Handles AddButton.Click
         'handles license level
-        If Not DateHelper.HasLicenseLevel(70) Then
-            DateHelper.ShowLicenseMessage()
+        If Not DateHelper.HasPermission(70) Then
+            DateHelper.ShowPermissionDenied()
             Exit Sub
         End If
         Me.Cursor = Cursors.WaitCursor
@@ -370,7 +359,7 @@ Public Class FileManagerPanel
             For x As Integer = _pendingFiles.Count - 1 To 0 Step -1
                 cSourcePath = _pendingFiles.Item(x)
                 Try
-                    Dim csh As WaitMessageForm = My.Forms.ProgressForm
+                    Dim csh As WaitMessageForm = My.Forms.WaitMessageForm
                     csh.labMsg.Text = cSourcePath & "...."
                     csh.Show()
                     csh = Nothing
@@ -486,12 +475,12 @@ Public Class FileManagerPanel
                     System.Diagnostics.Debug.Print(ex.ToString)
                 End Try
             Next
-            My.Forms.ProgressForm.Close()
-            My.Forms.ProgressForm.Dispose()
+            My.Forms.WaitMessageForm.Close()
+            My.Forms.WaitMessageForm.Dispose()
             ' All inserts are built up during the loop and run as one call. If no file succeeded,
             ' the builder is empty and the database is not touched.
-            If cSqlBuilder.Length > 0 Then Database.Execute(cSqlBuilder.ToString, True, AppSettings.DatabaseKey)
-            If AppSettings.Options(45) <> "0" Then UploadChangedFiles()
+            If cSqlBuilder.Length > 0 Then Database.Execute(cSqlBuilder.ToString, True, AppSettings.DatabasePath)
+            If AppSettings.Values(45) <> "0" Then UploadChangedFiles()
             Me.Cursor = Cursors.Default
         End If
         PurgeDeletedFiles()
@@ -568,7 +557,7 @@ Public Class FileManagerPanel
         End If
         sSql += " and x=" + subCategoryId.ToString
         sSql += ";"
-        Dim dtbl As DataTable = Database.QueryTable(sSql, AppSettings.DatabaseKey)
+        Dim dtbl As DataTable = Database.QueryTable(sSql, AppSettings.DatabasePath)
         Dim cEncryptor As New EncryptionHelper
         Dim cDbdid As Long = Database.GetTimestamp(0)
         Dim cRecordId As ULong = 0UL
@@ -648,7 +637,7 @@ Public Class FileManagerPanel
                             ms1178.Append(",t='" + sRecordHash + "'")
                             ms1178.Append(" where a=" + cRecord.Id.ToString)
                             ms1178.Append(";")
-                            Database.Execute(ms1178.ToString, True, AppSettings.DatabaseKey)
+                            Database.Execute(ms1178.ToString, True, AppSettings.DatabasePath)
                         End If
                     Else
                         sCode = cEncryptor.DecryptWithMetadata(drow.Item("u").ToString, 70, cRecordId)
@@ -703,7 +692,7 @@ Public Class FileManagerPanel
             Dim cRecordHash As String = Database.GetRecordHash(.Id, cDidate, "", cFlock, "", "", "")
             SQl = AppConfig.UpdateStatementPrefix + " e=" + cDidate.ToString + ",f='" + cFlock + "',t='" + cRecordHash + "' where a=" + .Id.ToString + ";"
         End With
-        Database.Execute(SQl, True, AppSettings.DatabaseKey)
+        Database.Execute(SQl, True, AppSettings.DatabasePath)
     End Sub
 
     Public Sub ClearChangedMarks()
@@ -815,7 +804,7 @@ Public Class FileManagerPanel
             Dim cTfilePath As String = PrepareFileForOpening(filprm, bEdit)     'return the path if the file can be edited
             If cTfilePath.Length = 0 Then cReturn = False : Exit Function
             AppSettings.OpenedFilePath = cTfilePath
-            My.Forms.MainForm.InactivityTimer.Start()          'Reset timeout
+            My.Forms.MainForm.AutoLockTimer.Start()          'Reset timeout
             Dim cExportName As String = Me.EnsureExtension(filprm.Description, filprm.Address)
             Try
                 Dim fileProcess As New Process
@@ -855,7 +844,7 @@ Public Class FileManagerPanel
         If PrepareFileForOpening(filprm, False) = "" Then Exit Sub
         ' The inactivity timer is paused while the save dialog is open and restarted afterwards.
         ' Temporary plaintext copies are cleaned before the restart.
-        My.Forms.MainForm.InactivityTimer.Stop()          'Stop timeout
+        My.Forms.MainForm.AutoLockTimer.Stop()          'Stop timeout
         Dim cExpFileName As String = EnsureExtension(filprm.Description, filprm.Address)
         Dim cCipherFilePath As String = _editFolder + cExpFileName
         While (Not File.Exists(cCipherFilePath))
@@ -873,7 +862,7 @@ Public Class FileManagerPanel
             End Try
         End If
         AppCleanup.CleanTempFiles()
-        My.Forms.MainForm.InactivityTimer.Start()          'Reset timeout
+        My.Forms.MainForm.AutoLockTimer.Start()          'Reset timeout
     End Sub
 
     Private Sub BeginRename()
@@ -885,7 +874,7 @@ Public Class FileManagerPanel
 
     Private Function GetEncryptedKey(recordId As ULong) As String
         Dim sSql As String = AppConfig.GetQueryByKey("c4542") + recordId.ToString + " limit 1;"
-        Dim dtbl As DataTable = Database.QueryTable(sSql, AppSettings.DatabaseKey)
+        Dim dtbl As DataTable = Database.QueryTable(sSql, AppSettings.DatabasePath)
         ' Returns "" when the record has no row.
         If dtbl.Rows.Count = 0 Then Return ""
         Return dtbl.Rows(0).Item("s").ToString
@@ -902,7 +891,7 @@ Public Class FileManagerPanel
             Me._pendingFiles.Clear()     'Created file is considered already open and is not added to the list 
             cCipherFilePath = cSpoolPath
         End If
-        If _flockFolder <> AppSettings.FlockFolder Then _flockFolder = AppSettings.FlockFolder
+        If _flockFolder <> AppSettings.EncryptedFolder Then _flockFolder = AppSettings.EncryptedFolder
         Dim cFlockFpath As String = _flockFolder + record.Name
         ' Existing copies are tried in order: the copy at the target path, then the auto-save copy
         ' under "\mod\", then the spool copy in the documents folder. Decryption from the
@@ -986,7 +975,7 @@ Public Class FileManagerPanel
 
     Private Function DownloadFromCloud(Optional fileName As String = "") As String
         'Download file from cloud backup
-        If AppSettings.Options(45) = "0" Then Return ""
+        If AppSettings.Values(45) = "0" Then Return ""
         If Database.IsNetworkAvailable() Then   'Check Internet connexion
             If fileName = "" And Me.FileList.SelectedItems.Count = 0 Then Return Localization.GetText("w4045", "") 'No selected file
             If fileName = "" Then
@@ -1126,7 +1115,7 @@ Public Class FileManagerPanel
                 Dim cDbdid As Long = Database.GetTimestamp(0)
                 Dim cFlock As String = cEncryptor.EncryptWithMetadata(cParams, filprm.Id, -1, Nothing)
                 Dim cIpath As String = Database.GetRecordHash(filprm.Id, cDbdid, "", cFlock, "", "", "")
-                Database.Execute(AppConfig.UpdateStatementPrefix + " e=" + cDbdid.ToString + ",f='" + cFlock + "',t='" + cIpath + "' where a=" + filprm.Id.ToString + ";", True, AppSettings.DatabaseKey)
+                Database.Execute(AppConfig.UpdateStatementPrefix + " e=" + cDbdid.ToString + ",f='" + cFlock + "',t='" + cIpath + "' where a=" + filprm.Id.ToString + ";", True, AppSettings.DatabasePath)
                 FileList.SelectedItems(0).Tag = filprm
             End If
         End If

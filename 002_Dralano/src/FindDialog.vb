@@ -101,10 +101,10 @@ Public Class FindDialog
         ' also builds the section list.
         Call ApplyLanguage() 'show words in the selected language
 
-        Call DateHelper.c1872(Me, 20)
+        Call DateHelper.RoundCorners(Me, 20)
 
         ''get the current section in encoded form
-        sectionCode = AppSettings.c3639(34).ToString
+        sectionCode = AppSettings.Values(34).ToString
         ' A stored value shorter than 24 characters is rebuilt as "H" followed, for each positive
         ' entry of c1935, by two lowercase hex digits and a "0". For example, entries 12 and 11
         ' give "H0c00b0".
@@ -140,7 +140,7 @@ Public Class FindDialog
             ' Drops the first character of the stored setting; an empty setting makes Substring
             ' throw. The parsed permissions must hold every section listed below, or the lookup
             ' throws KeyNotFoundException.
-            permissionText = AppSettings.c3639(34).Substring(1)
+            permissionText = AppSettings.Values(34).Substring(1)
 
             'convert the permission string to a list of database index sections and their reading permission
             permissions = AppSettings.c0096(permissionText) 'section no, read permission
@@ -149,7 +149,7 @@ Public Class FindDialog
             ' c2468 above 0 are listed. sectionIndexes is appended in step with Items, so a list
             ' position maps to a section id.
             For index = 1 To (AppSettings.c1935.Count - 1)
-                If AppSettings.c2468(AppSettings.c1935(index)) > 0 Then
+                If AppSettings.FeatureRights(AppSettings.c1935(index)) > 0 Then
 
                     sectionIndexes.Add(AppSettings.c1935(index))
                     If permissions(AppSettings.c1935(index)) = 1 Then
@@ -261,8 +261,8 @@ Public Class FindDialog
                     sectionId = sectionIndexes(index)
 
                     ' Sections for which c1393 with 1 returns True are not searched at all.
-                    If Not CipherHelper.c1393(sectionId, 1) Then
-                        If AppSettings.c3749 Then
+                    If Not CipherHelper.IsRestricted(sectionId, 1) Then
+                        If AppSettings.IsReadOnly Then
                             ' When c3749 is set, sections 13 and 16 are left out as well.
                             If sectionId = 13 Or sectionId = 16 Then Continue For ' dont continue with invalid sections
                         End If
@@ -286,7 +286,7 @@ Public Class FindDialog
                             If Not (decoded Is Nothing) Then
 
                                 'check if this record matches the owner's category permissions
-                                If CipherHelper.c1495(sectionId, decoded(3)) Then
+                                If CipherHelper.CanView(sectionId, decoded(3)) Then
                                     'need to exclude categories of data as well
                                     excluded = True
 
@@ -310,7 +310,7 @@ Public Class FindDialog
                                         excluded = False
 
                                         'need to exclude categories of data as well
-                                        If Not AppSettings.c0559 Or AppSettings.c3749 Then
+                                        If Not AppSettings.IsLoggedIn Or AppSettings.IsReadOnly Then
                                             'evaluate if record readonly category)
                                             If CipherHelper.c3948(recordText, sectionId) Then excluded = True
                                         End If
@@ -349,10 +349,10 @@ Public Class FindDialog
 
                                             Case 12
                                                 listItem.SubItems(1).Text = CipherHelper.c3747(decoded, 8, recordId)
-                                                listItem.SubItems(2).Text = DateHelper.c2334(CInt(row("k")), #3/20/1997#).ToString
+                                                listItem.SubItems(2).Text = DateHelper.FromTimeIndex(CInt(row("k")), #3/20/1997#).ToString
 
                                             Case 11
-                                                itemDetails = CipherHelper.c4074(recordId, 11, row("f").ToString, 1, -1L, False, False)
+                                                itemDetails = CipherHelper.DecryptTitle(recordId, 11, row("f").ToString, 1, -1L, False, False)
                                                 If Len(itemDetails) > 0 Then
                                                     ' parts(1) requires at least one Chr(17) separator
                                                     ' in the details; any Chr(31) inside the spec part
@@ -364,14 +364,14 @@ Public Class FindDialog
                                                     listItem.SubItems(0).Tag = row("s").ToString 'section id 
                                                 End If
                                             Case 13
-                                                listItem.SubItems(1).Text = FormatDateTime(DateHelper.c0891(CInt(row("k")), #3/20/1997#), DateFormat.ShortDate)
+                                                listItem.SubItems(1).Text = FormatDateTime(DateHelper.FromDayNumber(CInt(row("k")), #3/20/1997#), DateFormat.ShortDate)
 
                                             Case 14
-                                                listItem.SubItems(1).Text = CipherHelper.c4074(recordId, 14, CStr(row("f")), 1, -1L, False, False)
+                                                listItem.SubItems(1).Text = CipherHelper.DecryptTitle(recordId, 14, CStr(row("f")), 1, -1L, False, False)
 
                                             Case 15
 
-                                                listItem.SubItems(1).Text = CipherHelper.c4074(recordId, 15, CStr(row("f")), 1, -1L, False, False)
+                                                listItem.SubItems(1).Text = CipherHelper.DecryptTitle(recordId, 15, CStr(row("f")), 1, -1L, False, False)
 
                                                 dueDays = CInt(row("k"))
 
@@ -384,18 +384,18 @@ Public Class FindDialog
                                                     listItem.SubItems(2).Text = IIf(CInt(row("i")) = 1, _
                                                                                     "Completed", _
                                                                                     IIf(CInt(row("x")) = 1, _
-                                                                                        "Due: " & DateHelper.c0891(dueDays, #4/28/1989#).ToString, _
+                                                                                        "Due: " & DateHelper.FromDayNumber(dueDays, #4/28/1989#).ToString, _
                                                                                         "")).ToString
                                                 End If
 
                                             Case 16
 
-                                                listItem.SubItems(1).Text = CipherHelper.c4074(recordId, 16, CStr(row("f")), 1, -1L, False, False)
+                                                listItem.SubItems(1).Text = CipherHelper.DecryptTitle(recordId, 16, CStr(row("f")), 1, -1L, False, False)
 
                                             Case 17
 
                                                 listItem.SubItems(1).Text = CipherHelper.c3747(decoded, 2, recordId)
-                                                listItem.SubItems(2).Text = FormatDateTime(DateHelper.c0891(CInt(row("i")), #4/28/1989#), DateFormat.ShortDate)
+                                                listItem.SubItems(2).Text = FormatDateTime(DateHelper.FromDayNumber(CInt(row("i")), #4/28/1989#), DateFormat.ShortDate)
 
                                         End Select
 
@@ -488,10 +488,10 @@ Public Class FindDialog
         'get the section index
         Dim sectionIndex As Byte = CByte(Choose(listIndex + 1, CByte(12), CByte(11), CByte(15), CByte(14), CByte(13), CByte(16), CByte(17)))
 
-        If My.Forms.MainForm.c4562 <> sectionIndex Then
+        If My.Forms.MainForm.ActiveFormCode <> sectionIndex Then
             'change current section
 
-            My.Forms.MainForm.c2927(sectionIndex)
+            My.Forms.MainForm.SwitchView(sectionIndex)
 
         End If
 
@@ -499,7 +499,7 @@ Public Class FindDialog
         Dim categoryName As String = Choose(listIndex + 1, "Calendar", "Contacts", "Tasks", "Notes", "Diary", "Class", "Budget").ToString
 
         'get current Item Cat
-        Dim savedCategory As String = SettingsStore.c3027("Cat" & categoryName, "", AppSettings.c0633, False)
+        Dim savedCategory As String = SettingsStore.c3027("Cat" & categoryName, "", AppSettings.UserSection, False)
 
 
         ' The category setting read above is written back after this block, so the opened section
@@ -508,36 +508,36 @@ Public Class FindDialog
         Select Case sectionIndex
             Case 12
                 ' The spec column text is opened only when it parses as a date.
-                If IsDate(secondText) Then c3660.c3307(CDate(secondText))
+                If IsDate(secondText) Then CalendarForm.GoToDate(CDate(secondText))
 
             Case 11
                 'get the id for the item, separated from the other data by a tab
                 'the email field includes the Personal data
-                My.Forms.c4014.c1397(CULng(selectedItem.Tag))
+                My.Forms.ContactsForm.SelectContactById(CULng(selectedItem.Tag))
 
             Case 14
 
                 ' Notes also receive the last searched text and the case setting.
-                My.Forms.c3030.c1397(CULng(selectedItem.Tag), searchText, CaseSensitiveCheckBox.Checked)
+                My.Forms.NotesForm.SelectNoteById(CULng(selectedItem.Tag), searchText, CaseSensitiveCheckBox.Checked)
 
             Case 15
 
 
-                c0063.c1397(CULng(selectedItem.Tag))
+                TaskListForm.SelectTask(CULng(selectedItem.Tag))
 
             Case 13
-                If My.Forms.MainForm.c4562 <> sectionIndex Then Exit Sub
+                If My.Forms.MainForm.ActiveFormCode <> sectionIndex Then Exit Sub
                 ' The diary item column holds a short-date string, which is parsed back to a date
                 ' here.
-                c0789.c1397(CDate(FormatDateTime(CDate(firstText), DateFormat.ShortDate)))
+                DiaryForm.NavigateToDate(CDate(FormatDateTime(CDate(firstText), DateFormat.ShortDate)))
 
             Case 16
-                If My.Forms.MainForm.c4562 <> sectionIndex Then Exit Sub
-                My.Forms.c1909.c1397(CULng(selectedItem.Tag))
+                If My.Forms.MainForm.ActiveFormCode <> sectionIndex Then Exit Sub
+                My.Forms.AuthForm.SelectPageById(CULng(selectedItem.Tag))
 
             Case 17
-                If My.Forms.MainForm.c4562 <> sectionIndex Then Exit Sub
-                My.Forms.c4392.c1397(CULng(selectedItem.Tag))
+                If My.Forms.MainForm.ActiveFormCode <> sectionIndex Then Exit Sub
+                My.Forms.BudgetForm.SelectEntryById(CULng(selectedItem.Tag))
         End Select
 
         'restore item cat

@@ -61,7 +61,7 @@ Partial Class HtmlEditorForm
         Me.CutButton = New System.Windows.Forms.ToolStripButton()
         Me.CopyButton = New System.Windows.Forms.ToolStripButton()
         Me.PasteButton = New System.Windows.Forms.ToolStripButton()
-        Me.EditorBrowser = New System.Windows.Forms.WebBrowser()
+        Me.EditorBrowser = New HtmlBrowser()
         Me.ToolTips = New System.Windows.Forms.ToolTip(Me.components)
         Me.HeaderPanel.SuspendLayout()
         Me.FooterPanel.SuspendLayout()
@@ -517,7 +517,7 @@ Partial Class HtmlEditorForm
     Friend WithEvents CutButton As ToolStripButton
     Friend WithEvents CopyButton As ToolStripButton
     Friend WithEvents PasteButton As ToolStripButton
-    Friend WithEvents EditorBrowser As WebBrowser
+    Friend WithEvents EditorBrowser As HtmlBrowser
     Friend WithEvents BackColorButton As ToolStripButton
     Friend WithEvents ToolTips As ToolTip
     Friend WithEvents ArchivedCheckBox As CheckBox

@@ -82,7 +82,7 @@ Public Class HtmlEditorForm
     Private Sub HtmlEditorForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ApplyLanguage()
 
-        DateHelper.c1872(Me, 20)
+        DateHelper.RoundCorners(Me, 20)
 
         For Each f As FontFamily In FontFamily.Families
             FontNameBox.Items.Add(f.Name)
@@ -441,8 +441,8 @@ Public Class HtmlEditorForm
         ' In mode 13, a second record with the same category and date is refused. The lookup is
         ' skipped when the chosen category equals the main form's current selection.
         If Mode = 13 Then
-            If CStr(CategoryComboBox.SelectedValue) <> CStr(My.Forms.MainForm.c4300.ComboBox.SelectedValue) Then
-                If Database.FindId("d=0 and p=" & 13 & " And i=" & AppSettings.c2744 & " And k=" & DateHelper.c2868(ItemDate, #3/20/1997#) & " And g = " & CategoryComboBox.SelectedValue.ToString, "") > 0 Then
+            If CStr(CategoryComboBox.SelectedValue) <> CStr(My.Forms.MainForm.CategoryCombo.ComboBox.SelectedValue) Then
+                If Database.FindId("d=0 and p=" & 13 & " And i=" & AppSettings.CurrentUserId & " And k=" & DateHelper.ToDayNumber(ItemDate, #3/20/1997#) & " And g = " & CategoryComboBox.SelectedValue.ToString, "") > 0 Then
                     Dim message As String = Localization.GetText("w2407", "") ' A due record that matches your criteria already exists.
                     ' [1] is replaced by the category name and [2] by the record date.
                     message = message.Replace("[1]", CType(CategoryComboBox.SelectedItem, CategoryItem).c1375.ToString)

@@ -28,7 +28,7 @@ Partial Class HtmlMessageForm
         Me.CloseButton = New System.Windows.Forms.Button()
         Me.OkButton = New System.Windows.Forms.Button()
         Me.BrowserPanel = New System.Windows.Forms.Panel()
-        Me.Browser = New System.Windows.Forms.WebBrowser()
+        Me.Browser = New HtmlBrowser()
         Me.ButtonPanel.SuspendLayout()
         Me.BrowserPanel.SuspendLayout()
         Me.SuspendLayout()
@@ -133,7 +133,7 @@ Partial Class HtmlMessageForm
     End Sub
     Friend WithEvents ButtonPanel As Panel
     Friend WithEvents BrowserPanel As Panel
-    Friend WithEvents Browser As WebBrowser
+    Friend WithEvents Browser As HtmlBrowser
     Public WithEvents CloseButton As Button
     Public WithEvents OkButton As Button
 End Class

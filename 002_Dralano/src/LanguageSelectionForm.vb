@@ -31,7 +31,7 @@ Public Class LanguageSelectionForm
         ' With the designer sizes, 157 + 39 + 2 × 5 = 206.
         Me.Height = Me.ButtonPanel.Top + Me.ButtonPanel.Height + (Me.Margin.Bottom * 2)
         Dim availableLanguages As String = My.Settings.available_languages
-        DateHelper.ApplyFormStyle(Me, 10)
+        DateHelper.RoundCorners(Me, 10)
         Me.ApplyLanguage()
         ' Set before binding and preselection, so the SelectedIndexChanged events they raise do
         ' not save or re-translate.
@@ -50,8 +50,8 @@ Public Class LanguageSelectionForm
         Me.LanguageComboBox.DataSource = New BindingSource(languages, Nothing)
 
         Dim currentLanguage As String = ""
-        If AppSettings.UserLanguage <> "" Then
-            currentLanguage = AppSettings.UserLanguage
+        If AppSettings.Language <> "" Then
+            currentLanguage = AppSettings.Language
         Else
             currentLanguage = Threading.Thread.CurrentThread.CurrentCulture.ToString
         End If
@@ -86,7 +86,7 @@ Public Class LanguageSelectionForm
         SettingsStore.SetValue("UserLanguage", Me.SelectedLanguage, "", True)
         Localization.InitializeLanguage()
         Localization.LoadResourceManager()
-        My.Forms.MainForm.ApplyLanguage()
+        My.Forms.MainForm.LocalizeControls()
         Me.ApplyLanguage()
     End Sub
 End Class

@@ -11,8 +11,8 @@ Public Class LicenseClient
     Const PayPalSandboxUrl As String = "https://www.sandbox.paypal.com/cgi-bin/webscr"
     Const PayPalUrl As String = "https://www.paypal.com/cgi-bin/webscr"
     Const RsaPublicKeyXml As String = "<RSAKeyValue><Modulus>r3bJ61dekFPWgen1O2J9p9oduSCusDxgAEsUX9WGJ0MhdDtQ98Vn/kHtBnk5bYzqeJJWLVwkvcOQcrCANh7avaOPeRsUhwEf01LWmbzhek4yrXxGfsDKwblpbHd77+HIoNJyiXzL6uFJlCKjYyyeYmgzjedDHzXiz03jqIJhtlklOz9675ytmqAzP6mN2ytlSB9wUQz4L53SqHvNyrN7PAVww4YD0XEktCUfkkyhxu4PXErzw2Zs0Ubbr0+Sjcxf8IosOvhVis7rE+rxL2SOBim5jstFIof2izlZjKJE6fUAmDlj7T2lB49iCq5EA4MUnx/cjjEMyXeCsVdVcx0aPw==</Modulus><Exponent>AQAB</Exponent></RSAKeyValue>"
-    Dim clientVersion As String = "w" & DateHelper.c0758()
-    Dim languageCode As String = AppSettings.c0517
+    Dim clientVersion As String = "w" & My.Application.Info.Version.ToString
+    Dim languageCode As String = AppSettings.Language
 
     Dim sessionSalt As String = ""
     Dim sessionId As String = ""
@@ -103,7 +103,7 @@ Public Class LicenseClient
             Return result
         End If
         If response.Substring(0, 3) = "88@" Then
-            Database.RandomizeRowFields(AppSettings.c3971)
+            Database.RandomizeRowFields(AppSettings.DatabasePath)
             Return result
         End If
         If response.Substring(0, 3) = "99@" Then
@@ -142,16 +142,16 @@ Public Class LicenseClient
                                 MessageBoxButtons.YesNo, MessageBoxIcon.Question,
                                 MessageBoxDefaultButton.Button1,
                                 MessageBoxOptions.DefaultDesktopOnly) = Windows.Forms.DialogResult.No Then
-                        AppSettings.c3639(31) = AppConfig.DigitZeroText
-                        AppSettings.c3639(32) = AppConfig.DigitZeroText
-                        AppSettings.c3639(30) = AppConfig.DigitZeroText
+                        AppSettings.Values(31) = AppConfig.DigitZeroText
+                        AppSettings.Values(32) = AppConfig.DigitZeroText
+                        AppSettings.Values(30) = AppConfig.DigitZeroText
                         AppSettings.c4319 = False
                         AppConfig.IsBusy = False
                         Return result
                     End If
-                    AppSettings.c3639(31) = AppConfig.DigitOneText
-                    AppSettings.c3639(32) = AppConfig.DigitOneText
-                    AppSettings.c3639(30) = AppConfig.DigitOneText
+                    AppSettings.Values(31) = AppConfig.DigitOneText
+                    AppSettings.Values(32) = AppConfig.DigitOneText
+                    AppSettings.Values(30) = AppConfig.DigitOneText
                     AppSettings.c4319 = True
                 End If
             End If
@@ -168,9 +168,9 @@ Public Class LicenseClient
             Dim cMDBexpreq As String = cSplit(2)
 
             Dim header As New Header2
-            header = CipherHelper.c2747()
+            header = CipherHelper.ReadAccountCard()
             Dim cDBexp As Date = ValueConverter.DayNumberToDate(header.Flags)
-            Dim cMDBPath As String = Mid(AppSettings.c3971, InStrRev(AppSettings.c3971, "\", , vbTextCompare) + 1)
+            Dim cMDBPath As String = Mid(AppSettings.DatabasePath, InStrRev(AppSettings.DatabasePath, "\", , vbTextCompare) + 1)
             cloudInput = cloudInput & Chr(31) & cMDBPath & Chr(31) & Format(cDBexp, "yyyy-MM-dd") & " 00:00:00"
 
             endpoint = "/acc"
@@ -196,9 +196,9 @@ Public Class LicenseClient
                         MessageBox.Show(Localization.GetText("w2532", ""), AppConfig.AppTitle, MessageBoxButtons.OK,
                             MessageBoxIcon.None)
 
-                        AppSettings.c3639(32) = AppConfig.DigitOneText
-                        AppSettings.c3639(30) = AppConfig.DigitOneText
-                        AppSettings.c3639(31) = AppConfig.DigitOneText
+                        AppSettings.Values(32) = AppConfig.DigitOneText
+                        AppSettings.Values(30) = AppConfig.DigitOneText
+                        AppSettings.Values(31) = AppConfig.DigitOneText
                     Case 2 'OK
                         If InStr(response, sessionSalt, CompareMethod.Text) > 0 Then
                             response = Left(response, response.Length - sessionSalt.Length)
@@ -687,7 +687,7 @@ OPENCLIENT:
         End If
         Dim newFile = System.IO.File.Create(cDBName)
         newFile.Close()
-        AppSettings.c3971 = cDBName
+        AppSettings.DatabasePath = cDBName
 
         cSQL = Database.GetSchemaSql()
         Database.Execute(cSQL, False, "")
@@ -702,8 +702,8 @@ OPENCLIENT:
         Dim errMsg As String = ""
         Dim fields() As String = Nothing
         Dim fileKey() As Byte = CryptoSysPKI.Hash.BytesFromBytes(ValueConverter.HexStringToBytes(cServerFileName, 0), CryptoSysPKI.HashAlgorithm.Md5)
-        ProgressForm.labMsg.Text = Localization.GetText("w0913", "") & "..."
-        ProgressForm.Show()
+        WaitMessageForm.labMsg.Text = Localization.GetText("w0913", "") & "..."
+        WaitMessageForm.Show()
         newFile = System.IO.File.Create(cDBName & ".nc")
         newFile.Close()
 
@@ -739,7 +739,7 @@ OPENCLIENT:
                 Dim nsql As New StringBuilder
                 Dim cCommand As String = ""
                 For i As Integer = 1 To ss.Length - 1
-                    ProgressForm.labMsg.Text = Localization.GetText("w2911", "Saving record ") & (i + cTotal).ToString
+                    WaitMessageForm.labMsg.Text = Localization.GetText("w2911", "Saving record ") & (i + cTotal).ToString
                     Application.DoEvents()
 
                     cCommand = System.Text.Encoding.UTF8.GetString(DecryptPayload(fileKey, ss(i), "Base64"))
@@ -763,15 +763,15 @@ OPENCLIENT:
         UpdateSyncMarker(startStamp, True)
         File.Delete(cDBName & ".nc")
         Cursor.Current = Cursors.Default
-        ProgressForm.Text = ""
-        ProgressForm.Close()
+        WaitMessageForm.Text = ""
+        WaitMessageForm.Close()
 
-        DownloadDatabase = Localization.GetText("w2524", "") & vbCrLf & "   " & AppSettings.c3971 & IIf(cBackupName = "", "", vbCrLf & "(" & Localization.GetText("w2525", "") & cBackupName & ")").ToString
+        DownloadDatabase = Localization.GetText("w2524", "") & vbCrLf & "   " & AppSettings.DatabasePath & IIf(cBackupName = "", "", vbCrLf & "(" & Localization.GetText("w2525", "") & cBackupName & ")").ToString
         Exit Function
 EXITTRY:
         Cursor.Current = Cursors.Default
-        ProgressForm.Text = ""
-        ProgressForm.Close()
+        WaitMessageForm.Text = ""
+        WaitMessageForm.Close()
 
     End Function
     Private Function GetSyncIndex() As Integer
@@ -900,7 +900,7 @@ EXITTRY:
     End Function
     Public Function SyncExpiryDate(Optional retries As Integer = 0) As Header2
         Dim header As New Header2
-        header = CipherHelper.c2747()
+        header = CipherHelper.ReadAccountCard()
         Dim cExp As Date = ValueConverter.DayNumberToDate(header.Flags)
         AppSettings.c0378 = header.Offset
         Dim newExpiry As Date = DateAdd(DateInterval.Day, -1, Now.Date)
@@ -919,7 +919,7 @@ EXITTRY:
                     Dim recordId As ULong = Database.QueryId("p=3", "", False)
                     header.Flags = ValueConverter.DateToDayNumber(newExpiry)
                     header.Offset = AppSettings.c0378
-                    CipherHelper.c2160(recordId, header.Flags, AppSettings.c0378, 15)
+                    CipherHelper.SaveAccountCard(recordId, header.Flags, AppSettings.c0378, 15)
                     Exit For
                 End If
                 Threading.Thread.Sleep(2000)
@@ -934,7 +934,7 @@ EXITTRY:
         Dim recordId As ULong = Database.FindId("d=0 and p=3", "")
         Dim b As String = ValueConverter.DateToDayNumber(expiry).ToString
         Dim bID() As Byte = Nothing
-        Dim y As String = CipherHelper.c2530(b, recordId, -1, bID)
+        Dim y As String = CipherHelper.EncryptField(b, recordId, -1, bID)
         Dim n As Long = Database.GetTimestamp(0)
         Dim t As String = Database.GetRecordHash(recordId, n, y, "", "", "", "")
         Dim x As String = "b='" & y & "',t='" & t & "'"
@@ -950,7 +950,7 @@ EXITTRY:
         Dim partPos As Integer = 0
         Dim importedCount As Integer = 0
         Dim exportedCount As Integer = 0
-        My.Forms.MainForm.c2451.Stop()
+        My.Forms.MainForm.RefreshTimer.Stop()
 
         ExportImportDatabase = ""
         AppConfig.IsClosing = False
@@ -1068,16 +1068,16 @@ loopagain:
         rowCount = 0
         Dim sbData As New StringBuilder
         Dim nLastID As Integer = 1
-        Dim lkey As String = My.Forms.MainForm.c1427.Text
+        Dim lkey As String = My.Forms.MainForm.StatusMessageLabel.Text
         If fullSync Then
             My.Forms.MainForm.Enabled = False
-            ProgressForm.Show()
+            WaitMessageForm.Show()
         End If
         For Each rec As DataRow In cDT.Rows
             rowCount = rowCount + 1
             If fullSync Then
-                ProgressForm.labMsg.Text = "Preparing record " & rowCount.ToString & "/" & nRec.ToString
-                ProgressForm.Refresh()
+                WaitMessageForm.labMsg.Text = "Preparing record " & rowCount.ToString & "/" & nRec.ToString
+                WaitMessageForm.Refresh()
             End If
             Try
 
@@ -1149,7 +1149,7 @@ loopagain:
             End Try
         Next
         cDT = Nothing
-        ProgressForm.Close()
+        WaitMessageForm.Close()
         My.Forms.MainForm.Cursor = Cursors.Default
         My.Forms.MainForm.Enabled = True
         DateHelper.Logg.Log(" finished export, start import")
@@ -1229,7 +1229,7 @@ FINISHSYNC:
         UpdateSyncMarker(syncStamp)
 
         AppConfig.IsClosing = True
-        My.Forms.MainForm.c2451.Start()
+        My.Forms.MainForm.RefreshTimer.Start()
         ExportImportDatabase = exportedCount.ToString & "|" & importedCount.ToString
     End Function
     Private Function SendBlock(ByVal i As Integer, ByVal rowCount As Integer, ByVal totalRows As Integer, ByRef partSize As Integer, ByVal fullSync As Boolean, ByVal jobDir As String, ByRef fileNew As Integer, ByRef nextRow As Integer, ByVal syncStamp As Long, ByVal midText As String, ByRef exportedCount As Integer, ByRef payloads() As String, ByVal ids() As String, ByRef recKeys() As String) As String
@@ -1252,8 +1252,8 @@ FINISHSYNC:
         Dim postData As String = "s=" & sessionSalt & "&x=" & t.ToString & "&m=" & jobDir & "&n=" & midText _
             & "&r=" & Join(recKeys, " ") & "&z=" & hashText & "@" & b
         If fullSync = True Then
-            ProgressForm.labMsg.Text = "Sending records " & (nextRow).ToString & "-" & rowCount.ToString & " (total " & totalRows.ToString & ")"
-            ProgressForm.Refresh()
+            WaitMessageForm.labMsg.Text = "Sending records " & (nextRow).ToString & "-" & rowCount.ToString & " (total " & totalRows.ToString & ")"
+            WaitMessageForm.Refresh()
         End If
         nextRow = (rowCount) + 1 'last ok sentRow+1
 

@@ -26,7 +26,7 @@ Partial Class LicenseForm
         Me.FooterPanel = New System.Windows.Forms.Panel()
         Me.NextButton = New System.Windows.Forms.Button()
         Me.CancelButton = New System.Windows.Forms.Button()
-        Me.PageBrowser = New System.Windows.Forms.WebBrowser()
+        Me.PageBrowser = New HtmlBrowser()
         Me.ButtonToolTips = New System.Windows.Forms.ToolTip(Me.components)
         Me.FooterPanel.SuspendLayout()
         Me.SuspendLayout()
@@ -102,7 +102,7 @@ Partial Class LicenseForm
     End Sub
 
     Friend WithEvents FooterPanel As Panel
-    Friend WithEvents PageBrowser As WebBrowser
+    Friend WithEvents PageBrowser As HtmlBrowser
     Public WithEvents CancelButton As Button
     Friend WithEvents NextButton As Button
     Friend WithEvents ButtonToolTips As ToolTip

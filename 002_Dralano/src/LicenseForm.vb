@@ -39,7 +39,7 @@ Public Class LicenseForm
 
         ' get old subs date
         Dim header As Header2
-        header = CipherHelper.ReadHeader()
+        header = CipherHelper.ReadAccountCard()
         partner = header.Offset 'partner
         paidUntil = ValueConverter.DayNumberToDate(header.Flags)
         If paidUntil < Date.Now Then paidUntil = Date.Now
@@ -66,7 +66,7 @@ Public Class LicenseForm
             If n = 50 Then
                 MessageBox.Show(Localization.GetText("w4071", ""))
                 Cursor = Cursors.Default
-                MainForm.ShowView(0)
+                MainForm.ShowOverview(Nothing, Nothing)
                 Cursor = Cursors.Default
                 Exit Sub
             End If
@@ -74,7 +74,7 @@ Public Class LicenseForm
 
         ' set partner
         Try
-            Dim e5 As HtmlElement = PageBrowser.Document.GetElementById("rdo0" & partner.ToString)
+            Dim e5 As HtmlBrowser.Element = PageBrowser.Document.GetElementById("rdo0" & partner.ToString)
             e5.SetAttribute("Checked", "True")
 
         Catch ex As Exception
@@ -89,7 +89,7 @@ Public Class LicenseForm
 
         Close()
         Dispose()
-        MainForm.RefreshView(Nothing, Nothing)
+        MainForm.ShowOverview(Nothing, Nothing)
 
     End Sub
 
@@ -106,13 +106,13 @@ Public Class LicenseForm
         If PageBrowser.Document Is Nothing Then
             Close()
             Dispose()
-            MainForm.RefreshView(Nothing, Nothing)
+            MainForm.ShowOverview(Nothing, Nothing)
             Exit Sub
         End If
 
         ' get partner
         Dim selectedPartner As Integer = 0
-        Dim rad As HtmlElement = Nothing
+        Dim rad As HtmlBrowser.Element = Nothing
 
         For n = 0 To 4
             rad = PageBrowser.Document.GetElementById("rdo0" & n.ToString)
@@ -152,7 +152,7 @@ Public Class LicenseForm
 
         ' security: is server up? get TimeOK use called by A1=
         Dim client As New LicenseClient
-        Dim x1 As String = "x=" & client.Encrypt(pw & AppSettings.DeviceId, False) & "&v=" & DateHelper.GetVersion()
+        Dim x1 As String = "x=" & client.Encrypt(pw & AppSettings.DeviceId, False) & "&v=" & My.Application.Info.Version.ToString
         Dim url As String = "/ott"
         Dim cz As String = ""
         Try
@@ -215,7 +215,7 @@ Public Class LicenseForm
         MessageBox.Show(Localization.GetText("w4070", ""))
 
         ' close form
-        MainForm.ShowView(0)
+        MainForm.ShowOverview(Nothing, Nothing)
         Close()
         Dispose()
 

@@ -44,18 +44,18 @@ Module Localization
         ' GetString without a culture reads CurrentUICulture, so the thread is switched to en-US
         ' for this lookup and restored afterwards.
         System.Threading.Thread.CurrentThread.CurrentUICulture = tmpCultureEn
-        ResourceManager = System.Resources.ResourceManager.CreateFileBasedResourceManager("resource", CStr(Application.StartupPath) & "\Resources", Nothing)
+        ResourceManager = System.Resources.ResourceManager.CreateFileBasedResourceManager("resource", IO.Path.Combine(CStr(Application.StartupPath), "Resources"), Nothing)
         Try
             ret = ResourceManager.GetString(sCode)
         Catch ex As Exception
         End Try
         System.Threading.Thread.CurrentThread.CurrentUICulture = tmpCulture
-        ResourceManager = System.Resources.ResourceManager.CreateFileBasedResourceManager("resource", CStr(Application.StartupPath) & "\Resources", Nothing)
+        ResourceManager = System.Resources.ResourceManager.CreateFileBasedResourceManager("resource", IO.Path.Combine(CStr(Application.StartupPath), "Resources"), Nothing)
         Return ret
     End Function
 
     Public Sub LoadResourceManager()
-        ResourceManager = System.Resources.ResourceManager.CreateFileBasedResourceManager("resource", CStr(Application.StartupPath) & "\Resources", Nothing)
+        ResourceManager = System.Resources.ResourceManager.CreateFileBasedResourceManager("resource", IO.Path.Combine(CStr(Application.StartupPath), "Resources"), Nothing)
     End Sub
 
     Public Sub InitializeLanguage()

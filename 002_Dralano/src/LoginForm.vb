@@ -96,7 +96,7 @@ Public Class LoginForm
                     Dim i As Integer = CryptoSysPKI.Rng.Number(0, 26) 'pw, SALTLEN to change also on change pw
                     Dim r As Byte() = crypt.ComputeHash(System.Text.Encoding.UTF8.GetBytes(l.ToString & SeedText),
                         i + 17, CryptoSysPKI.HashAlgorithm.Sha256) '      first user (this),
-                    u = Chr(i + 97).ToString & crypt.EncryptSuffixIv(l.ToString & Chr(31) & AppConfig.AdminRole & Chr(31) & AppSettings.OwnerUserType.ToString,
+                    u = Chr(i + 97).ToString & crypt.EncryptSuffixIv(l.ToString & Chr(31) & AppConfig.AdminRole & Chr(31) & AppSettings.TemplateLevel.ToString,
                                                             r, "base64") '  and set permissions on first user create
                     ' The record hash is computed over the new encrypted entry and the timestamp
                     ' o, before both are saved together.
@@ -119,9 +119,9 @@ Public Class LoginForm
                         If sa.Length = 3 Then
                             ' Only the first row of the owner type is marked as self. Entries that
                             ' do not split into three parts are shown without any marker.
-                            If sa(2) = AppSettings.OwnerUserType.ToString And nr = 1 Then
+                            If sa(2) = AppSettings.TemplateLevel.ToString And nr = 1 Then
                                 sa(1) = " *   " & sa(1) 'self
-                            ElseIf sa(2) = AppSettings.RemovedUserType.ToString Then
+                            ElseIf sa(2) = AppSettings.GuardianKind.ToString Then
                                 sa(1) = " -   " & sa(1) 'removed
                             End If
                         End If
@@ -248,7 +248,7 @@ Public Class LoginForm
                     End If
                 End If
         End Select
-        SettingsStore.WriteValue("LU", SelectedValue, "", False) '        last user
+        SettingsStore.WriteValue("LastUser", SelectedValue, "", False) '        last user
         ' The caller receives the trimmed passphrase as UTF-8 bytes, not the raw box text.
         ResultBytes = System.Text.Encoding.UTF8.GetBytes(vp) 'pw
         Me.DialogResult = Windows.Forms.DialogResult.OK

@@ -22,7 +22,7 @@ Partial Public Class MainForm
     ' 
     ' Create a new password database.
     '------------------------------------------------------------------------------------------
-    Private Sub CreateDatabase2()
+    Private Sub CreateDatabase2() Handles PasteMenuItem.Click
         Dim sql As String = ""                      ' SQL instruction
         Dim crypto As New EncryptionHelper()        ' CryptoSysPKI functions
         Dim dbKey As Byte()                         ' database encryption key
@@ -33,15 +33,18 @@ Partial Public Class MainForm
 
         RefreshTimer.Stop()
 
-        ' Prompt for filename if none selected yet
-        If AppSettings.DatabasePath = "" And AppSettings.UserName = "" Then
-            DatabaseChooserForm.ShowDialog()
+        ' With no database yet the user chooses first: 1 create (below), 2 open, 3 restore from the
+        ' cloud.
+        If AppSettings.DatabasePath = "" And AppSettings.c3440 = "" Then
+            If DatabaseChoiceForm.ShowDialog() <> DialogResult.OK Then Return
+            If DatabaseChoiceForm.SelectedChoice = 2 Then OpenDatabase("") : Return
+            If DatabaseChoiceForm.SelectedChoice = 3 Then DownloadDatabase_Click(Nothing, Nothing) : Return
         End If
         ' Session state is cleared before any dialog, so an earlier session's data is not carried
         ' over even if creation is cancelled.
         AppSettings.UserLevel = 0                   ' don't know the user yet
-        AppSettings.SessionData = Nothing           ' discard any session plaintext we may have
-        AppSettings.UserName = ""                   ' discard username
+        AppSettings.PrimaryTable = Nothing           ' discard any session plaintext we may have
+        AppSettings.c3440 = ""                   ' discard username
         AppSettings.SessionFileSet = False          ' session file is not specified yet
 
         Try
@@ -52,7 +55,7 @@ Partial Public Class MainForm
         End Try
 
         StatusLabel2.Text = Localization.GetText("w2152", "")
-        UpdateToolbar()
+        UpdateMenuState()
         UpdateMenuVisibility(0)
         ShowOverview(Nothing, Nothing)
         AppSettings.DatabasePath = ShowSaveDatabaseDialog()
@@ -88,8 +91,8 @@ Partial Public Class MainForm
             ' The old file has already been renamed by this point, so cancelling leaves nothing at
             ' the chosen path.
             If .ShowDialog() = DialogResult.Cancel Then
-                AppSettings.SessionData = Nothing
-                AppSettings.UserName = ""
+                AppSettings.PrimaryTable = Nothing
+                AppSettings.c3440 = ""
                 .Dispose()
                 Exit Sub
             End If
@@ -108,20 +111,20 @@ Partial Public Class MainForm
         Dim cobpke As String = crypto.HashToBase64(sessionBuffer, 10437, HashAlgorithm.Sha256)
 
         ' User ID
-        AppSettings.UserName = crypto.HashToHex(sessionBuffer, 10013)
-        Dim cobiu8 As Byte() = System.Text.Encoding.UTF8.GetBytes(AppSettings.UserName)
+        AppSettings.c3440 = crypto.HashToHex(sessionBuffer, 10013)
+        Dim cobiu8 As Byte() = System.Text.Encoding.UTF8.GetBytes(AppSettings.c3440)
         Dim cobui As String = Cnv.ToBase64(crypto.EncryptWithPassword(cobiu8, keyBytes, 32, 7437))
 
         ' Lock user data
-        Dim cobiu8a As Byte() = System.Text.Encoding.UTF8.GetBytes(KeyBuffers.GetLockData())
+        Dim cobiu8a As Byte() = System.Text.Encoding.UTF8.GetBytes(KeyBuffers.GenerateKey())
         Dim cobuh As String = Cnv.ToBase64(crypto.EncryptWithPassword(cobiu8a, keyBytes, 32, 7437))
 
-        AppSettings.KeyCharacters = ExtractKeyCharacters()
+        AppSettings.UserSection = ExtractKeyCharacters()
         AppSettings.SqlitePassFile = ""
-        PrepareWorkspace(AppSettings.DatabasePath, AppSettings.KeyCharacters, False)
+        PrepareWorkspace(AppSettings.DatabasePath, AppSettings.UserSection, False)
 
         ' Database deletion key
-        Dim cobdcl As String = CipherHelper.DeriveDeletionKey(keyBytes, dbKey)
+        Dim cobdcl As String = CipherHelper.WrapKey(keyBytes, dbKey)
 
         ' Database key
         Dim dbHash As Byte() = crypto.ComputeHash(dbKey, 6771, HashAlgorithm.Sha256)
@@ -146,7 +149,7 @@ Partial Public Class MainForm
         Dim record As New CipherHelper.BackupOptions
         record.Fields(0) = factor.ToString()          ' id
         record.Fields(1) = AppConfig.DigitOneText
-        record.Fields(2) = AppSettings.FormatVersion.ToString()
+        record.Fields(2) = AppSettings.TemplateLevel.ToString()
         record.Fields(3) = CurrentKeyHash
         record.Fields(4) = cobdcl
         record.Fields(5) = AppConfig.DigitOneText
@@ -158,8 +161,8 @@ Partial Public Class MainForm
         record.Fields(8) = Cnv.ToBase64(metaKey)
         ' The master record is encrypted under dbHash, which comes from the password; recordKey
         ' and metaKey are only recoverable through it.
-        masterRecord = Cnv.ToBase64(crypto.EncryptWithPassword(CipherHelper.JoinFields(record.Fields, record.FieldCount), dbHash, 32, 7437))
-        sigver = crypto.HashToBase64(System.Text.Encoding.UTF8.GetBytes(factor.ToString() & CurrentKeyHash), AppSettings.HashCycles, HashAlgorithm.Sha256)   ' verifier
+        masterRecord = Cnv.ToBase64(crypto.EncryptWithPassword(CipherHelper.JoinFields(record.Fields, record.FieldIds), dbHash, 32, 7437))
+        sigver = crypto.HashToBase64(System.Text.Encoding.UTF8.GetBytes(factor.ToString() & CurrentKeyHash), AppSettings.HashRounds, HashAlgorithm.Sha256)   ' verifier
 
         ' The schema and the files and master inserts accumulate in one string and run in a single
         ' Execute.
@@ -183,10 +186,10 @@ Partial Public Class MainForm
         ' the next line records rndzz, e.g. "a" means 17 and "c" means 19.
         Dim lsig As Byte() = crypto.ComputeHash(System.Text.Encoding.ASCII.GetBytes(factor.ToString() & rowid.ToString() & stamp.ToString()), rndzz + siglen, HashAlgorithm.Sha256)
         ' ChrW(31) separates fields, so no field value may contain it.
-        Dim srv As String = Chr(rndzz + 97).ToString() & crypto.EncryptSuffixIv(factor.ToString() & ChrW(31) & dbUser & ChrW(31) & AppSettings.FormatVersion.ToString(), lsig, "base64")
+        Dim srv As String = Chr(rndzz + 97).ToString() & crypto.EncryptSuffixIv(factor.ToString() & ChrW(31) & dbUser & ChrW(31) & AppSettings.TemplateLevel.ToString(), lsig, "base64")
 
         ' Master record
-        Dim lhdr As String = record.Fields(0) & ChrW(31) & record.Fields(1) & ChrW(31) & AppSettings.FormatVersion.ToString() & ChrW(31) & dbUser & ChrW(31) & "15" & ChrW(31) & AppConfig.DigitZeroText & ChrW(31) & ChrW(31) & AppConfig.DigitZeroText
+        Dim lhdr As String = record.Fields(0) & ChrW(31) & record.Fields(1) & ChrW(31) & AppSettings.TemplateLevel.ToString() & ChrW(31) & dbUser & ChrW(31) & "15" & ChrW(31) & AppConfig.DigitZeroText & ChrW(31) & ChrW(31) & AppConfig.DigitZeroText
         Dim metaEnc As String = crypto.EncryptSuffixIv(lhdr, metaKey, "base64")                                      ' encrypted meta-data content
         ' metaKey is stored encrypted under recordKey, which itself lives in the master record.
         Dim keyEnc As String = crypto.EncryptSuffixIv(metaKey, recordKey, "base64")
@@ -200,7 +203,7 @@ Partial Public Class MainForm
         AppSettings.LatestRowId = factor                     ' store the latest rowid
         ' The buffer is XORed before being kept, so the session holds it only in that form.
         XorWithSessionKey(sessionBuffer)
-        AppSettings.SessionData = sessionBuffer      ' save session plaintext buffer
+        AppSettings.PrimaryTable = sessionBuffer     ' save session plaintext buffer
 
         AppSettings.RecordKey = DateHelper.ToKeyString(recordKey)   ' store the key we created
 
@@ -217,11 +220,11 @@ Partial Public Class MainForm
         Dim archrow As ULong = Database.GetNowStamp()
         Dim arch0 As String = CipherHelper.EncryptField(today.ToString() & "@0", archrow, -1, Nothing)
 
-        AppSettings.ArchiveKey = DateHelper.RandomKey(15)                ' random archive key for this session
-        Dim archinfo() As String = {AppSettings.FormatVersion.ToString(), AppConfig.AdminRole, DateHelper.FormatStamp(Nothing), crypto.RandomString(4)}
+        AppSettings.ArchiveKey = crypto.RandomString(15)                ' random archive key for this session
+        Dim archinfo() As String = {AppSettings.TemplateLevel.ToString(), AppConfig.AdminRole, DateHelper.SerializeRights(DateHelper.DefaultAuthLevels(15)), crypto.RandomString(4)}
         AppSettings.ArchiveEnabled = True
         ' ChrW(17) separates the user name from the ChrW(31)-joined info fields.
-        Dim arch1 As String = AppSettings.UserName & ChrW(17) & Join(archinfo, ChrW(31))
+        Dim arch1 As String = AppSettings.c3440 & ChrW(17) & Join(archinfo, ChrW(31))
         Dim arch1e As String = crypto.EncryptWithMetadata(arch1, archrow, -1, Nothing)
 
         ' The archive row reuses the timestamp of the files and master rows.
@@ -242,7 +245,7 @@ Partial Public Class MainForm
         StatusLabel2.Text = Localization.GetText("w0155", "") & ": " & AppSettings.DatabasePath
         StatusLabel.Text = Localization.GetText(4529, "") & ": " & dbUser
 
-        UpdateToolbar()                             ' update main form toolbar
+        UpdateMenuState()                           ' update main form toolbar
         Me.Cursor = Cursors.Default
 
         With HtmlMessageForm
@@ -255,7 +258,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub MdiChildActivated(ByVal sender As Object, ByVal e As System.EventArgs) Handles OpenMenuItem.Click, OpenToolButton.Click
+    Private Sub MdiChildActivated(ByVal sender As Object, ByVal e As System.EventArgs) Handles FindMenuItem.Click, OpenButton.Click
         CloseActiveChild(Me.ActiveMdiChild)
         OpenDatabase("")
 

@@ -30,16 +30,16 @@ Partial Public Class MainForm
         RefreshTimer.Stop()
         ShowOverview(Nothing, Nothing)
         ' Flush cached database if any
-        If Len(AppSettings.DatabasePassword) > 0 Then
-            AppSettings.FlushDatabase(0, True)
+        If Len(AppSettings.c3440) > 0 Then
+            AppSettings.CloseDatabase(0, True)
         End If
         AppSettings.PrimaryTable = Nothing
-        AppSettings.DatabasePassword = "" ' Discard password
-        AppSettings.SessionUserId = 0  ' And sessionid since we are logging out
+        AppSettings.c3440 = "" ' Discard password
+        AppSettings.CurrentUserId = 0  ' And sessionid since we are logging out
         AppSettings.SaveFailCount = 0  ' Reset number of save fails to 0
         UpdateMenuVisibility(0)
         AppSettings.ShowAllTabs = True  ' Reset flag to show all tabs on re-login
-        CloseAllTabs() ' Close all tabs
+        HideFeatureButtons() ' Close all tabs
         StatusLabel2.Text = Localization.GetText("w2152", "")
         StatusLabel.Text = Localization.GetText(4523, "")
         Dim MainFileDirectory As String = SettingsStore.GetValue("MainFileDirectory",
@@ -86,13 +86,13 @@ Partial Public Class MainForm
                     GoTo CleanUp
                 End If
                 If dbVersion < 10 Or dbVersion < AppSettings.RequiredDbVersion Then
-                    My.Forms.ProgressForm.labMsg.Text = "Backup old database"
+                    My.Forms.WaitMessageForm.labMsg.Text = "Backup old database"
                     Application.DoEvents()
                     DateHelper.BackupFile(fileName, False, True)
                     CipherHelper.UpgradeDatabase(AppSettings.RequiredDbVersion)
-                    My.Forms.ProgressForm.labMsg.Text = ""
+                    My.Forms.WaitMessageForm.labMsg.Text = ""
                     Application.DoEvents()
-                    My.Forms.ProgressForm.Close()
+                    My.Forms.WaitMessageForm.Close()
                 End If
                 Dim dbInfoColIndexes As String = AppConfig.GetConstantText(335)
                 Database.EnsureColumn("w", 2, dbInfoColIndexes, AppConfig.DigitZeroText)
@@ -128,7 +128,7 @@ Partial Public Class MainForm
                     .PathText = AppSettings.DatabasePath
                     If .ShowDialog = DialogResult.Cancel Then
                         AppSettings.PrimaryTable = Nothing
-                        AppSettings.DatabasePassword = ""
+                        AppSettings.c3440 = ""
                         .Dispose()
                         Exit Sub
                     Else
@@ -155,14 +155,14 @@ Partial Public Class MainForm
                 Dim t_rowi As DataRow = Nothing
                 sSQL = AppConfig.GetQueryByKey("c4501") & uid.ToString
                 Dim userTable As DataTable = Database.QueryTable(sSQL, "")
-                If userTable.Rows.Count = 0 Then Exit Sub
+                If userTable.Rows.Count = 0 Then GoTo CleanUp
                 t_rowi = userTable.Rows(0)
                 Dim sFirstName As String = ""
                 Dim sLastName As String = ""
                 Dim sAuthorityId As String = ""
                 Dim se15 As String = ""
                 Dim dictPWenc As New CipherHelper.BackupOptions
-                If t_rowi("f").ToString = crypto.HashToBase64(Encoding.UTF8.GetBytes(uid.ToString & CurrentKeyHash), AppSettings.UserHashRounds, HashAlgorithm.Sha256) Then
+                If t_rowi("f").ToString = crypto.HashToBase64(Encoding.UTF8.GetBytes(uid.ToString & CurrentKeyHash), AppSettings.HashRounds, HashAlgorithm.Sha256) Then
                     ' OK pw good:
                     sFirstName = t_rowi("s").ToString
                     sLastName = t_rowi("o").ToString
@@ -208,10 +208,10 @@ Partial Public Class MainForm
                             p16mdec = crypto.DecryptWithPassword(o15, dbk, 32, 7437)
                         End If
                         dbk = Nothing
-                        AppSettings.DatabasePassword = Encoding.UTF8.GetString(s15dec) ' p15
-                        AppSettings.PasswordMask = crypto.HashStringWithAlgorithmOne(AppSettings.DatabasePassword, 7) ' p15msk
+                        AppSettings.c3440 = Encoding.UTF8.GetString(s15dec) ' p15
+                        AppSettings.PasswordMask = crypto.HashStringWithAlgorithmOne(AppSettings.c3440, 7) ' p15msk
                         AppSettings.KeyHashHex = crypto.HashToHex(s15dec, 3791)
-                        AppSettings.KeyCharacters = ExtractKeyCharacters()
+                        AppSettings.UserSection = ExtractKeyCharacters()
                         Array.Copy(p16mdec, 0, KeyBuffers.Iv, 0, 16)
                         Array.Copy(p16mdec, 16, KeyBuffers.Key, 0, 48)
 
@@ -219,18 +219,18 @@ Partial Public Class MainForm
                         Dim se16() As Byte = Nothing
                         If oldstyleflag = 1 And dictPWenc.Fields(5) = AppConfig.DigitOneText Then
                             If dictPWenc.Fields(7).Length < 30 Then
-                                dictPWenc.Fields(2) = AppSettings.CreatorId.ToString
+                                dictPWenc.Fields(2) = AppSettings.TemplateLevel.ToString
                                 Dim l16() As Byte = crypto.GenerateRandomBytes(32, 0)
                                 dictPWenc.Fields(7) = Cnv.ToBase64(l16)
                                 se16 = crypto.GenerateRandomBytes(32, 0)
                                 dictPWenc.Fields(8) = Cnv.ToBase64(se16)
-                                s15_e = dictPWenc.Fields(0) & Chr(31) & dictPWenc.Fields(1) & Chr(31) & AppSettings.CreatorId.ToString & Chr(31) & AppConfig.AdminRole & Chr(31) & "15" & Chr(31) & AppConfig.DigitZeroText & AppConfig.DigitZeroText
+                                s15_e = dictPWenc.Fields(0) & Chr(31) & dictPWenc.Fields(1) & Chr(31) & AppSettings.TemplateLevel.ToString & Chr(31) & AppConfig.AdminRole & Chr(31) & "15" & Chr(31) & AppConfig.DigitZeroText & AppConfig.DigitZeroText
                                 sFirstName = crypto.EncryptSuffixIv(s15_e, se16, "base64")
                                 sLastName = crypto.EncryptSuffixIv(se16, l16, "base64")
                                 saltOffset = Rng.Number(0, 26)
                                 frnd = 17
                                 p17enc = crypto.ComputeHash(Encoding.ASCII.GetBytes(uid.ToString & t_idE.ToString & dtNow.ToString), saltOffset + frnd, HashAlgorithm.Sha256)
-                                sAuthorityId = Chr(saltOffset + 97).ToString & crypto.EncryptSuffixIv(uid.ToString & Chr(31) & soldpw & Chr(31) & AppSettings.CreatorId.ToString, p17enc, "base64")
+                                sAuthorityId = Chr(saltOffset + 97).ToString & crypto.EncryptSuffixIv(uid.ToString & Chr(31) & soldpw & Chr(31) & AppSettings.TemplateLevel.ToString, p17enc, "base64")
                                 ' Insert into database:
                                 Dim encFields As String = Cnv.ToBase64(crypto.EncryptWithPassword(CipherHelper.JoinFields(dictPWenc.Fields, dictPWenc.FieldIds), sharedKey, 32, 7437))
                                 Dim sk16 As String = Database.GetRecordHash(uid, dtNow, encFields, "", sFirstName, "", sLastName)
@@ -238,7 +238,7 @@ Partial Public Class MainForm
                                 Database.Execute(sa, True, "")
                             End If
                         End If
-                        AppSettings.ExpiryTime = DateHelper.BytesToDate(Cnv.FromBase64(dictPWenc.Fields(7)))
+                        AppSettings.RecordKey = DateHelper.ToKeyString(Cnv.FromBase64(dictPWenc.Fields(7)))
                         frnd = Asc(sAuthorityId.Substring(0, 1)) - 97
                         p17enc = crypto.ComputeHash(Encoding.UTF8.GetBytes(uid.ToString & pwchars), frnd + 17, HashAlgorithm.Sha256)
                         Dim sk17 As String() = crypto.DecryptSuffixIv(sAuthorityId.Substring(1), p17enc, "base64").Split(Chr(31))
@@ -257,7 +257,7 @@ Partial Public Class MainForm
                             sk15 = s15_e.Split(Chr(31))
                         End If
                         authCode = CInt(sk15(2))
-                        AppSettings.IsCreator = authCode = AppSettings.CreatorId
+                        AppSettings.IsCreator = authCode = AppSettings.TemplateLevel
                         AppSettings.IsAdmin = dictPWenc.Fields(1) = AppConfig.DigitOneText
                         AppSettings.g_bAdminNotCreator = AppSettings.IsCreator And (Not AppSettings.IsAdmin)
                         AppSettings.IsChiefExaminer = sk15(2) = AppSettings.ChiefExaminerId.ToString
@@ -296,11 +296,11 @@ Partial Public Class MainForm
                                 End
                             End If
                         End If
-                        AppSettings.SessionUserId = uid
+                        AppSettings.CurrentUserId = uid
                         AppSettings.DefaultTag = CInt(dictPWenc.Fields(1))
                         XorWithSessionKey(DecDBKey)
                         AppSettings.PrimaryTable = DecDBKey
-                        PrepareWorkspace(fileName, AppSettings.KeyCharacters, False)
+                        PrepareWorkspace(fileName, AppSettings.UserSection, False)
                         ProcessStoredBlocks(AppSettings.DatabasePath)
                         BackgroundLoader.RunWorkerAsync(1)
                         SettingsStore.SetValue("LastOpenDatabase", AppSettings.DatabasePath, "", True)
@@ -318,9 +318,9 @@ Partial Public Class MainForm
                                 If sOldOrgSec = "" Then
                                     If dictPWenc.Fields(5) = AppConfig.DigitOneText Then
                                         AppSettings.AuthLevels = DateHelper.DefaultAuthLevels(15)
-                                        Dim new_orgsecond() As String = {AppSettings.CreatorId.ToString, AppConfig.AdminRole, DateHelper.NowText(Nothing), crypto.RandomString(4)}
+                                        Dim new_orgsecond() As String = {AppSettings.TemplateLevel.ToString, AppConfig.AdminRole, DateHelper.SerializeRights(DateHelper.DefaultAuthLevels(15)), crypto.RandomString(4)}
                                         AppSettings.CanWrite = True
-                                        sDec = AppSettings.DatabasePassword & Chr(17) & Join(new_orgsecond, Chr(31))
+                                        sDec = AppSettings.c3440 & Chr(17) & Join(new_orgsecond, Chr(31))
                                         sOldOrgSec = crypto.EncryptWithMetadata(sDec, idOldOrgSec, -1, Nothing)
                                         Dim new_encrypt As String = Database.GetRecordHash(idOldOrgSec, dtNow, "", "", sOldOrgSec, "", "")
                                         Dim new_update As String = Database.BuildSaveSql("s='" & sOldOrgSec & "',t='" & new_encrypt & "'", idOldOrgSec, 3, 0, dtNow)
@@ -342,7 +342,7 @@ Partial Public Class MainForm
                                 End If
                             End While
                             Dim sections() As String = sDec.Split(Chr(17))
-                            If sections(0) <> AppSettings.DatabasePassword Then
+                            If sections(0) <> AppSettings.c3440 Then
                                 AppConfig.ShowFatalError("p3-s2")
                             End If
                             ' 1 or more authority code(s):
@@ -356,7 +356,7 @@ Partial Public Class MainForm
                                         Try
                                             AppSettings.CanWrite = parts(3).Length = 4  ' Writable flag now
                                         Catch ex As Exception
-                                            AppSettings.CanWrite = authCode = AppSettings.CreatorId
+                                            AppSettings.CanWrite = authCode = AppSettings.TemplateLevel
                                         End Try
                                         Exit For
                                     End If
@@ -381,56 +381,57 @@ Partial Public Class MainForm
                         StatusLabel.Text = Localization.GetText(4529, "") & ": " & soldpw
                         AppSettings.LoadUserSettings(uid) ' Loads user's settings for them
                         If Not AppConfig.IsClosing Then
-                            AppSettings.ShowAllTabs = AppSettings.UserSettings(30) = AppConfig.DigitOneText
-                            If AppSettings.ShowAllTabs And AppSettings.UserSettings(31).ToString = AppConfig.DigitOneText Then
+                            AppSettings.ShowAllTabs = AppSettings.Values(30) = AppConfig.DigitOneText
+                            If AppSettings.ShowAllTabs And AppSettings.Values(31).ToString = AppConfig.DigitOneText Then
                                 Refresher.CheckOverride(False)
                             End If
 
                             DateHelper.Logg.Log(AppConfig.GetConstantText(337))
                         End If
 
-                        Dim ti3 As String = AppSettings.UserSettings(36)
+                        Dim ti3 As String = AppSettings.Values(36)
                         Try
                             UpdateToolbarVisibility()
                         Catch ex As Exception
                             MessageBox.Show(AppConfig.GetConstantText(338))
-                            Exit Sub
+                            GoTo CleanUp
                         End Try
 
                         AddHandler Application.Idle, AddressOf OnIdleUpdate
-                        Dim interval_min As Integer = CInt(AppSettings.UserSettings(0))
+                        Dim interval_min As Integer = CInt(AppSettings.Values(0))
                         AutoLockTimer.Interval = interval_min * 60000
-                        If interval_min > 0 And AppSettings.UserSettings(25) <> AppConfig.DigitZeroText Then AutoLockTimer.Enabled = True Else AutoLockTimer.Enabled = False
+                        If interval_min > 0 And AppSettings.Values(25) <> AppConfig.DigitZeroText Then AutoLockTimer.Enabled = True Else AutoLockTimer.Enabled = False
 
                         AppSettings.CanWrite = AppSettings.CanWrite Or AppSettings.IsChiefExaminer
 
-                        AppSettings.UserSettings(23) = AppSettings.UserSettings(41)
-                        AppSettings.FullMenu = AppSettings.UserSettings(23).ToString = AppConfig.DigitOneText And AppSettings.CanWrite Or AppSettings.IsChiefExaminer
+                        AppSettings.Values(23) = AppSettings.Values(41)
+                        AppSettings.FullMenu = AppSettings.Values(23).ToString = AppConfig.DigitOneText And AppSettings.CanWrite Or AppSettings.IsChiefExaminer
 
-                        AppSettings.ReadOnlyMode = AppSettings.UserSettings(38) = AppConfig.DigitOneText And Not AppSettings.IsCreator
-                        AppSettings.ReadOnlyMode = AppSettings.ReadOnlyMode Or (r4 = 0)
+                        AppSettings.IsReadOnly = AppSettings.Values(38) = AppConfig.DigitOneText And Not AppSettings.IsCreator
+                        AppSettings.IsReadOnly = AppSettings.IsReadOnly Or (r4 = 0)
 
                         NextToolButton.Visible = AppSettings.FullMenu And AppSettings.CanWrite
                         PreviousToolButton.Visible = (Not AppSettings.FullMenu) And AppSettings.CanWrite
                         LogMenuItem2.Enabled = AppSettings.FullMenu And AppSettings.CanWrite
                         LogMenuItem2.Visible = AppSettings.CanWrite And AppSettings.CanWrite
-                        LockButton.Visible = Not AppSettings.ReadOnlyMode And AppSettings.CanWrite And Not AppSettings.IsChiefExaminer
-                        ExportMenuItem.Visible = (Not AppSettings.ReadOnlyMode And Not AppSettings.IsChiefExaminer) And AppSettings.CanWrite
-                        OptionsMenuItem2.Visible = Not AppSettings.ReadOnlyMode Or AppSettings.CanWrite
+                        LockButton.Visible = Not AppSettings.IsReadOnly And AppSettings.CanWrite And Not AppSettings.IsChiefExaminer
+                        ExportMenuItem.Visible = (Not AppSettings.IsReadOnly And Not AppSettings.IsChiefExaminer) And AppSettings.CanWrite
+                        OptionsMenuItem2.Visible = Not AppSettings.IsReadOnly Or AppSettings.CanWrite
                         BackupMenuItem2.Enabled = True
+                        UpdateMenuState()
 
                         If r4 = 2 Then GoTo CleanUp
                         Dim opt As Byte = 0, method As Byte = 0
                         Try
-                            opt = CByte(AppSettings.UserSettings(5))
+                            opt = CByte(AppSettings.Values(5))
                             If opt > 0 Then
-                                method = CByte(AppSettings.UserSettings(4))
-                                method = CByte(AppSettings.UserSettings(4))
+                                method = CByte(AppSettings.Values(4))
+                                method = CByte(AppSettings.Values(4))
                             End If
                         Catch ex As Exception
                             method = 0
                         End Try
-                        BackupSetupInf(method)
+                        SwitchView(method)
                         BackupManager.Initialize()
                         RefreshTimer.Start()
                         StatusTimer.Start()
@@ -440,7 +441,7 @@ Partial Public Class MainForm
         End If
 
 CleanUp:
-        CloseAllTabs()
+        HideFeatureButtons()
         Me.Cursor = Cursors.Default
     End Sub
 
@@ -475,11 +476,21 @@ CleanUp:
 
     Private Function ExtractKeyCharacters() As String
         Dim sb As New StringBuilder
-        For z As Integer = 0 To AppSettings.DatabasePassword.Length - 1 Step 8
-            sb.Append(AppSettings.DatabasePassword.Substring(z, 1))
+        For z As Integer = 0 To AppSettings.c3440.Length - 1 Step 8
+            sb.Append(AppSettings.c3440.Substring(z, 1))
         Next
         Return sb.ToString
     End Function
+
+    ''' <summary>
+    ''' Masks the session key table in place with AppSettings.SecondaryTable; EncryptionHelper.DeriveKey
+    ''' takes the mask off again byte by byte.
+    ''' </summary>
+    Private Sub XorWithSessionKey(ByVal buffer() As Byte)
+        For i As Integer = 0 To buffer.Length - 1
+            buffer(i) = buffer(i) Xor AppSettings.SecondaryTable(i Mod AppSettings.SecondaryTable.Length)
+        Next
+    End Sub
 
     Private Sub ResetRecordIndex()
         Dim nLastDays As Integer = 0
@@ -495,7 +506,7 @@ CleanUp:
 
     Private Sub SaveExpiryLocally(ByVal clic As Header2)
         Dim row As ULong = Database.QueryId(AppConfig.ParamThreeFilter, "", False)
-        CipherHelper.SaveExpiry(row, clic.Flags, clic.Offset, 15)
+        CipherHelper.SaveAccountCard(row, clic.Flags, clic.Offset, 15)
     End Sub
 
 End Class

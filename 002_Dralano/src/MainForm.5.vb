@@ -133,12 +133,12 @@ Partial Public Class MainForm
 
     Public Sub UpdateToolbarVisibility()
         'visibiliy of buttons
-        Dim userRights As String = AppSettings.UserRights(36).ToString
+        Dim userRights As String = AppSettings.Values(36).ToString
         Dim rights As Dictionary(Of Integer, Integer)
 
         If AppSettings.UseAdvancedRights = True Then
             'advanced permissions
-            rights = AppSettings.ParseRights(userRights.Substring(1))
+            rights = AppSettings.c0096(userRights.Substring(1))
             ' Each toolbar button and the menu item with the same number always share visibility;
             ' number 13 also needs ExtendedMode.
             FeatureToolButton12.Visible = rights(12) = 1
@@ -182,8 +182,8 @@ Partial Public Class MainForm
             FeatureMenuItem70.Visible = AppSettings.FeatureRights(70) > 0
             FeatureMenuItem30.Visible = AppSettings.FeatureRights(30) > 0
         End If
-        AboutMenuItem.Visible = AppSettings.ShowAdminItems
-        ExportMenuItem.Visible = AppSettings.ShowAdminItems
+        AboutMenuItem.Visible = AppSettings.IsAdmin
+        ExportMenuItem.Visible = AppSettings.IsAdmin
         FooterSeparator.Visible = ExportMenuItem.Visible
         'remote control
         ' we are software server or we have permission to remote
@@ -201,7 +201,7 @@ Partial Public Class MainForm
         End ' end app
     End Sub
 
-    Private Sub OnNewDatabaseClick(sender As Object, e As EventArgs) Handles NewDatabaseButton.Click
+    Private Sub OnNewDatabaseClick(sender As Object, e As EventArgs) Handles SaveButton.Click
         Dim dialog As New SaveFileDialog
         dialog.Title = Localization.GetText("w2647", "New database")
         dialog.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
@@ -211,27 +211,27 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Private Sub OnCloseClick(sender As Object, e As EventArgs) Handles ExitButton.Click
+    Private Sub OnCloseClick(sender As Object, e As EventArgs) Handles BulletButton.Click
         'exit button
         Me.Close()
     End Sub
 
-    Private Sub OnPlaceholderClick(sender As Object, e As EventArgs) Handles CutButton.Click
+    Private Sub OnPlaceholderClick(sender As Object, e As EventArgs) Handles WindowMenuItem.Click
         'cut button
     End Sub
 
-    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles CopyButton.Click
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles HelpTopicsMenuItem.Click
         'copy button
         If ActiveFormCode = 14 Then
             NotesForm.NoteBrowser.Document.ExecCommand("Copy", False, Nothing)
         End If
     End Sub
 
-    Private Sub OnBlankClick(sender As Object, e As EventArgs) Handles PasteButton.Click
+    Private Sub OnBlankClick(sender As Object, e As EventArgs) Handles CheckForUpdatesMenuItem.Click
         'paste button
     End Sub
 
-    Private Sub OnOptionsClick(sender As Object, e As EventArgs) Handles ImportKeyButton.Click
+    Private Sub OnOptionsClick(sender As Object, e As EventArgs)
         'pki pub import button
         If AppSettings.PrimaryTable Is Nothing Then Exit Sub
         KeyImportForm.ShowDialog()
@@ -363,7 +363,7 @@ Partial Public Class MainForm
         End With
     End Sub
 
-    Private Sub OnRefreshClick(sender As Object, e As EventArgs) Handles HelpToolButton.Click
+    Private Sub OnRefreshClick(sender As Object, e As EventArgs) Handles HelpButton.Click
         ' help
         ShowOverview(Nothing, Nothing)
     End Sub
@@ -492,10 +492,10 @@ Partial Public Class MainForm
                 ' Raised before encrypting so each record's own id goes into its encryption and
                 ' both hashes.
                 recordId += 1
-                encryptedFields = CipherHelper.EncryptFields(packet.Fields, packet.KeyBytes, recordId, Nothing)
+                encryptedFields = CipherHelper.EncryptRecord(packet.Fields, packet.KeyBytes, recordId, Nothing)
                 ' The field hash covers fields 0-2 only; the website text in field 3 is not part
                 ' of it.
-                fieldsHash = CipherHelper.HashFields(packet.Fields(0) & packet.Fields(1) & packet.Fields(2), recordId, -1, Nothing)
+                fieldsHash = CipherHelper.EncryptField(packet.Fields(0) & packet.Fields(1) & packet.Fields(2), recordId, -1, Nothing)
                 recordHash = Database.ComputeRecordHash(recordId, timestamp, encryptedFields, fieldsHash, "", "", "", "")
                 sqlBuilder.Append(Database.BuildSaveSql("b='" & encryptedFields & "', f='" & fieldsHash & "',t='" & recordHash & "', x=0, k=0, i=0, j=0, y=0, q=0, g=2", recordId, 15, 0, timestamp))
             Next
@@ -503,8 +503,8 @@ Partial Public Class MainForm
             packet.Fields(2) = examplePrefix & Localization.GetText("w2695", "") '"Constructor"
             packet.Fields(3) = Localization.GetText("w2696", "") & " AA50505"
             recordId += 1
-            encryptedFields = CipherHelper.EncryptFields(packet.Fields, packet.KeyBytes, recordId, Nothing)
-            fieldsHash = CipherHelper.HashFields(packet.Fields(0) & packet.Fields(1) & packet.Fields(2), recordId, -1, Nothing)
+            encryptedFields = CipherHelper.EncryptRecord(packet.Fields, packet.KeyBytes, recordId, Nothing)
+            fieldsHash = CipherHelper.EncryptField(packet.Fields(0) & packet.Fields(1) & packet.Fields(2), recordId, -1, Nothing)
             recordHash = Database.ComputeRecordHash(recordId, timestamp, encryptedFields, fieldsHash, "", "", "", "")
             ' k stores a day number counted from 4/28/1989; this reminder falls 14 days after
             ' today.
@@ -512,16 +512,16 @@ Partial Public Class MainForm
             packet.Fields(2) = examplePrefix & Localization.GetText("w2697", "") '"Secret code"
             packet.Fields(3) = Localization.GetText("w2698", "") & " 123456"
             recordId += 1
-            encryptedFields = CipherHelper.EncryptFields(packet.Fields, packet.KeyBytes, recordId, Nothing)
-            fieldsHash = CipherHelper.HashFields(packet.Fields(0) & packet.Fields(1) & packet.Fields(2), recordId, -1, Nothing)
+            encryptedFields = CipherHelper.EncryptRecord(packet.Fields, packet.KeyBytes, recordId, Nothing)
+            fieldsHash = CipherHelper.EncryptField(packet.Fields(0) & packet.Fields(1) & packet.Fields(2), recordId, -1, Nothing)
             recordHash = Database.ComputeRecordHash(recordId, timestamp, encryptedFields, fieldsHash, "", "", "", "")
             ' This reminder falls 60 days after today.
             sqlBuilder.Append(Database.BuildSaveSql("b='" & encryptedFields & "', f='" & fieldsHash & "',t='" & recordHash & "', x=1, k=" & DateHelper.ToDayNumber(DateAdd(DateInterval.Day, 60, Now.Date), #4/28/1989#) & ", i=0, j=0, y=1, q=1, g=1", recordId, 15, 0, timestamp))
             packet.Fields(2) = examplePrefix & Localization.GetText("w2699", "") '"Credit Agency"
             packet.Fields(3) = "AXA, " & Localization.GetText("w2700", "") & " 2323232323"
             recordId += 1
-            encryptedFields = CipherHelper.EncryptFields(packet.Fields, packet.KeyBytes, recordId, Nothing)
-            fieldsHash = CipherHelper.HashFields(packet.Fields(0) & packet.Fields(1) & packet.Fields(2), recordId, -1, Nothing)
+            encryptedFields = CipherHelper.EncryptRecord(packet.Fields, packet.KeyBytes, recordId, Nothing)
+            fieldsHash = CipherHelper.EncryptField(packet.Fields(0) & packet.Fields(1) & packet.Fields(2), recordId, -1, Nothing)
             recordHash = Database.ComputeRecordHash(recordId, timestamp, encryptedFields, fieldsHash, "", "", "", "")
             'debt close every 2th month
             sqlBuilder.Append(Database.BuildSaveSql("b='" & encryptedFields & "', f='" & fieldsHash & "',t='" & recordHash & "', x=1, k=" & DateHelper.ToDayNumber(DateSerial(Now.Year, Now.Month + 1, 1), #4/28/1989#) & ", i=0, j=0, y=1, q=2, g=1", recordId, 15, 0, timestamp))

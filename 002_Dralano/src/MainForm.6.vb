@@ -161,8 +161,8 @@ Partial Public Class MainForm
     ''' Both buttons open the budget view. The access and database checks return before
     ''' SuspendLayout, so every suspend here is matched by the ResumeLayout at the end.
     ''' </summary>
-    Private Sub ShowBudgetCategory(sender As Object, e As EventArgs) Handles BudgetToolButton.Click, AlignLeftButton.Click
-        If AppSettings.ModuleAccess(17) = 0 Then Return
+    Private Sub ShowBudgetCategory(sender As Object, e As EventArgs) Handles AlignLeftButton.Click
+        If AppSettings.FeatureRights(17) = 0 Then Return
         If Not ValidateDatabaseSelected() Then Return
         Me.SuspendLayout()
         Dim frm As Form = BudgetForm
@@ -192,7 +192,7 @@ Partial Public Class MainForm
         Else
             ' An empty list with write access resets startup entry 2 to the zero text. Without
             ' write access the overview is shown and the toolbar is re-enabled.
-            If HasWriteAccess() Then
+            If AppSettings.CanWrite Then
                 SetViewState(True, False)
                 AppSettings.StartupValues(2) = AppConfig.DigitZeroText
             Else
@@ -202,6 +202,16 @@ Partial Public Class MainForm
             End If
         End If
         Me.ResumeLayout()
+    End Sub
+
+    ''' <summary>
+    ''' Budget without an account: the category picker and its edit button follow editable, so an
+    ''' account can be added; busy keeps the view bar locked.
+    ''' </summary>
+    Private Sub SetViewState(editable As Boolean, busy As Boolean)
+        CategoryCombo.Visible = editable
+        EditButton.Visible = editable And Not AppSettings.IsReadOnly
+        MainToolStrip2.Enabled = Not busy
     End Sub
 
     ''' <summary>
@@ -229,7 +239,7 @@ Partial Public Class MainForm
     ''' Code 0 hides all category menus, and clearing DataSource empties the picker so no list from
     ''' the previous view remains.
     ''' </summary>
-    Public Sub ShowOverview(sender As Object, e As EventArgs) Handles ExtraToolButton.Click
+    Public Sub ShowOverview(sender As Object, e As EventArgs) Handles ExtraToolButton.Click, AboutMenuItem3.Click
         Dim frm As Form = OverviewForm
         HideFeatureButtons()
         ExtraToolButton.Checked = True
@@ -493,10 +503,10 @@ Partial Public Class MainForm
 
 
         Dim v As String = ""
-        If FolderSelectForm.ShowDialog = Windows.Forms.DialogResult.OK Then
-            v = AppSettings.SelectedFolder & "\".Replace("\\", "\")
-        ElseIf Not AppSettings.SelectedFolder = "" AndAlso Directory.Exists(AppSettings.SelectedFolder) Then
-            v = AppSettings.SelectedFolder & "\".Replace("\\", "\")
+        If CloudFolderForm.ShowDialog = Windows.Forms.DialogResult.OK Then
+            v = AppSettings.DataFolder & "\".Replace("\\", "\")
+        ElseIf Not AppSettings.DataFolder = "" AndAlso Directory.Exists(AppSettings.DataFolder) Then
+            v = AppSettings.DataFolder & "\".Replace("\\", "\")
         Else
             v = System.Environment.GetFolderPath(Environment.SpecialFolder.Personal)
         End If
@@ -511,7 +521,7 @@ Partial Public Class MainForm
     End Function
 
 
-    Private Sub OnExitClicked(sender As Object, e As EventArgs) Handles ExitMenuItem.Click
+    Private Sub OnExitClicked(sender As Object, e As EventArgs) Handles UndoMenuItem.Click
         Me.Close()
     End Sub
 
@@ -546,7 +556,7 @@ Partial Public Class MainForm
             Case 16, 17
                 ' Codes 16 and 17 need write access; 17 opens the dialog with ParentId -1, 16 with
                 ' 0.
-                If Not HasWriteAccess() Then Exit Sub
+                If Not AppSettings.CanWrite Then Exit Sub
 
                 With CategoryForm
                     .CategoryType = Me.ActiveFormCode
@@ -584,7 +594,7 @@ Partial Public Class MainForm
         End Select
         LoadCategoryItems()
         ' The budget view is also redrawn after its list is rebuilt.
-        If ActiveFormCode = 17 Then RefreshBudgetView(Nothing, Nothing)
+        If ActiveFormCode = 17 Then BudgetForm.RefreshCategoryBudget()
     End Sub
 
 End Class

@@ -87,18 +87,18 @@ Partial Public Class MainForm
         ' are re-enabled.
         Select Case ActiveFormCode
             Case 11
-                ContactsForm.RefreshList(-1)
+                ContactsForm.LoadContacts(-1)
             Case 12
-                CalendarForm.RefreshCalendar()
+                CalendarForm.RefreshView(-1)
             Case 15
-                TasksForm.RefreshList()
+                TaskListForm.ReloadTasks()
             Case 14
-                MemoForm.RefreshList()
+                NotesForm.LoadNoteList()
             Case 13
                 If Not loggedIn Then
                     ShowOverview(Nothing, Nothing)
                 Else
-                    DiaryForm.ShowEntries()
+                    DiaryForm.LoadEntriesForDate()
                 End If
             Case 16
                 If Not loggedIn Then
@@ -108,7 +108,7 @@ Partial Public Class MainForm
                     ShowOverview(Nothing, Nothing)
                 End If
             Case 17
-                BudgetForm.RefreshBudget()
+                BudgetForm.ApplyTabView()
             Case 70
                 If Not loggedIn Then
                     ShowOverview(Nothing, Nothing)
@@ -118,6 +118,19 @@ Partial Public Class MainForm
 
     End Sub
 
+    ''' <summary>
+    ''' Application.Idle while a session is open: a mouse move since the last idle restarts the
+    ''' auto-lock countdown.
+    ''' </summary>
+    Private Sub OnIdleUpdate(sender As Object, e As EventArgs)
+        If Control.MousePosition = _lastMouseLocation Then Return
+        _lastMouseLocation = Control.MousePosition
+        If AutoLockTimer.Enabled Then
+            AutoLockTimer.Stop()
+            AutoLockTimer.Start()
+        End If
+    End Sub
+
     Private Sub MainForm_MdiChildActivate(sender As Object, e As EventArgs) Handles Me.MdiChildActivate
 
     End Sub
@@ -125,7 +138,7 @@ Partial Public Class MainForm
     Public Function VerifyKey() As Boolean
         Dim bToProceed As Boolean = False
         Dim strActualHash As String = ""
-        Dim b() As Byte = DateHelper.GetKeyBytes("", "", "", False, False, False)
+        Dim b() As Byte = DateHelper.PromptPassword("", "", "", False, False, False)
         ' A key shorter than 8 bytes fails without a message or delay.
         If b.Length < 8 Then
             Return bToProceed
@@ -148,7 +161,7 @@ Partial Public Class MainForm
         ' The keys must match the control names exactly. A button wired to this handler without an
         ' entry throws KeyNotFoundException.
         Dim dctToolbarButton As New Generic.Dictionary(Of String, Integer) From {{"ModeButtonA", 1}, {"ModeButtonB", 5}, {"ModeButtonC", 7}, {"CloseButton", 42}, {"OptionalButton", 0}}
-        CalendarForm.SetViewMode(dctToolbarButton(objButton.Name), 0, #1/1/1800#)
+        CalendarForm.RefreshView(dctToolbarButton(objButton.Name), 0, #1/1/1800#)
     End Sub
 
     Private Sub CalendarViewMenuItem_Click(sender As Object, e As EventArgs) Handles OpenFileMenuItem.Click, SaveFileMenuItem.Click, SaveAsMenuItem.Click, RecentFilesMenuItem2.Click, ExitMenuItem3.Click
@@ -157,21 +170,22 @@ Partial Public Class MainForm
         ' The mode codes are the same 1, 5, 7, 42 and 0 as the toolbar buttons, keyed by menu item
         ' name instead.
         Dim dctCalendarMenu As New Generic.Dictionary(Of String, Integer) From {{"SaveFileMenuItem", 1}, {"SaveAsMenuItem", 5}, {"RecentFilesMenuItem2", 7}, {"ExitMenuItem3", 42}, {"OpenFileMenuItem", 0}}
-        CalendarForm.SetViewMode(dctCalendarMenu(objMenuItem.Name), 0, #1/1/1800#)
+        CalendarForm.RefreshView(dctCalendarMenu(objMenuItem.Name), 0, #1/1/1800#)
     End Sub
 
-    Private Sub GoToToday_Click(sender As Object, e As EventArgs) Handles TodayMenuItem.Click
+    Private Sub GoToToday_Click(sender As Object, e As EventArgs) Handles DuplicateMenuItem.Click
         CalendarForm.GoToDate(System.DateTime.Now.Date)
     End Sub
 
-    Private Sub RefreshCalendarView() Handles ModeButtonE.Click, ModeButtonF.Click, CalendarRefreshMenuItem.Click, CalendarRefreshButton.Click
-        CalendarForm.RefreshView(Nothing, Nothing)
+    Private Sub RefreshCalendarView() Handles ModeButtonE.Click, ModeButtonF.Click, UndoMenuItem3.Click, RedoMenuItem.Click
+        ' New timed / all-day event
+        CalendarForm.HandleNewItemClick(Nothing, Nothing)
     End Sub
 
     Private Sub StartMonitoring_Click(sender As Object, e As EventArgs) Handles LockButton.Click, ContactsMenuItem.Click
         ' Monitoring starts only when the app is not busy and a database path is set.
         If Not AppConfig.IsBusy And AppSettings.DatabasePath <> "" Then
-            AppSettings.MonitorEnabled = True
+            AppSettings.c4319 = True
             AppSettings.Values(31) = AppConfig.DigitOneText
             AppSettings.Values(32) = AppConfig.DigitOneText
             AppSettings.Values(30) = AppConfig.DigitOneText
@@ -182,7 +196,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub ChangePassword_Click(sender As Object, e As EventArgs) Handles ChangePasswordMenuItem.Click
+    Private Sub ChangePassword_Click(sender As Object, e As EventArgs) Handles ClearMenuItem.Click
         Dim objImport As New LicenseClient
         objImport.ChangePassword()
 
@@ -196,7 +210,7 @@ Partial Public Class MainForm
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub DownloadDatabase_Click(sender As Object, e As EventArgs) Handles DownloadMenuItem.Click, DownloadButton.Click
+    Private Sub DownloadDatabase_Click(sender As Object, e As EventArgs) Handles RestoreMenuItem.Click, OptionsMenuItem2.Click
         ' The timer is stopped first so BackupManager.Poll cannot tick while the database is
         ' closed and the settings are cleared.
         RefreshTimer.Stop()
@@ -206,36 +220,37 @@ Partial Public Class MainForm
         AppSettings.PrimaryTable = Nothing
         AppSettings.DatabasePath = ""
         AppSettings.DatabaseId = 0UL
+        UpdateMenuState()
         Dim objDiary As New LicenseClient
         Dim strResult As String = objDiary.DownloadDatabase()
         If strResult.Length > 0 Then MessageBox.Show(strResult)
         objDiary = Nothing
     End Sub
 
-    Private Sub ContactButton_Click(sender As Object, e As EventArgs) Handles ContactButton.Click
+    Private Sub ContactButton_Click(sender As Object, e As EventArgs) Handles ContactButton.Click, HelpMenuItem2.Click
         If AppSettings.PrimaryTable Is Nothing Then Exit Sub
-        ContactDialog.ShowDialog()
+        FindDialog.ShowDialog()
 
     End Sub
 
-    Private Sub SpareMenuItem_Click(sender As Object, e As EventArgs) Handles SpareMenuItem.Click
+    Private Sub SpareMenuItem_Click(sender As Object, e As EventArgs)
 
     End Sub
 
     Private Sub PrintPreview_Click(sender As Object, e As EventArgs) Handles PrintPreviewMenuItem.Click
-        PrintPreviewForm.ShowDialog()
-        PrintPreviewForm.Close()
+        BackupSettingsForm.ShowDialog()
+        BackupSettingsForm.Close()
 
     End Sub
 
-    Private Sub OpenHelp_Click(sender As Object, e As EventArgs) Handles HelpMenuItem.Click
+    Private Sub OpenHelp_Click(sender As Object, e As EventArgs) Handles ValidateMenuItem.Click
         Dim strTestKit As String = AppConfig.GetConstantText(330)
         Process.Start(strTestKit)
     End Sub
 
-    Private Sub About_Click(sender As Object, e As EventArgs) Handles AboutMenuItem.Click
+    Private Sub About_Click(sender As Object, e As EventArgs) Handles PrintMenuItem.Click
         ' About
-        AboutForm.ShowDialog()
+        AboutBox.ShowDialog()
     End Sub
 
     Private Sub Contents_Click(sender As Object, e As EventArgs) Handles ContentsMenuItem.Click
@@ -301,37 +316,37 @@ Partial Public Class MainForm
             Select Case ActiveFormCode
                 Case 11
                     AppSettings.Values(15) = CStr(iSelected)
-                    SettingsStore.SaveValue("CatContacts", iSelected.ToString, AppSettings.UserKey, False)
-                    ContactsForm.RefreshList(-1)
+                    SettingsStore.SaveValue("CatContacts", iSelected.ToString, AppSettings.UserSection, False)
+                    ContactsForm.LoadContacts(-1)
                 Case 12
                     AppSettings.Values(16) = CStr(iSelected)
-                    SettingsStore.SaveValue("CatCalendar", iSelected.ToString, AppSettings.UserKey, False)
+                    SettingsStore.SaveValue("CatCalendar", iSelected.ToString, AppSettings.UserSection, False)
                     Progress = iSelected
                     ' The calendar redraws in the view mode read from setting 10, defaulting to 7.
-                    CalendarForm.SetViewMode(CInt(AppSettings.ReadValue(10, "7")), 0, #1/1/1800#)
+                    CalendarForm.RefreshView(CInt(AppSettings.GetOption(10, "7")), 0, #1/1/1800#)
                 Case 15
                     AppSettings.Values(18) = CStr(iSelected)
-                    SettingsStore.SaveValue("CatTasks", iSelected.ToString, AppSettings.UserKey, False)
-                    TasksForm.RefreshList()
+                    SettingsStore.SaveValue("CatTasks", iSelected.ToString, AppSettings.UserSection, False)
+                    TaskListForm.ReloadTasks()
                 Case 14
                     AppSettings.Values(17) = CStr(iSelected)
-                    SettingsStore.SaveValue("CatMemo", iSelected.ToString, AppSettings.UserKey, False)
-                    MemoForm.RefreshList()
+                    SettingsStore.SaveValue("CatMemo", iSelected.ToString, AppSettings.UserSection, False)
+                    NotesForm.LoadNoteList()
                 Case 13
                     AppSettings.Values(3) = CStr(iSelected)
-                    SettingsStore.SaveValue("CatDiary", iSelected.ToString, AppSettings.UserKey, False)
-                    DiaryForm.ReloadEntries()
+                    SettingsStore.SaveValue("CatDiary", iSelected.ToString, AppSettings.UserSection, False)
+                    DiaryForm.RefreshDateMarks()
                 Case 16
                     AppSettings.Values(19) = CStr(iSelected)
-                    SettingsStore.SaveValue("CatClass", iSelected.ToString, AppSettings.UserKey, False)
-                    ClassesForm.LoadCategories()
-                    ClassesForm.LoadItems()
-                    ClassesForm.RefreshDisplay()
+                    SettingsStore.SaveValue("CatClass", iSelected.ToString, AppSettings.UserSection, False)
+                    AuthForm.BindCategoryList()
+                    AuthForm.LoadSubcategories()
+                    AuthForm.ReloadSubcategories()
                 Case 17
                     AppSettings.Values(21) = CStr(iSelected)
-                    SettingsStore.SaveValue("CatBudget", iSelected.ToString, AppSettings.UserKey, False)
-                    BudgetForm.ReloadBudget()
-                    BudgetForm.RefreshBudget()
+                    SettingsStore.SaveValue("CatBudget", iSelected.ToString, AppSettings.UserSection, False)
+                    BudgetForm.RefreshCategoryBudget()
+                    BudgetForm.ApplyTabView()
                 Case 70
             End Select
             StopButton.Enabled = Not _isDirty
@@ -356,20 +371,16 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub ExportCsv_Click(sender As Object, e As EventArgs) Handles ExportCsvMenuItem.Click
-        ContactsForm.ExportDelimited(",")
+    Private Sub ExportCsv_Click(sender As Object, e As EventArgs) Handles CutMenuItem.Click
+        ContactsForm.ExportCsv(",")
     End Sub
 
-    Private Sub ExportTab_Click(sender As Object, e As EventArgs) Handles ExportTabMenuItem.Click
-        ContactsForm.ExportDelimited(vbTab)
+    Private Sub ExportTab_Click(sender As Object, e As EventArgs) Handles PasteEntryMenuItem.Click
+        ContactsForm.ExportCsv(vbTab)
     End Sub
 
-    Private Sub Import_Click(sender As Object, e As EventArgs) Handles ImportMenuItem.Click
-        ContactsForm.ImportList()
-    End Sub
-
-    Private Sub ExportVCard_Click(sender As Object, e As EventArgs) Handles ExportVCardMenuItem.Click
-        ContactsForm.ExportVCard()
+    Private Sub Import_Click(sender As Object, e As EventArgs) Handles UndoMenuItem2.Click, RedoMenuItem2.Click
+        ContactsForm.ImportCsv()
     End Sub
 
     Private Sub MainForm_ResizeEnd(sender As Object, e As EventArgs) Handles Me.ResizeEnd
@@ -403,52 +414,48 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub NavigateNext_Click(sender As Object, e As EventArgs) Handles SendMenuItem.Click
-        ContactsForm.Navigate(2)
+    Private Sub NavigateNext_Click(sender As Object, e As EventArgs)
+        ContactsForm.RemoveContact(2)
 
     End Sub
 
-    Private Sub NavigatePrevious_Click(sender As Object, e As EventArgs) Handles ForwardMenuItem.Click
-        ContactsForm.Navigate(1)
+    Private Sub NavigatePrevious_Click(sender As Object, e As EventArgs)
+        ContactsForm.RemoveContact(1)
 
     End Sub
 
-    ''' <summary>
-    ''' SendMenuItem and ForwardMenuItem also have navigation handlers, so one click both navigates
-    ''' and sorts.
-    ''' </summary>
-    Private Sub SortMenuItem_Click(sender As Object, e As EventArgs) Handles ApplyMenuItem.Click, ConfirmMenuItem.Click, SendMenuItem.Click, ForwardMenuItem.Click, NewContactMenuItem.Click, EditContactMenuItem.Click, DeleteContactMenuItem.Click, RenameContactMenuItem.Click, CopyContactMenuItem.Click, PasteContactMenuItem.Click, SendMailMenuItem.Click, PrintContactsMenuItem.Click, FindContactMenuItem.Click, SortContactsMenuItem.Click, GroupContactsMenuItem.Click, RefreshContactsMenuItem.Click, CloseContactsMenuItem.Click, SortByNameMenuItem.Click, ViewMenuItem.Click, ZoomMenuItem.Click, FullScreenMenuItem.Click
+    Private Sub SortMenuItem_Click(sender As Object, e As EventArgs) Handles ApplyMenuItem.Click, ConfirmMenuItem.Click, SendMenuItem.Click, ForwardMenuItem.Click, NewContactMenuItem.Click, EditContactMenuItem.Click, DeleteContactMenuItem.Click, RenameContactMenuItem.Click, CopyContactMenuItem.Click, PasteContactMenuItem.Click, SendMailMenuItem.Click, PrintContactsMenuItem.Click, FindContactMenuItem.Click, SortContactsMenuItem.Click, GroupContactsMenuItem.Click, RefreshContactsMenuItem.Click, CloseContactsMenuItem.Click, SelectAllMenuItem.Click, ViewMenuItem.Click, ZoomMenuItem.Click, FullScreenMenuItem.Click
         ' Sort by context menu
         Dim strName As String = sender.name
-        ' Values are sort codes passed to the view's SortBy. The Select below decides which view
-        ' gets them, and a name missing from this table throws.
-        Dim dctSortOrder As New Generic.Dictionary(Of String, Integer) From {{"ApplyMenuItem", 1}, {"DeleteContactMenuItem", 1}, {"CloseContactsMenuItem", 1}, {"SendMailMenuItem", 1}, {"NewContactMenuItem", 1}, {"ConfirmMenuItem", 2}, {"RenameContactMenuItem", 2}, {"GroupContactsMenuItem", 2}, {"PrintContactsMenuItem", 2}, {"EditContactMenuItem", 2}, {"SendMenuItem", 3}, {"CopyContactMenuItem", 3}, {"SortByModifiedMenuItem", 3}, {"FindContactMenuItem", 3}, {"ViewMenuItem", 5}, {"ZoomMenuItem", 6}, {"ForwardMenuItem", 4}, {"PasteContactMenuItem", 4}, {"RefreshContactsMenuItem", 4}, {"SortContactsMenuItem", 4}, {"FullScreenMenuItem", 7}}
+        ' Values are command codes passed to the view's command method. The Select below decides
+        ' which view gets them, and a name missing from this table throws.
+        Dim dctSortOrder As New Generic.Dictionary(Of String, Integer) From {{"ApplyMenuItem", 1}, {"DeleteContactMenuItem", 1}, {"CloseContactsMenuItem", 1}, {"SendMailMenuItem", 1}, {"NewContactMenuItem", 1}, {"ConfirmMenuItem", 2}, {"RenameContactMenuItem", 2}, {"GroupContactsMenuItem", 2}, {"PrintContactsMenuItem", 2}, {"EditContactMenuItem", 2}, {"SendMenuItem", 3}, {"CopyContactMenuItem", 3}, {"SelectAllMenuItem", 0}, {"FindContactMenuItem", 3}, {"ViewMenuItem", 5}, {"ZoomMenuItem", 6}, {"ForwardMenuItem", 4}, {"PasteContactMenuItem", 4}, {"RefreshContactsMenuItem", 4}, {"SortContactsMenuItem", 4}, {"FullScreenMenuItem", 7}}
         Select Case strName
             Case "ApplyMenuItem", "ConfirmMenuItem", "SendMenuItem", "ForwardMenuItem"
-                ContactsForm.SortBy(dctSortOrder(strName))
+                ContactsForm.RunToolbarAction(dctSortOrder(strName))
                 Exit Sub
             Case "DeleteContactMenuItem", "RenameContactMenuItem", "CopyContactMenuItem", "PasteContactMenuItem"
-                MemoForm.SortBy(dctSortOrder(strName))
+                NotesForm.InvokeCommand(dctSortOrder(strName))
                 Exit Sub
-            Case "CloseContactsMenuItem", "GroupContactsMenuItem", "SortByModifiedMenuItem", "RefreshContactsMenuItem"
-                BudgetForm.SortBy(dctSortOrder(strName))
+            Case "CloseContactsMenuItem", "GroupContactsMenuItem", "SelectAllMenuItem", "RefreshContactsMenuItem"
+                BudgetForm.ExecuteCommand(dctSortOrder(strName))
                 Exit Sub
             Case "SendMailMenuItem", "PrintContactsMenuItem", "FindContactMenuItem", "SortContactsMenuItem"
-                ClassesForm.SortBy(dctSortOrder(strName))
+                AuthForm.InvokeButtonAction(dctSortOrder(strName))
                 Exit Sub
             Case "NewContactMenuItem", "EditContactMenuItem", "ViewMenuItem", "ZoomMenuItem", "FullScreenMenuItem"
-                TasksForm.SortBy(dctSortOrder(strName))
+                TaskListForm.ExecuteCommand(dctSortOrder(strName))
                 Exit Sub
         End Select
 
     End Sub
 
     Private Sub RebuildIndex_Click(sender As Object, e As EventArgs) Handles OptionsMenuItem.Click
-        If AppSettings.CurrentTable = "" Then Exit Sub
-        DateHelper.RebuildIndex("", True, False)
+        If AppSettings.DatabasePath = "" Then Exit Sub
+        DateHelper.BackupFile(AppSettings.DatabasePath, True, False)
     End Sub
 
-    Private Sub ShowDatePicker_Click(sender As Object, e As EventArgs) Handles DatePickerMenuItem.Click, DatePickerButton.Click
+    Private Sub ShowDatePicker_Click(sender As Object, e As EventArgs)
         DateHelper.ShowDatePicker()
 
     End Sub
@@ -474,7 +481,7 @@ Partial Public Class MainForm
         objAttach = Nothing
     End Sub
 
-    Private Sub OpenOnlineHelp_Click(sender As Object, e As EventArgs) Handles OnlineHelpMenuItem.Click
+    Private Sub OpenOnlineHelp_Click(sender As Object, e As EventArgs) Handles OpenMenuItem.Click
         Dim strTestKit As String = AppConfig.GetConstantText(330) & AppConfig.GetConstantText(331)
         Try
             Process.Start(strTestKit)
@@ -495,32 +502,32 @@ Partial Public Class MainForm
 
     Private Sub OpenBackup_Click(sender As Object, e As EventArgs) Handles BackupMenuItem2.Click
         If (AppSettings.DatabasePath = "") OrElse Not DateHelper.ConfirmAccess(True) Then Exit Sub
-        Dim objForm As Form = My.Forms.BackupForm
+        Dim objForm As Form = My.Forms.LicenseForm
         OpenChildForm(objForm)
 
     End Sub
 
     Private Sub Vacuum_Click(sender As Object, e As EventArgs) Handles SettingsMenuItem.Click
-        If AppSettings.CurrentTable = "" Then Exit Sub
-        Database.Vacuum(AppSettings.CurrentTable)
+        If AppSettings.DatabasePath = "" Then Exit Sub
+        Database.Vacuum(AppSettings.DatabasePath)
 
     End Sub
 
     Private Sub mnuTest_Click(sender As Object, e As EventArgs) Handles mnuTest.Click
         ' Test button
-        Dim objForm As Form = My.Forms.BackupForm
+        Dim objForm As Form = My.Forms.LicenseForm
         OpenChildForm(objForm)
 
 
     End Sub
 
-    Private Sub SyncWorker_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles SyncWorker.DoWork
+    Private Sub SyncWorker_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundLoader.DoWork
         ' This runs on a worker thread. Only argument 1 does any work, and nothing here touches
         ' controls.
         If e.Argument = 1 Then
             Dim o As New LicenseClient
             If o.PostZzGet(AppSettings.DatabasePath) = AppConfig.DigitOneText Then
-                Database.RandomizeRowFields(AppSettings.CurrentTable)
+                Database.RandomizeRowFields(AppSettings.DatabasePath)
             End If
         End If
 
@@ -541,15 +548,11 @@ Partial Public Class MainForm
 
     Private Sub Restore_Click(sender As Object, e As EventArgs) Handles ShortcutsMenuItem.Click
         ' Revert to normal (un-maximize)
-        ' Message 11 is WM_SETREDRAW
-        SendMessage(Me.Handle, 11, IntPtr.Zero, IntPtr.Zero)
         Me.SuspendLayout()
         Me.WindowState = FormWindowState.Normal
         UpdateWindowChrome()
 
         Me.ResumeLayout()
-        Dim msg As IntPtr = New IntPtr(1)
-        SendMessage(Me.Handle, 11, msg, IntPtr.Zero)
     End Sub
     Private Sub UpdateWindowChrome()
         ' Normal state uses the standard sizable frame. Maximized and minimized are borderless
@@ -588,12 +591,14 @@ Partial Public Class MainForm
     Private Sub MainToolStrip2_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles MainToolStrip2.ItemClicked
         ' Change view
         If AppSettings.Modules.Count = 0 Then Exit Sub
+        ' Bookkeeping opens through its own Click (ShowBudgetCategory).
+        If e.ClickedItem Is AlignLeftButton Then Exit Sub
         ' Each toolbar item's Tag holds its view code. An item without a numeric Tag throws here.
         Dim iToolbarView As Integer = CInt(e.ClickedItem.Tag)
         SwitchView(iToolbarView)
     End Sub
 
-    Private Sub ViewModeMenuItem_Click(sender As Object, e As EventArgs) Handles ViewModeMenuItem1.Click, ViewModeMenuItem2.Click, ViewModeMenuItem3.Click, ViewModeMenuItem4.Click, ViewModeMenuItem5.Click, ViewModeMenuItem6.Click, ViewModeMenuItem7.Click, ViewModeMenuItem8.Click, ViewModeMenuItem9.Click
+    Private Sub ViewModeMenuItem_Click(sender As Object, e As EventArgs) Handles FeatureMenuItem30.Click, ExportMenuItem2.Click, FeatureMenuItem11.Click, FeatureMenuItem15.Click, FeatureMenuItem14.Click, FeatureMenuItem13.Click, FeatureMenuItem16.Click, FeatureMenuItem17.Click, FeatureMenuItem70.Click
         ' Change view
         Dim iToolbarView As Integer = sender.tag
         SwitchView(iToolbarView)
@@ -602,7 +607,7 @@ Partial Public Class MainForm
     End Sub
     Public Sub SwitchView(iView As Integer)
 
-        If iView = 13 And Not AppSettings.DiaryEnabled Then Exit Sub
+        If iView = 13 And Not AppSettings.ExtendedMode Then Exit Sub
 
         ' Modules is indexed by view code. A zero entry means the view is unavailable.
         If AppSettings.Modules.Count = 0 OrElse AppSettings.Modules(iView) = 0 Then Exit Sub
@@ -639,7 +644,7 @@ Partial Public Class MainForm
         ' the view chosen by ActiveFormCode.
         ActiveFormCode = CByte(iView)           ' Store current active form
 
-        AppSettings.CurrentView = iView            ' Set current form
+        AppSettings.c0624 = iView            ' Set current form
 
         UpdateMenuVisibility(ActiveFormCode)
 
@@ -649,28 +654,28 @@ Partial Public Class MainForm
             Case 11
                 objForm = ContactsForm
             Case 14
-                objForm = MemoForm
+                objForm = NotesForm
             Case 15
-                objForm = TasksForm
+                objForm = TaskListForm
             Case 13
                 objForm = DiaryForm
             Case 16
-                objForm = ClassesForm
+                objForm = AuthForm
             Case 70
-                objForm = DocumentsForm
+                objForm = FileBrowserForm
             Case 17
                 objForm = BudgetForm
             Case 30
-                objForm = ReportsForm
+                objForm = CustomerForm
             Case Else
 
                 ' Unknown view codes fall back to the home form.
-                objForm = HomeForm
+                objForm = OverviewForm
         End Select
 
-        ' Redraw of the child form stays off until the matching SendMessage at the end of this
-        ' method.
-        SendMessage(objForm.Handle, 11, IntPtr.Zero, IntPtr.Zero)
+        ' The child form's layout stays suspended until the matching ResumeLayout at the end of
+        ' this method.
+        objForm.SuspendLayout()
 
         For Each ts As ToolStripButton In MainToolStrip2.Items
             If ts.Tag = iView Then ts.Checked = True : Exit For
@@ -684,7 +689,7 @@ Partial Public Class MainForm
             ' Classes have their own category setting
             LoadCategories()
             ' A class category is kept as a string, and an empty value falls back to DigitOneText.
-            Dim objCat As String = SettingsStore.LoadValue("CatClass", AppConfig.DigitOneText, AppSettings.UserKey, False)
+            Dim objCat As String = SettingsStore.LoadValue("CatClass", AppConfig.DigitOneText, AppSettings.UserSection, False)
             If objCat = "" Then objCat = AppConfig.DigitOneText
 
             StatusLabel3.Visible = True
@@ -718,19 +723,18 @@ Partial Public Class MainForm
             ModeButtonB.Visible = True
             ModeButtonC.Visible = True
             CloseButton.Visible = True
-            ModeButtonE.Visible = CipherHelper.HasFeature(12, CByte(AppSettings.DefaultTag), False)
+            ModeButtonE.Visible = CipherHelper.CanWrite(12, CByte(AppSettings.DefaultTag), False)
             ModeButtonF.Visible = ModeButtonE.Visible
         End If
 
         Me.ResumeLayout()
-        Dim msg As IntPtr = New IntPtr(1)
-        SendMessage(objForm.Handle, 11, msg, IntPtr.Zero)
+        objForm.ResumeLayout()
         MainToolStrip2.Enabled = True
     End Sub
 
-    Private Sub Expenses_Click(sender As Object, e As EventArgs) Handles ExpensesMenuItem.Click
+    Private Sub Expenses_Click(sender As Object, e As EventArgs)
         ' Modules(7) is used here as a Boolean, so any non-zero entry opens the form.
-        If AppSettings.ExpensesEnabled Or AppSettings.Modules(7) Then ExpensesForm.Show()
+        If AppSettings.ExpensesEnabled Or AppSettings.Modules(7) Then BudgetForm.Show()
     End Sub
 
     Private Sub RefreshTimer_Tick(sender As Object, e As EventArgs) Handles RefreshTimer.Tick
@@ -740,19 +744,19 @@ Partial Public Class MainForm
         RefreshTimer.Start()
     End Sub
 
-    Private Sub MonitorTimer_Tick(sender As Object, e As EventArgs) Handles MonitorTimer.Tick
+    Private Sub MonitorTimer_Tick(sender As Object, e As EventArgs) Handles StatusTimer.Tick
         ' The presence of this per-instance file is the signal to refresh. It is deleted only
         ' after a refresh, so while monitoring is off it stays in place.
-        Dim strFile As String = BackupManager.GetDataFolder() & "n_" & AppSettings.InstanceId & ".txt"
+        Dim strFile As String = BackupManager.GetDataFolder() & "n_" & AppSettings.DeviceId & ".txt"
         If IO.File.Exists(strFile) Then
-            If AppSettings.MonitorEnabled Then
+            If AppSettings.c4319 Then
                 Refresher.Run(False)
                 IO.File.Delete(strFile)
             End If
         End If
     End Sub
 
-    Private Sub tmrDelay_Disposed(sender As Object, e As EventArgs) Handles tmrDelay.Disposed
+    Private Sub tmrDelay_Disposed(sender As Object, e As EventArgs) Handles DelayTimer.Disposed
 
     End Sub
 

@@ -28,7 +28,7 @@ Partial Class NotesForm
         Me.TitleColumn = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
         Me.PanelContent = New System.Windows.Forms.Panel()
         Me.BrowserPanel = New System.Windows.Forms.Panel()
-        Me.NoteBrowser = New System.Windows.Forms.WebBrowser()
+        Me.NoteBrowser = New HtmlBrowser()
         Me.TableLayoutPanel3 = New System.Windows.Forms.TableLayoutPanel()
         Me.CreatedLabel = New System.Windows.Forms.Label()
         Me.UpdatedLabel = New System.Windows.Forms.Label()
@@ -589,7 +589,7 @@ Partial Class NotesForm
     Friend WithEvents NoteList As ListView
     Friend WithEvents TitleColumn As ColumnHeader
     Friend WithEvents BrowserPanel As Panel
-    Friend WithEvents NoteBrowser As WebBrowser
+    Friend WithEvents NoteBrowser As HtmlBrowser
     Friend WithEvents TableLayoutPanel3 As TableLayoutPanel
     Friend WithEvents CreatedLabel As Label
     Friend WithEvents UpdatedLabel As Label

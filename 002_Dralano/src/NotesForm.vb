@@ -11,7 +11,7 @@ Public Class NotesForm
     ''' Evaluated once when the form is created. A module level above 1 shows the detail panel, and
     ''' Load applies this after ApplyLocalizedText, so it overrides the compact-mode setting.
     ''' </summary>
-    Private _detailEnabled As Boolean = AppSettings.ModuleLevels(ModuleId) > 1
+    Private _detailEnabled As Boolean = AppSettings.FeatureRights(ModuleId) > 1
     Private _filesCaption As String = ""
 
     Private _note As CipherHelper.NoteRecord
@@ -38,7 +38,7 @@ Public Class NotesForm
     End Sub
 
     Public Sub ApplyLocalizedText()
-        DetailPanel.Visible = Not (AppSettings.CompactMode)
+        DetailPanel.Visible = Not (AppSettings.IsReadOnly)
 
         Tips.SetToolTip(AddButton, Localization.GetText("w0004", "")) '  Add new
         Tips.SetToolTip(EditButton, Localization.GetText("w0005", "")) ' Edit note
@@ -96,7 +96,7 @@ Public Class NotesForm
         ' The files tab stays hidden until a note is selected and its record loads.
         MainTabs.TabPages.Remove(FilesTab)
 
-        iGroupId = MainForm.GetSelectedGroupId(False)
+        iGroupId = MainForm.GetSelectedId(False)
         ' Group 9998 selects the archive view. Groups 9998 and 9999 list notes from every group;
         ' any other id adds a filter on g.
         _archiveView = (iGroupId = 9998)
@@ -108,7 +108,7 @@ Public Class NotesForm
             Tips.SetToolTip(ArchiveButton, Localization.GetText("w0739", "")) ' Recall
         End If
 
-        iGroupId = MainForm.GetSelectedGroupId(False)
+        iGroupId = MainForm.GetSelectedId(False)
         If (iGroupId <> 9999) And (iGroupId <> 9998) Then
             sGroupIdClause = " and g=" + iGroupId.ToString
         End If
@@ -142,7 +142,7 @@ Public Class NotesForm
                 ' code and the rest is the display text.
                 If Title.Length > 1 Then
                     thistype = Asc(Title.Substring(0, 1))
-                    If CipherHelper.IsTypeVisible(ModuleId, thistype) Then
+                    If CipherHelper.CanView(ModuleId, thistype) Then
                         item = .Items.Add(Title.Substring(1))
                         ' SubItems(0).Tag keeps the type byte that EditButton_Click passes to
                         ' CanWrite. item.Tag keeps the note id as text for lookups by id.
@@ -184,8 +184,8 @@ Public Class NotesForm
         FilesView.FileList.Items.Clear()
         MainTabs.TabPages.Remove(FilesTab)
 
-        If Not DateHelper.IsModuleActive(ModuleId) Then
-            Call DateHelper.ShowModuleInactive()
+        If Not DateHelper.HasPermission(ModuleId) Then
+            Call DateHelper.ShowPermissionDenied()
             Exit Sub
         End If
 
@@ -227,7 +227,7 @@ Public Class NotesForm
         Cursor = Cursors.WaitCursor
 
         With HtmlEditorForm
-            .SavedCategoryId = MainForm.GetSelectedGroupId(False)
+            .SavedCategoryId = MainForm.GetSelectedId(False)
             ' Category 9999 lists every group, so a note saved from that view gets category 0.
             If .SavedCategoryId = 9999 Then .SavedCategoryId = 0
             .HasCategories = True
@@ -264,7 +264,7 @@ Public Class NotesForm
                 ' must hold numeric text. LoadNoteList reads the first decrypted character with
                 ' Asc as the note's type.
                 Dim plainTitle As String = Chr(_note.Fields(0)) + Chr(_note.Fields(1)) + .SubjectBox.Text
-                Dim encryptedTitle As String = CipherHelper.EncryptTitle(plainTitle, noteId, _note.Fields(0), Nothing)
+                Dim encryptedTitle As String = CipherHelper.EncryptField(plainTitle, noteId, _note.Fields(0), Nothing)
                 Dim sDigest As String = CipherHelper.EncryptRecord(_note.Fields, _note.KeyBytes, noteId, Nothing)
 
                 ' One timestamp feeds both the record hash and the save statement, so the stored
@@ -287,17 +287,17 @@ Public Class NotesForm
                 ' back to the first entry and the zero category.
                 If .CategoryChanged Then
                     Try
-                        MainForm.GroupCombo.ComboBox.SelectedValue = .SavedCategoryId.ToString()
+                        MainForm.CategoryCombo.ComboBox.SelectedValue = .SavedCategoryId.ToString()
                         CategoryCombo.SelectedValue = .SavedCategoryId.ToString()
                     Catch ex As Exception
-                        MainForm.GroupCombo.ComboBox.SelectedIndex = 0
+                        MainForm.CategoryCombo.ComboBox.SelectedIndex = 0
                         CategoryCombo.SelectedValue = AppConfig.DigitZeroText
                     End Try
                 End If
 
                 ' A note stays listed only if confidential notes are shown or its security value
                 ' is 0. An edited note that stops qualifying is removed below.
-                Dim isVisible As Boolean = AppSettings.ShowConfidential Or .SavedSelectorValue = 0
+                Dim isVisible As Boolean = AppSettings.IsLoggedIn Or .SavedSelectorValue = 0
                 If bNew Then
                     If isVisible Then
                         Dim item As ListViewItem
@@ -409,7 +409,7 @@ Public Class NotesForm
     End Sub
 
     Public Sub SelectNoteById(noteId As ULong, Optional searchText As String = "", Optional bCaseSensitive As Boolean = False)
-        MainForm.GroupCombo.SelectedIndex = 0
+        MainForm.CategoryCombo.SelectedIndex = 0
 
         Dim iCount As Integer
         Dim bList As ListView = NoteList
@@ -585,6 +585,6 @@ Public Class NotesForm
     ''' MainTabs uses OwnerDrawFixed, so tab captions appear only if this handler draws them.
     ''' </summary>
     Private Sub MainTabs_DrawItem(sender As Object, e As DrawItemEventArgs) Handles MainTabs.DrawItem
-        DateHelper.DrawTabItem(MainTabs, e, Color.White)
+        DateHelper.DrawTab(MainTabs, e, Color.White)
     End Sub
 End Class

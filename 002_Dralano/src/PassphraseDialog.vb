@@ -37,7 +37,7 @@ Public Class PassphraseDialog
         btnOk.Enabled = False
         firstEntry = ""
         If DatabasePath = "" Then
-            lblPath.Text = AppSettings.c3971
+            lblPath.Text = AppSettings.DatabasePath
         Else
             lblPath.Text = DatabasePath
         End If
@@ -46,7 +46,7 @@ Public Class PassphraseDialog
         ' CheckedChanged event, and the mask font would not be applied.
         Call chkShowClear_CheckedChanged(Nothing, Nothing)
         btnGenerate.Visible = chkCheckStrength.Checked
-        DateHelper.c1872(Me, 20)
+        DateHelper.RoundCorners(Me, 20)
 
         ' The inputs are reset after each load, so callers must set them again before every
         ' ShowDialog.
@@ -80,10 +80,10 @@ Public Class PassphraseDialog
         End If
         If chkCheckStrength.Checked Then
             Dim xPw1$ = Trim(txtPassphrase.Text)
-            If Not DateHelper.c0504(xPw1, MinLength, 1, 2, 2, 1) Then
+            If Not DateHelper.CheckPasswordRules(xPw1, MinLength, 1, 2, 2, 1) Then
                 ' The warning appears only when the rule check fails and the score is below 40.
                 ' Answering Yes keeps the passphrase.
-                If DateHelper.c1333(xPw1) < 40 Then
+                If DateHelper.GetStrength(xPw1) < 40 Then
                     If MsgBox(Localization.GetText("w2628", "").Replace("[\nNotWipedFiles]", "\nNotWipedFiles"),
                                  vbYesNo) = vbNo Then
                         txtPassphrase.Text = ""
@@ -152,12 +152,12 @@ Finish:
         lblStrengthBar.Visible = lblStrengthFrame.Visible
         lblStrength.Visible = lblStrengthFrame.Visible
         If chkCheckStrength.Checked = False Then Exit Sub
-        Dim xProg1 As Integer = DateHelper.c1333(xPw1)
-        lblStrength.Text = DateHelper.c3976(xProg1)
+        Dim xProg1 As Integer = DateHelper.GetStrength(xPw1)
+        lblStrength.Text = DateHelper.GetStrengthText(xProg1)
         lblStrengthFrame.SendToBack()
         ' A score of 50 on the 446 px frame gives a 223 px bar.
         lblStrengthBar.Width = CInt(lblStrengthFrame.Width * xProg1 / 100)
-        lblStrengthBar.BackColor = DateHelper.c1567(xProg1)
+        lblStrengthBar.BackColor = DateHelper.GetStrengthColor(xProg1)
     End Sub
     Private Sub chkShowClear_CheckedChanged(sender As Object, e As EventArgs) Handles chkShowClear.CheckedChanged
         If chkShowClear.Checked = True Then
@@ -172,7 +172,7 @@ Finish:
     End Sub
     Private Sub btnGenerate_Click(sender As Object, e As EventArgs) Handles btnGenerate.Click
         btnGenerate.Visible = False
-        If My.Forms.c2728.ShowDialog(Me) = DialogResult.Cancel Then Exit Sub
+        If My.Forms.PasswordGeneratorForm.ShowDialog(Me) = DialogResult.Cancel Then Exit Sub
         ' The result is read from the clipboard. On Cancel the text stays as it was, but the
         ' button stays hidden.
         txtPassphrase.Text = Clipboard.GetText

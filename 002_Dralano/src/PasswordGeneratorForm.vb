@@ -123,7 +123,7 @@ Public Class PasswordGeneratorForm
 
     Private Sub Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.PasswordBox.Text = ""
-        DateHelper.SetRoundedCorners(Me, 20)
+        DateHelper.RoundCorners(Me, 20)
 
         ' Runs after the designer texts are set and replaces them with localized ones.
         ApplyTexts()

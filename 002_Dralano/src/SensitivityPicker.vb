@@ -53,7 +53,7 @@ Public Class SensitivityPicker
         ElseIf AppSettings.c0624 = 13 Then
             Me.Visible = False
             Me.Width = 0
-        ElseIf AppSettings.c0442 = True Then
+        ElseIf AppSettings.IsLoggedIn = True Then
             Select Case AppSettings.c0624
                 Case 16
                     CrossedEyeRadio.Left = EyeRadio.Left

@@ -104,7 +104,7 @@ Public Class ServiceAddForm
     End Function
 
     Private Sub EditButton_Click(sender As Object, e As EventArgs) Handles EditButton.Click
-        ServiceEditForm.ShowDialog()
+        ServicePriceForm.ShowDialog()
         If LoadItems() > 0 Then
             _isLoading = True
             ItemComboBox.DataSource = Nothing

@@ -57,7 +57,7 @@ Public Class ServicePriceForm
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     Private Sub ServicePriceForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        DateHelper.c1872(Me, 20)
+        DateHelper.RoundCorners(Me, 20)
         ServiceListView.HeaderStyle = Windows.Forms.ColumnHeaderStyle.None
         ServiceListView.Columns(1).TextAlign = HorizontalAlignment.Right
         ServiceListView.FullRowSelect = True
@@ -72,7 +72,7 @@ Public Class ServicePriceForm
         End With
 
         If ServiceListView.Items.Count = 0 Then
-            Dim dt As DataTable = Database.QueryTable(AppConfig.GetQueryByKey("c4571"), AppSettings.c3971)
+            Dim dt As DataTable = Database.QueryTable(AppConfig.GetQueryByKey("c4571"), AppSettings.DatabasePath)
 
             Dim itm As ListViewItem
             Dim itms() As String
@@ -197,7 +197,7 @@ Public Class ServicePriceForm
         ' fills b, e and t for both new and existing records.
         If newRec Then sql = AppConfig.GetQueryByKey("c4566") & recordId.ToString & "," & ai32.ToString & "," & 33 & ");"
         sql &= "update tt set e=" & ai32.ToString & ",b='" & p & "',t='" & t & "' where a=" & recordId.ToString & ";"
-        Database.Execute(sql, True, AppSettings.c3971)
+        Database.Execute(sql, True, AppSettings.DatabasePath)
 
         If Not newRec Then
             If ServiceListView.SelectedIndices.Count = 0 Then
@@ -305,7 +305,7 @@ Public Class ServicePriceForm
 
         ' check if item is used 
         Dim s As String = "select a c2945 from tt where d=0 and p=37 and k=" & k.ToString & " limit 1;"
-        Dim dt = Database.QueryTable(s, AppSettings.c3971)
+        Dim dt = Database.QueryTable(s, AppSettings.DatabasePath)
         If dt.Rows.Count > 0 Then
             s = Localization.GetText("w4569", "")
             MessageBox.Show(s)
@@ -319,7 +319,7 @@ Public Class ServicePriceForm
 
         ' This is a soft delete: the row stays with d=1 and a new timestamp.
         s = "update tt set d=1,e=" & Database.GetTimestamp(0).ToString & " where a=" & k.ToString & ";"
-        Database.Execute(s, True, AppSettings.c3971)
+        Database.Execute(s, True, AppSettings.DatabasePath)
         ServiceListView.Items.Remove(itm)
         NameTextBox.Text = ""
         PriceTextBox.Text = ""

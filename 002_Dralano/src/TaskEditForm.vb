@@ -31,7 +31,7 @@ Public Class TaskEditForm
         'lang
         ApplyLanguage()
 
-        DateHelper.c1872(Me, 20)
+        DateHelper.RoundCorners(Me, 20)
 
         'reading data
         LoadRecord()
@@ -59,7 +59,7 @@ Public Class TaskEditForm
         initialCategoryId = CategoryId
         ' The snapshot is taken after loading. The category is appended so that a change of
         ' category alone also counts as an edit.
-        initialState = DateHelper.c2348(Me) & CategoryId.ToString
+        initialState = DateHelper.GetFormState(Me) & CategoryId.ToString
 
     End Sub
     Private Sub ApplyLanguage()
@@ -93,7 +93,7 @@ Public Class TaskEditForm
             If row IsNot Nothing Then
 
                 packet = New CipherHelper.PacketData
-                Dim decodedCount As Integer = CipherHelper.c0093(row("b"), 15, packet.c0815, packet.c1502, RecordId)
+                Dim decodedCount As Integer = CipherHelper.DecryptRecord(row("b"), 15, packet.c0815, packet.c1502, RecordId)
                 If decodedCount > 0 Then
 
                     CategoryId = CType(row("g"), Integer)
@@ -120,10 +120,10 @@ Public Class TaskEditForm
                         ' Dates are stored as integers against a base date. Due dates use
                         ' 4/28/1989 and completed dates use 3/20/1997, and the same bases must be
                         ' used when saving.
-                        DueDatePicker.Value = DateHelper.c0891(CType(row("k"), Integer), #4/28/1989#)
+                        DueDatePicker.Value = DateHelper.FromDayNumber(CType(row("k"), Integer), #4/28/1989#)
                     End If
                     If CompletedCheckBox.Checked Then
-                        CompletedDatePicker.Value = DateHelper.c0891(CType(row("j"), Integer), #3/20/1997#)
+                        CompletedDatePicker.Value = DateHelper.FromDayNumber(CType(row("j"), Integer), #3/20/1997#)
                     End If
                 End If
             End If
@@ -152,7 +152,7 @@ Public Class TaskEditForm
         If initialCategoryId.ToString <> CategoryComboBox.SelectedValue.ToString Then CategoryChanged = True
 
         ' If nothing changed, the dialog closes as Cancel and nothing is written.
-        If initialState = DateHelper.c2348(Me) & CategoryComboBox.SelectedValue.ToString Then
+        If initialState = DateHelper.GetFormState(Me) & CategoryComboBox.SelectedValue.ToString Then
             DialogResult = DialogResult.Cancel
             Me.Close()
             Exit Sub
@@ -172,18 +172,18 @@ Public Class TaskEditForm
 
         Dim encodedData, encodedTitle As String
         Dim extraBytes() As Byte = Nothing
-        encodedData = CipherHelper.c2567(packet.c0815, packet.c1502, RecordId, extraBytes)
+        encodedData = CipherHelper.EncryptRecord(packet.c0815, packet.c1502, RecordId, extraBytes)
 
         ' Slots 0 and 1 hold numbers as text, and Chr turns each into a single character placed
         ' before the title.
         encodedTitle = Chr(packet.c0815(0)) & Chr(packet.c0815(1)) & packet.c0815(2)
-        encodedTitle = CipherHelper.c2530(encodedTitle, RecordId, packet.c0815(0), Nothing)
+        encodedTitle = CipherHelper.EncryptField(encodedTitle, RecordId, packet.c0815(0), Nothing)
 
         Dim hasDueDate As Byte = IIf(DueDateCheckBox.Checked, 1, 0)
-        Dim dueDateValue As Integer = IIf(hasDueDate = 1, DateHelper.c2868(DueDatePicker.Value, #4/28/1989#), 0)
+        Dim dueDateValue As Integer = IIf(hasDueDate = 1, DateHelper.ToDayNumber(DueDatePicker.Value, #4/28/1989#), 0)
 
         Dim isCompleted As Byte = IIf(CompletedCheckBox.Checked, 1, 0)
-        Dim completedDateValue As Integer = IIf(isCompleted = 1, DateHelper.c2868(CompletedDatePicker.Value, #3/20/1997#), 0)
+        Dim completedDateValue As Integer = IIf(isCompleted = 1, DateHelper.ToDayNumber(CompletedDatePicker.Value, #3/20/1997#), 0)
 
         Dim hasNote As Byte = IIf(NoteTextBox.Text <> "", 1, 0)
 
@@ -213,7 +213,7 @@ Public Class TaskEditForm
     Private Sub CancelButton_Click(sender As Object, e As EventArgs) Handles CancelButton.Click
         ' The user is asked only when the state differs from the snapshot; answering No keeps the
         ' dialog open.
-        If initialState <> DateHelper.c2348(Me) & CategoryId.ToString Then
+        If initialState <> DateHelper.GetFormState(Me) & CategoryId.ToString Then
             If MsgBox(Localization.GetText("w0064", ""), MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
         End If
         DialogResult = DialogResult.Cancel

@@ -20,7 +20,7 @@ Public Class TaskListForm
     ''' <summary>
     ''' Read once when the form is created; edit rights need an access level above 1.
     ''' </summary>
-    Dim _canEdit As Boolean = AppSettings.AccessLevels(TaskObjectType) > 1
+    Dim _canEdit As Boolean = AppSettings.FeatureRights(TaskObjectType) > 1
 
     Public Sub ExecuteCommand(ByVal action As Integer)
         _pendingAction = action
@@ -88,7 +88,7 @@ Public Class TaskListForm
         TaskList.Items.Clear()
         TaskList.SmallImageList = IconList
 
-        _groupId = My.Forms.MainForm.GetSelectedCategory(False)
+        _groupId = My.Forms.MainForm.GetSelectedId(False)
 
         ' 9999 stands for all categories: no single g filter is used, and the listed ids are
         ' gathered instead.
@@ -101,7 +101,7 @@ Public Class TaskListForm
             For Each row As CategoryItem In categories
                 ' Entries with "*" in their display text are skipped, and Val/CLng keeps only a
                 ' number in the SQL.
-                If row.Value <> "9999" Then If (InStr(row.DisplayText, "*", CompareMethod.Text) = 0) Then groupIds &= "," & CLng(Val(row.Value.Replace("*", "")))
+                If row.c3999 <> "9999" Then If (InStr(row.c1375, "*", CompareMethod.Text) = 0) Then groupIds &= "," & CLng(Val(row.c3999.Replace("*", "")))
             Next
 
             ' If no category qualifies, no category filter is applied at all.
@@ -130,7 +130,7 @@ Public Class TaskListForm
 
         ' A row that fails to decode or may not be shown is not added, and an existing item for it
         ' is removed.
-        If CipherHelper.DecodeRecord(row.Item("b").ToString, TaskObjectType, packet.Fields, packet.Signature, recordId) > 0 AndAlso DateHelper.CanShow(packet.Fields(TaskRecord.enTaskItems.p)) Then 'samo tebi prikazujem
+        If CipherHelper.DecryptRecord(row.Item("b").ToString, TaskObjectType, packet.Fields, packet.KeyBytes, recordId) > 0 AndAlso DateHelper.IsLevelAllowed(packet.Fields(TaskRecord.enTaskItems.p)) Then 'samo tebi prikazujem
 
             If item Is Nothing Then
                 item = TaskList.Items.Add("")
@@ -151,7 +151,7 @@ Public Class TaskListForm
             If hasDueDate Then dueDay = row.Item("k")
             ' Due days count from 4/28/1989 but completion days (j) from 3/20/1997; each reader
             ' must use the same base as its writer.
-            If hasDueDate Then item.SubItems(1).Text = Format(DateHelper.FromDays(dueDay, #4/28/1989#), "short date") Else item.SubItems(1).Text = ""
+            If hasDueDate Then item.SubItems(1).Text = Format(DateHelper.FromDayNumber(dueDay, #4/28/1989#), "short date") Else item.SubItems(1).Text = ""
 
 
             ' Priority shows q as repeated X, e.g. q=3 gives "XXX".
@@ -169,7 +169,7 @@ Public Class TaskListForm
             item.Checked = isComplete
             _settingCheck = False
 
-            item.SubItems(6).Text = IIf(isComplete, Format(DateHelper.FromDays(CInt(row.Item("j")), #3/20/1997#), "short date"), "").ToString 'datum ispunjena
+            item.SubItems(6).Text = IIf(isComplete, Format(DateHelper.FromDayNumber(CInt(row.Item("j")), #3/20/1997#), "short date"), "").ToString 'datum ispunjena
 
             ' Sort keys are "0" plus six digits when a date exists, else "1999999", so undated
             ' tasks sort after every dated one by string order. Example: day 12345 gives
@@ -180,13 +180,13 @@ Public Class TaskListForm
             ' "2".
             Dim dateExecS = (IIf(isComplete, ("0" & Format(CInt(row.Item("j")), "000000")), "1999999")).ToString
             'taska- lowlevel koji sluzi za soritranje sa due date-om.
-            item.SubItems(7).Text = row.Item("i").ToString & IIf(row.Item("x").ToString = "1" And DateHelper.ToDays(Now.Date, #4/28/1989#) < CInt(row.Item("k")), "1", "0").ToString & dateDueS & CInt(row.Item("q"))
+            item.SubItems(7).Text = row.Item("i").ToString & IIf(row.Item("x").ToString = "1" And DateHelper.ToDayNumber(Now.Date, #4/28/1989#) < CInt(row.Item("k")), "1", "0").ToString & dateDueS & CInt(row.Item("q"))
 
             item.SubItems(8).Text = dateDueS
             item.SubItems(9).Text = dateExecS
 
             If Not isComplete And hasDueDate Then 'nije gotovo.
-                If dueDay < DateHelper.ToDays(Now.Date, #4/28/1989#) Then item.ImageKey = "alarmclock26_red"
+                If dueDay < DateHelper.ToDayNumber(Now.Date, #4/28/1989#) Then item.ImageKey = "alarmclock26_red"
             End If
         Else
             If item IsNot Nothing Then item.Remove()
@@ -213,8 +213,8 @@ Public Class TaskListForm
         OpenEditor(False)
     End Sub
     Private Sub OpenEditor(ByVal isNew As Boolean)
-        If AppSettings.IsLocked Then Exit Sub
-        If Not CipherHelper.HasPermission(TaskObjectType, AppSettings.DefaultTag, False) Then Exit Sub
+        If AppSettings.IsReadOnly Then Exit Sub
+        If Not CipherHelper.CanWrite(TaskObjectType, AppSettings.DefaultTag, False) Then Exit Sub
 
         Dim recordId As ULong = 0
         Dim editor As New TaskEditForm
@@ -222,13 +222,13 @@ Public Class TaskListForm
 
         With editor
             If isNew Then
-                .CategoryId = My.Forms.MainForm.GetSelectedCategory(True)
+                .CategoryId = My.Forms.MainForm.GetSelectedId(True)
                 .RecordId = recordId
             Else
                 If TaskList.SelectedItems.Count = 0 Then Exit Sub
 
                 Dim item As ListViewItem = TaskList.SelectedItems.Item(0)
-                If Not CipherHelper.HasPermission(TaskObjectType, CByte(item.SubItems(0).Tag), False) Then Me.Cursor = Cursors.Default : Exit Sub
+                If Not CipherHelper.CanWrite(TaskObjectType, CByte(item.SubItems(0).Tag), False) Then Me.Cursor = Cursors.Default : Exit Sub
 
                 .RecordId = CULng(item.Tag.ToString)
             End If
@@ -236,8 +236,8 @@ Public Class TaskListForm
             If editor.ShowDialog = Windows.Forms.DialogResult.OK Then
                 ' When the saved task's category differs from the one shown, the category is
                 ' switched instead of updating the row.
-                If My.Forms.MainForm.GetSelectedCategory(False) <> .CategoryId Then
-                    My.Forms.MainForm.SelectCategory(.CategoryId)
+                If My.Forms.MainForm.GetSelectedId(False) <> .CategoryId Then
+                    My.Forms.MainForm.SelectItemById(.CategoryId)
                 Else
                     recordId = .RecordId
                     Dim table As DataTable = Nothing : Dim sql As String
@@ -270,7 +270,7 @@ Public Class TaskListForm
                     If .SelectedItems.Count > 0 Then
                         Try
                             Dim item As ListViewItem = .SelectedItems.Item(0)
-                            If Not CipherHelper.HasPermission(TaskObjectType, CByte(item.SubItems(0).Tag), False) Then Exit Sub
+                            If Not CipherHelper.CanWrite(TaskObjectType, CByte(item.SubItems(0).Tag), False) Then Exit Sub
 
                             Dim recordId As ULong = CULng(item.Tag)
                             ' DefaultButton2 makes No the default, so Enter does not delete.
@@ -416,7 +416,7 @@ Public Class TaskListForm
             Dim hash = Database.GetRecordHash(taskId, timestamp, "", "", "", "", "")
             ' j is written as days from 3/20/1997, the same base the list uses when showing the
             ' exec date.
-            Database.Execute(AppConfig.UpdateStatementPrefix & " e=" & timestamp & ",t='" & hash & "',i=1, j=" & DateHelper.ToDays(Now.Date, #3/20/1997#) & " where a=" & taskId & ";", True, "")
+            Database.Execute(AppConfig.UpdateStatementPrefix & " e=" & timestamp & ",t='" & hash & "',i=1, j=" & DateHelper.ToDayNumber(Now.Date, #3/20/1997#) & " where a=" & taskId & ";", True, "")
 
 
         Else

@@ -6,7 +6,7 @@ Public Class TransactionForm
     Public ReadOnlyMode As Boolean = False
     Public TransactionId As ULong = 0
     Public CategoryId As Integer = 0
-    Public CurrencyCode As String = AppSettings.Codes(39)
+    Public CurrencyCode As String = AppSettings.Values(39)
     Public PartnerId As ULong = 0
     Public PartnerName As String = ""
     Public ScaleFactor As Integer = 1000
@@ -76,7 +76,7 @@ Public Class TransactionForm
         ' culture.
         decimalSeparator = lc_N.NumberDecimalSeparator
 
-        currentAccountId = CType(MainForm.AccountSelector.ComboBox.SelectedItem, CategoryItem).c3999
+        currentAccountId = CType(MainForm.CategoryCombo.ComboBox.SelectedItem, CategoryItem).c3999
 
         With AccountCombo
             ' This suppresses AccountCombo_SelectedIndexChanged while the list binds, so
@@ -121,7 +121,7 @@ Public Class TransactionForm
             Catch ex As Exception
             End Try
             If CurrencyCombo.SelectedIndex = -1 Then
-                CurrencyCombo.SelectedIndex = CurrencyCombo.FindString(AppSettings.Codes(39))
+                CurrencyCombo.SelectedIndex = CurrencyCombo.FindString(AppSettings.Values(39))
             End If
             If CurrencyCombo.SelectedIndex = -1 Then CurrencyCombo.SelectedIndex = 0
             isLoading = False
@@ -144,7 +144,7 @@ Public Class TransactionForm
 
         ApplyLanguage()
 
-        DateHelper.ApplyStyle(Me, 20)
+        DateHelper.RoundCorners(Me, 20)
         AutoStopTimer.Start()
 
     End Sub
@@ -161,8 +161,8 @@ Public Class TransactionForm
             Dim v As New CipherHelper.RecordBuffer
             ' Category, partner and scale are taken only when decoding succeeds and the tag level
             ' is allowed. Otherwise the category stays "0" and the partner stays 0.
-            If CipherHelper.Decode(lc_dr("b").ToString, RecordKind, v.Fields, v.Bytes, CType(lc_dr("a"), ULong)) > 0 Then
-                If DateHelper.IsAllowed(v.Fields(1)) Then
+            If CipherHelper.DecryptRecord(lc_dr("b").ToString, RecordKind, v.Fields, v.Bytes, CType(lc_dr("a"), ULong)) > 0 Then
+                If DateHelper.IsLevelAllowed(v.Fields(1)) Then
                     lc_sZavod = CType(lc_dr("g"), String)
                     PartnerId = CType(lc_dr("l"), ULong)
                     ScaleFactor = CType(lc_dr("h"), Integer)
@@ -172,7 +172,7 @@ Public Class TransactionForm
 
             With CurrencyCombo
                 ' Currency codes are three letters; anything else falls back to the default code.
-                If v.Fields(11).Length <> 3 Then v.Fields(11) = AppSettings.Codes(39)
+                If v.Fields(11).Length <> 3 Then v.Fields(11) = AppSettings.Values(39)
                 .SelectedIndex = .FindString(AppConfig.CurrencyNames(v.Fields(11)))
                 If .SelectedIndex = -1 Then
                     ' The last item opens the currency picker, so an unknown stored currency is
@@ -255,7 +255,7 @@ Public Class TransactionForm
 
         Dim lc_sVal As String
 
-        lc_sVal = CipherHelper.Encode(lc_Arr.Fields, lc_Arr.Bytes, TransactionId, Nothing)
+        lc_sVal = CipherHelper.EncryptRecord(lc_Arr.Fields, lc_Arr.Bytes, TransactionId, Nothing)
 
         Dim lc_bVal() As Byte
         ' The signature covers the scaled integer amount as eight bytes, not its display text, so
@@ -283,7 +283,7 @@ Public Class TransactionForm
 
         ' Dates are stored as a day count from a fixed reference date, so changing that date
         ' shifts every stored day number.
-        lc_datum = DateHelper.DaysBetween(DatePicker.Value.Date, #4/28/1989#)
+        lc_datum = DateHelper.ToDayNumber(DatePicker.Value.Date, #4/28/1989#)
 
         lc_idradm = CType(PaymentCombo.SelectedValue, Integer)
         lc_rok = PartnerId
@@ -313,8 +313,8 @@ Public Class TransactionForm
 
         Database.Execute(lc_sqliUPD, True, "")
 
-        LedgerForm.TransactionId = TransactionId                 'rowid of transaction
-        LedgerForm.AccountId = currentAccountId                 'id of account
+        BudgetForm.SelectedRecordId = TransactionId                 'rowid of transaction
+        BudgetForm._currentUserId = currentAccountId                 'id of account
         CategoryId = lc_idporavnj
 
         Me.DialogResult = DialogResult.OK
@@ -412,7 +412,7 @@ THEEND:
                 .DisplayMember = "c1375"
                 .ValueMember = "c3999"
             End With
-            With LedgerForm.PaymentCombo
+            With BudgetForm.ComboPeriod
                 .DataSource = New CategoryList(9, RecordKind, -1, True, False, True, False, False)
                 .DisplayMember = "c1375"
                 .ValueMember = "c3999"
@@ -547,7 +547,7 @@ THEEND:
     End Sub
     Private Sub PartnerSearchButton_Click(sender As Object, e As EventArgs) Handles PartnerSearchButton.Click
         Dim lc_frm As ContactPicker = ContactPicker
-        Dim lc_sSTK As String = SettingsStore.GetValue("CatOfficeContacts", "9999", AppSettings.SettingsFile, False)
+        Dim lc_sSTK As String = SettingsStore.GetValue("CatOfficeContacts", "9999", AppSettings.UserSection, False)
         If IsNumeric(lc_sSTK) Then
             lc_frm.SelectedCategoryId = CType(lc_sSTK, Integer)
         End If
@@ -562,7 +562,7 @@ THEEND:
 
         ' The chosen contact category is written back only when it differs from the stored one.
         If CType(lc_sSTK, Integer) <> lc_frm.SelectedCategoryId Then _
-            SettingsStore.SetValue("CatOfficeContacts", lc_frm.SelectedCategoryId.ToString, AppSettings.SettingsFile, False)
+            SettingsStore.SetValue("CatOfficeContacts", lc_frm.SelectedCategoryId.ToString, AppSettings.UserSection, False)
 
         lc_frm.Hide()
         lc_frm = Nothing
