@@ -51,7 +51,8 @@ Module Localization
         End Try
         System.Threading.Thread.CurrentThread.CurrentUICulture = tmpCulture
         ResourceManager = System.Resources.ResourceManager.CreateFileBasedResourceManager("resource", IO.Path.Combine(CStr(Application.StartupPath), "Resources"), Nothing)
-        Return ret
+        ' A key the English file lacks gives Nothing, which callers treat as "".
+        Return If(ret, "")
     End Function
 
     Public Sub LoadResourceManager()
