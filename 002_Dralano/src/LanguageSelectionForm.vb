@@ -57,6 +57,8 @@ Public Class LanguageSelectionForm
         End If
         Try
             Me.LanguageComboBox.SelectedValue = currentLanguage
+            ' A culture the list lacks selects nothing (it does not throw): English then.
+            If Me.LanguageComboBox.SelectedIndex = -1 Then Me.LanguageComboBox.SelectedValue = "en-US"
         Catch ex As Exception
             Try
                 Me.LanguageComboBox.SelectedValue = "en-US"
@@ -71,7 +73,9 @@ Public Class LanguageSelectionForm
 
     Private Sub ConfirmButton_Click(sender As Object, e As EventArgs) Handles ConfirmButton.Click
         Me.SelectedLanguage = Me.LanguageComboBox.SelectedValue.ToString
-        ' Hides rather than closes, leaving SelectedLanguage set for the caller.
+        ' Hides rather than closes, leaving SelectedLanguage set for the caller; the result ends
+        ' the modal loop (Mono leaves the main window disabled after a bare Hide).
+        Me.DialogResult = DialogResult.OK
         Me.Hide()
     End Sub
 

@@ -513,7 +513,7 @@ TRYAGAIN:
         'get salt
         Dim salt As PageInfo = RequestSalt(2)
         If salt.Level > 0 Then
-            MessageBox.Show("Error " & salt.Level.ToString)
+            If showErrors Then MessageBox.Show("Error " & salt.Level.ToString)
             Exit Function
         End If
         Dim cSetExp As String = EncryptPayload(salt.Payload, AppSettings.c3440 & "|" & expiryText & "|" & offset.ToString)

@@ -77,7 +77,6 @@ Partial Class LoginForm
         '
         Me.OkButton.BackColor = System.Drawing.Color.Transparent
         Me.OkButton.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Center
-        Me.OkButton.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.OkButton.Dock = System.Windows.Forms.DockStyle.Right
         Me.OkButton.FlatAppearance.BorderSize = 0
         Me.OkButton.FlatStyle = System.Windows.Forms.FlatStyle.Flat

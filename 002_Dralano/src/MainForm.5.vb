@@ -18,9 +18,9 @@ Partial Public Class MainForm
     ''' </summary>
     Private Function CheckLicense() As Integer
         ' check my account card for paid credits
-        ' 0 = ok
-        ' 1 = user do not want to pay now-must work on free version
-        ' 2 = close app
+        ' 1 = valid (paid or trial time left)
+        ' 0 = expired, not renewed: the caller opens the database read-only
+        ' 2 = the licence form was opened: the caller skips backup and timers
         Dim result As Integer = 0
         Dim message As String = ""
         Dim card As New Header2

@@ -130,18 +130,21 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub FolderTreeIsLoadedAsItWasSaved()
-        Dim tree As New TreeView
-        Dim root As TreeNode = tree.Nodes.Add("Documents")
-        root.Tag = "0"
-        root.Nodes.Add("Taxes & bills").Tag = "3"
-        root.Nodes(0).Nodes.Add("2024").Tag = "7"
+        ' Controls are made on the one UI thread the tests share.
+        OnUiThread(Sub()
+                       Dim tree As New TreeView
+                       Dim root As TreeNode = tree.Nodes.Add("Documents")
+                       root.Tag = "0"
+                       root.Nodes.Add("Taxes & bills").Tag = "3"
+                       root.Nodes(0).Nodes.Add("2024").Tag = "7"
 
-        Dim copy As New TreeView
-        TreeSerializer.LoadTree(TreeSerializer.SaveTree(tree), copy)
-        Assert.Equal("Taxes & bills", copy.Nodes(0).Nodes(0).Text)
-        Assert.Equal("7", copy.Nodes(0).Nodes(0).Nodes(0).Tag)
-        Assert.Equal("7", copy.Tag)
-        Assert.Equal("8", TreeSerializer.NewNodeTag(copy.Tag.ToString))
+                       Dim copy As New TreeView
+                       TreeSerializer.LoadTree(TreeSerializer.SaveTree(tree), copy)
+                       Assert.Equal("Taxes & bills", copy.Nodes(0).Nodes(0).Text)
+                       Assert.Equal("7", copy.Nodes(0).Nodes(0).Nodes(0).Tag)
+                       Assert.Equal("7", copy.Tag)
+                       Assert.Equal("8", TreeSerializer.NewNodeTag(copy.Tag.ToString))
+                   End Sub)
     End Sub
 
     <Fact>
