@@ -299,7 +299,7 @@ Partial Public Class BudgetForm
             End If
 
             ' save selected category
-            SettingsStore.c2453("CatBudget" & CType(My.Forms.MainForm.CategoryCombo.ComboBox.SelectedItem, CategoryItem).c3999, Me._budgetId.ToString, "", False)
+            SettingsStore.c2453("CatBudget" & CType(My.Forms.MainForm.CategoryCombo.ComboBox.SelectedItem, CategoryItem).c3999, Me._budgetId.ToString, AppSettings.UserSection, False)
 
         End With
 

@@ -269,7 +269,7 @@ Partial Public Class EventEditForm2
         ' Adding 1 lets an all-day span count as whole days. Example: 00:00 to 23:59 is 1439
         ' minutes, (1439+1)\1440 = 1 day.
         DurationDays.Value = CInt((totalMinutes + 1) \ 1440)
-        DurationTime.SelectedIndex = DurationTime.Items.Count - CInt(totalMinutes Mod 1440 \ 5) - 1
+        DurationTime.SelectedIndex = DurationTime.Items.Count - CInt((totalMinutes Mod 1440) \ 5) - 1
         isUpdating = False
 
         LocalizeControls()
@@ -693,7 +693,7 @@ Partial Public Class EventEditForm2
 
             ' Adding 1 turns 1439 minutes into 1 day and 2879 into 2 days.
             DurationDays.Value = CInt(durationMinutes \ 1440) + 1
-            DurationTime.SelectedIndex = DurationTime.Items.Count - CInt(durationMinutes Mod 1440 \ 5) - 1
+            DurationTime.SelectedIndex = DurationTime.Items.Count - CInt((durationMinutes Mod 1440) \ 5) - 1
         Else
             ' A midnight start with an end at 23:55 or later is treated as a whole day and
             ' replaced by a half-hour slot.
@@ -710,7 +710,7 @@ Partial Public Class EventEditForm2
                 DurationDays.Value = 0
                 DurationTime.Text = "00:30"
                 DurationDays.Value = CInt(durationMinutes \ 1440)
-                DurationTime.SelectedIndex = DurationTime.Items.Count - CInt(durationMinutes Mod 1440 \ 5) - 1
+                DurationTime.SelectedIndex = DurationTime.Items.Count - CInt((durationMinutes Mod 1440) \ 5) - 1
             End If
         End If
 
@@ -762,7 +762,7 @@ Partial Public Class EventEditForm2
             EndDatePicker.Value = EndTimePicker.Value
 
             DurationDays.Value = CInt(durationMinutes \ 1440)
-            DurationTime.SelectedIndex = DurationTime.Items.Count - CInt(durationMinutes Mod 1440 \ 5) - 1
+            DurationTime.SelectedIndex = DurationTime.Items.Count - CInt((durationMinutes Mod 1440) \ 5) - 1
 
             isUpdating = False
         End If
@@ -782,7 +782,7 @@ Partial Public Class EventEditForm2
         EndTimePicker.Value = EndDatePicker.Value
         ' The day spinner's maximum is 365.
         DurationDays.Value = CInt(durationMinutes \ 1440 Mod 365)
-        DurationTime.SelectedIndex = DurationTime.Items.Count - CInt(durationMinutes Mod 1440 \ 5) - 1
+        DurationTime.SelectedIndex = DurationTime.Items.Count - CInt((durationMinutes Mod 1440) \ 5) - 1
         isUpdating = False
 
 
@@ -863,7 +863,7 @@ Partial Public Class EventEditForm2
                 EndTimePicker.Value = EndDatePicker.Value
             Else
                 DurationDays.Value = CInt(durationMinutes \ 1440)
-                DurationTime.SelectedIndex = DurationTime.Items.Count - CInt(durationMinutes Mod 1440 \ 5) - 1
+                DurationTime.SelectedIndex = DurationTime.Items.Count - CInt((durationMinutes Mod 1440) \ 5) - 1
             End If
         End If
         isUpdating = False

@@ -255,6 +255,8 @@ Partial Public Class MainForm
         End With
 
         Refresher.ReloadAttributes(False)                  ' Re-read any attributes now that database exists
+        UpdateToolbarVisibility()                          ' views by rights, as after an open
+        BackupMenuItem2.Enabled = True
 
     End Sub
 

@@ -155,7 +155,7 @@ Public Class TaskListForm
 
 
             ' Priority shows q as repeated X, e.g. q=3 gives "XXX".
-            item.SubItems(2).Text = StrDup(row.Item("q"), "X")
+            item.SubItems(2).Text = StrDup(CInt(row.Item("q")), "X")
 
             If packet.Fields(TaskRecord.enTaskItems.p) = "1" Then item.SubItems(3).Text = "P"
             If CInt(row.Item("y")) = 1 Then item.SubItems(4).Text = "N"
