@@ -3,7 +3,7 @@
 set -uo pipefail
 cd "$(dirname "$0")"
 dotnet build All.sln -nologo -v:q || exit 1
-runner=~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe
+runner=${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe
 passed=0; failed=0
 for dll in tests/*/bin/Debug/net48/*.Tests.dll; do
   out=$(MONO_IOMAP=all xvfb-run -a mono "$runner" "$dll" -noshadow 2>&1); echo "$out"
