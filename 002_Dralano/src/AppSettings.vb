@@ -216,10 +216,10 @@ Public Module AppSettings
             Dim stamp As Long = Database.GetTimestamp(0)
             Dim cipherText As String = crypto.EncryptWithMetadata(Join(Values.ToArray(), ChrW(31)), recordId, -1, Nothing)
             Dim hash As String = Database.ComputeRecordHash(recordId, stamp, cipherText, "", "", "", "", "")
-            ExecuteWithValues("insert or ignore into tt (a,c,p,q,i) values (@p0,@p1,5,0,@p2); update tt set e=@p1,b=@p3,t=@p4 where a=@p0;",
+            Database.ExecuteWithValues("insert or ignore into tt (a,c,p,q,i) values (@p0,@p1,5,0,@p2); update tt set e=@p1,b=@p3,t=@p4 where a=@p0;",
                               CLng(recordId), stamp, CLng(CurrentUserId), cipherText, hash)
         ElseIf recordId <> 0 Then
-            Dim table As DataTable = QueryWithValues("select b from tt where a=@p0;", CLng(recordId))
+            Dim table As DataTable = Database.QueryWithValues("select b from tt where a=@p0;", CLng(recordId))
             If table.Rows.Count = 0 Then Return
             Dim parts() As String = Split(crypto.DecryptWithMetadata(table.Rows(0)("b").ToString, -1, recordId), ChrW(31))
             If parts.Length < 2 Then Return
@@ -231,7 +231,7 @@ Public Module AppSettings
     End Sub
 
     Private Function FindSettingsRecord(ByVal userId As ULong) As ULong
-        Dim table As DataTable = QueryWithValues("select a from tt where d=0 and p=5 and i=@p0 limit 1;", CLng(userId))
+        Dim table As DataTable = Database.QueryWithValues("select a from tt where d=0 and p=5 and i=@p0 limit 1;", CLng(userId))
         If table.Rows.Count = 0 Then Return 0
         Return CULng(table.Rows(0)("a"))
     End Function
@@ -307,7 +307,7 @@ Public Module AppSettings
         Dim crypto As New EncryptionHelper
         Dim blocks(9) As String
         Dim recordId As ULong = 0
-        Dim table As DataTable = QueryWithValues("select a,b from tt where d=0 and p=9 and q=11 limit 1;")
+        Dim table As DataTable = Database.QueryWithValues("select a,b from tt where d=0 and p=9 and q=11 limit 1;")
         If table.Rows.Count > 0 Then
             recordId = CULng(table.Rows(0)("a"))
             Dim parts() As String = Split(crypto.DecryptWithMetadata(table.Rows(0)("b").ToString, 11, recordId), ChrW(17))
@@ -324,7 +324,7 @@ Public Module AppSettings
         Dim stamp As Long = Database.GetTimestamp(0)
         Dim cipherText As String = crypto.EncryptWithMetadata(Join(blocks, ChrW(17)), recordId, -1, Nothing)
         Dim hash As String = Database.ComputeRecordHash(recordId, stamp, cipherText, "", "", "", "", "")
-        ExecuteWithValues("insert or ignore into tt (a,c,p,q) values (@p0,@p1,9,11); update tt set e=@p1,b=@p2,t=@p3 where a=@p0;",
+        Database.ExecuteWithValues("insert or ignore into tt (a,c,p,q) values (@p0,@p1,9,11); update tt set e=@p1,b=@p2,t=@p3 where a=@p0;",
                           CLng(recordId), stamp, cipherText, hash)
         Return recordId
     End Function
@@ -340,38 +340,6 @@ Public Module AppSettings
     Public ReadOnly MessageIds As New Dictionary(Of Integer, Integer)
     ''' <summary>Cloud sync switched on.</summary>
     Public c4319 As Boolean = False
-#End Region
-
-#Region "SQL with values as parameters (@p0, @p1, ...) on the open database"
-    Friend Function QueryWithValues(ByVal sql As String, ParamArray values() As Object) As DataTable
-        Dim table As New DataTable
-        Using conn As New System.Data.SQLite.SQLiteConnection("Data Source=" & DatabasePath)
-            conn.Open()
-            Using command As System.Data.SQLite.SQLiteCommand = NewCommand(sql, conn, values)
-                Using reader As System.Data.SQLite.SQLiteDataReader = command.ExecuteReader()
-                    table.Load(reader)
-                End Using
-            End Using
-        End Using
-        Return table
-    End Function
-
-    Friend Function ExecuteWithValues(ByVal sql As String, ParamArray values() As Object) As Integer
-        Using conn As New System.Data.SQLite.SQLiteConnection("Data Source=" & DatabasePath)
-            conn.Open()
-            Using command As System.Data.SQLite.SQLiteCommand = NewCommand(sql, conn, values)
-                Return command.ExecuteNonQuery()
-            End Using
-        End Using
-    End Function
-
-    Private Function NewCommand(ByVal sql As String, ByVal conn As System.Data.SQLite.SQLiteConnection, ByVal values() As Object) As System.Data.SQLite.SQLiteCommand
-        Dim command As New System.Data.SQLite.SQLiteCommand(sql, conn)
-        For i As Integer = 0 To values.Length - 1
-            command.Parameters.AddWithValue("@p" & i.ToString, values(i))
-        Next
-        Return command
-    End Function
 #End Region
 
     Sub New()

@@ -26,9 +26,9 @@ Public Class CategoryList
     Private Sub AddStored(ByVal recordType As Integer, ByVal kind As Integer, ByVal parentId As Integer)
         Dim rows As DataTable
         If recordType = 10 AndAlso (kind = 16 OrElse kind = 17) Then
-            rows = AppSettings.QueryWithValues("select a,b,f from tt where d=0 and p=@p0 and q=@p1 and g=@p2;", recordType, kind, parentId)
+            rows = Database.QueryWithValues("select a,b,f from tt where d=0 and p=@p0 and q=@p1 and g=@p2;", recordType, kind, parentId)
         Else
-            rows = AppSettings.QueryWithValues("select a,b,f from tt where d=0 and p=@p0 and q=@p1;", recordType, kind)
+            rows = Database.QueryWithValues("select a,b,f from tt where d=0 and p=@p0 and q=@p1;", recordType, kind)
         End If
         Dim crypto As New EncryptionHelper
         For Each row As DataRow In rows.Rows

@@ -349,7 +349,7 @@ Public Class CipherHelper
         If id = 0 Then Return
         Dim card As String = EncryptField(day.ToString & "@" & offset.ToString, id, -1)
         Dim stamp As Long = Database.GetTimestamp(0)
-        AppSettings.ExecuteWithValues("update tt set b=@p0,i=@p1,t=@p2,e=@p3 where a=@p4;", card, counter, Database.GetRecordHash(id, stamp, card), stamp, CLng(id))
+        Database.ExecuteWithValues("update tt set b=@p0,i=@p1,t=@p2,e=@p3 where a=@p4;", card, counter, Database.GetRecordHash(id, stamp, card), stamp, CLng(id))
     End Sub
 
     ''' <summary>Logins left before the licence is checked with the server again (p=3 row, column i).</summary>
@@ -363,7 +363,7 @@ Public Class CipherHelper
         Dim id As ULong = Database.QueryId(AppConfig.ParamThreeFilter, "", False)
         If id = 0 Then Return
         Dim stamp As Long = Database.GetTimestamp(0)
-        AppSettings.ExecuteWithValues("update tt set i=@p0,t=@p1,e=@p2 where a=@p3;", value, Database.GetRecordHash(id, stamp), stamp, CLng(id))
+        Database.ExecuteWithValues("update tt set i=@p0,t=@p1,e=@p2 where a=@p3;", value, Database.GetRecordHash(id, stamp), stamp, CLng(id))
     End Sub
 
     ''' <summary>Prices of a plan: Mode = year price, Size = months, Step = complimentary days. No price list is kept locally; the licence page shows the prices.</summary>

@@ -544,4 +544,35 @@ Public Class Database
 
     End Sub
 
+    ' SQL with values as parameters (@p0, @p1, ...) on the open database.
+    Friend Shared Function QueryWithValues(ByVal sql As String, ParamArray values() As Object) As DataTable
+        Dim table As New DataTable
+        Using conn As New SQLiteConnection("Data Source=" & AppSettings.DatabasePath)
+            conn.Open()
+            Using command As SQLiteCommand = NewCommand(sql, conn, values)
+                Using reader As SQLiteDataReader = command.ExecuteReader()
+                    table.Load(reader)
+                End Using
+            End Using
+        End Using
+        Return table
+    End Function
+
+    Friend Shared Function ExecuteWithValues(ByVal sql As String, ParamArray values() As Object) As Integer
+        Using conn As New SQLiteConnection("Data Source=" & AppSettings.DatabasePath)
+            conn.Open()
+            Using command As SQLiteCommand = NewCommand(sql, conn, values)
+                Return command.ExecuteNonQuery()
+            End Using
+        End Using
+    End Function
+
+    Private Shared Function NewCommand(ByVal sql As String, ByVal conn As SQLiteConnection, ByVal values() As Object) As SQLiteCommand
+        Dim command As New SQLiteCommand(sql, conn)
+        For i As Integer = 0 To values.Length - 1
+            command.Parameters.AddWithValue("@p" & i.ToString, values(i))
+        Next
+        Return command
+    End Function
+
 End Class

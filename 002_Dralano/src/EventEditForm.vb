@@ -27,7 +27,7 @@ Public Class EventEditForm
     Private Sub EventEditForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         currentEvent = New EventRecord
         If RecordId <> 0 Then
-            Dim table As DataTable = AppSettings.QueryWithValues("select b from tt where a=@p0;", CLng(RecordId))
+            Dim table As DataTable = Database.QueryWithValues("select b from tt where a=@p0;", CLng(RecordId))
             If table.Rows.Count > 0 Then CipherHelper.DecryptRecord(table.Rows(0)("b").ToString, EventRecordType, currentEvent.Fields, currentEvent.Key, RecordId)
         End If
         If Not IsFromCalendar Then
@@ -77,7 +77,7 @@ Public Class EventEditForm
         Dim colorCode As String = "#FFaaccff"
         Dim recordHash As String = Database.ComputeRecordHash(RecordId, timestamp, payload, colorCode, "", "", "", "")
         ' i is the end counted from 7/15/1986 and k the start from 3/20/1997, as CalendarForm reads them.
-        AppSettings.ExecuteWithValues("insert or ignore into tt (a,c,p,q) values (@p0,@p1,12,0); update tt set e=@p1,b=@p2,f=@p3,s='',t=@p4,g=@p5,h=-1,i=@p6,j=0,k=@p7,l=0,x=0,y=0,q=@p8,m=@p9 where a=@p0;",
+        Database.ExecuteWithValues("insert or ignore into tt (a,c,p,q) values (@p0,@p1,12,0); update tt set e=@p1,b=@p2,f=@p3,s='',t=@p4,g=@p5,h=-1,i=@p6,j=0,k=@p7,l=0,x=0,y=0,q=@p8,m=@p9 where a=@p0;",
             CLng(RecordId), timestamp, payload, colorCode, recordHash, OfficeCalendar, DateHelper.ToTimeIndex(EndDate, #7/15/1986#),
             DateHelper.ToTimeIndex(StartDate, #3/20/1997#), EventStore.GetRecurrenceFlag(0, 0, StartDate), CLng(ContactId))
         DialogResult = DialogResult.OK

@@ -121,7 +121,7 @@ Public NotInheritable Class EventStore
     ''' lasting until end), or deletes it: a recurring event loses only that occurrence.
     ''' </summary>
     Public Shared Sub UpdateEvent(ByVal eventId As ULong, ByVal startDate As Date, ByVal endDate As Date, ByVal delete As Boolean, ByVal originalStart As Date)
-        Dim table As DataTable = AppSettings.QueryWithValues("select b,f,s from tt where a=@p0;", CLng(eventId))
+        Dim table As DataTable = Database.QueryWithValues("select b,f,s from tt where a=@p0;", CLng(eventId))
         If table.Rows.Count = 0 Then Return
         Dim row As DataRow = table.Rows(0)
         Dim rule As String = row("s").ToString
@@ -150,6 +150,6 @@ Public NotInheritable Class EventStore
         Dim hash As String = Database.ComputeRecordHash(eventId, stamp, payload, row("f").ToString, rule, "", "", "")
         Dim values As New List(Of Object) From {stamp, payload, rule, hash, CLng(eventId)}
         values.AddRange(slots)
-        AppSettings.ExecuteWithValues(sql & " where a=@p4;", values.ToArray())
+        Database.ExecuteWithValues(sql & " where a=@p4;", values.ToArray())
     End Sub
 End Class
