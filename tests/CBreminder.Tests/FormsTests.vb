@@ -5,7 +5,7 @@ Public Class FormsTests
     <Fact>
     Public Sub EveryFormConstructs()
         Dim made As New List(Of String)
-        OnUiThread(Sub()
+        UiThread.Run(Sub()
                        For Each formType In GetType(MainForm).Assembly.GetTypes().Where(Function(t) t.IsSubclassOf(GetType(Form))).OrderBy(Function(t) t.Name)
                            Dim form As Form = If(formType Is GetType(MainForm), StartReminder(NewDatabase()), CType(Activator.CreateInstance(formType), Form))
                            made.Add(formType.Name)

@@ -1,7 +1,6 @@
 Imports System.Data.SQLite
 Imports System.Globalization
 Imports System.Reflection
-Imports System.Threading
 
 <Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -12,40 +11,6 @@ Imports System.Threading
 ''' </summary>
 Friend Module ReminderHarness
     Public ReadOnly SlotBase As Date = #3/20/1997#
-
-    Private ReadOnly UiWork As New System.Collections.Concurrent.BlockingCollection(Of Action)
-    Private UiThread As Thread
-
-    ''' <summary>
-    ''' Runs body on the one UI thread that all tests share (Mono's Windows Forms keeps to one).
-    ''' </summary>
-    Public Sub OnUiThread(ByVal body As Action)
-        SyncLock UiWork
-            If UiThread Is Nothing Then
-                UiThread = New Thread(Sub()
-                                          For Each work In UiWork.GetConsumingEnumerable()
-                                              work()
-                                          Next
-                                      End Sub) With {.IsBackground = True}
-                UiThread.SetApartmentState(ApartmentState.STA)
-                UiThread.Start()
-            End If
-        End SyncLock
-        Dim failure As Exception = Nothing
-        Using done As New ManualResetEventSlim()
-            UiWork.Add(Sub()
-                           Try
-                               body()
-                           Catch ex As Exception
-                               failure = ex
-                           Finally
-                               done.Set()
-                           End Try
-                       End Sub)
-            done.Wait()
-        End Using
-        If failure IsNot Nothing Then Throw New Exception(failure.ToString())
-    End Sub
 
     Public Function StartReminder(ByVal databasePath As String) As MainForm
         Using key = RegistrySettings.OpenSettingsKey("", True)

@@ -8,7 +8,7 @@ Public Class ReminderJobTests
     Public Sub OneTimeEventAlertsWhenItsReminderSlotComes()
         Dim db = NewDatabase()
         AddEvent(db, 1, Meeting, 6)
-        OnUiThread(Sub()
+        UiThread.Run(Sub()
                        Dim reminder = StartReminder(db)
                        Assert.Empty(Check(reminder, Meeting.AddMinutes(-35)))
                        Assert.Equal({Shown(Meeting)}, Check(reminder, Meeting.AddMinutes(-30)))
@@ -21,7 +21,7 @@ Public Class ReminderJobTests
         Dim weekly As Date = Meeting.AddDays(-21)
         AddEvent(db, 1, Meeting, 0)
         AddEvent(db, 2, weekly, 0, "10" & WeekdayMask(weekly) & "01")
-        OnUiThread(Sub()
+        UiThread.Run(Sub()
                        Dim reminder = StartReminder(db)
                        Assert.Equal({Shown(Meeting), Shown(Meeting)}, Check(reminder, Meeting))
                        ' Both were snoozed: each comes back one slot later, though neither is due then.
@@ -36,7 +36,7 @@ Public Class ReminderJobTests
         Dim db = NewDatabase()
         Dim holiday As Date = Meeting.Date.AddDays(-14)
         AddEvent(db, 1, holiday, 0, "10" & WeekdayMask(holiday) & "01", allDay:=True)
-        OnUiThread(Sub()
+        UiThread.Run(Sub()
                        Dim reminder = StartReminder(db)
                        Dim settings As New SettingsForm
                        settings.Show()

@@ -6,8 +6,6 @@ Imports Xunit
 ''' forms.
 ''' </summary>
 Friend Module UiHarness
-    Private ReadOnly UiWork As New Concurrent.BlockingCollection(Of Action)
-    Private UiThread As Threading.Thread
     Public Passphrase As String = ""
     Public SavePath As String = ""
     ''' <summary>New-user dialogs still to be answered with a confirmation that differs.</summary>
@@ -18,37 +16,18 @@ Friend Module UiHarness
     Private Failure As Exception
 
     Public Sub OnUiThread(ByVal body As Action)
-        SyncLock UiWork
-            If UiThread Is Nothing Then
-                UiThread = New Threading.Thread(Sub()
-                                                    For Each work In UiWork.GetConsumingEnumerable()
-                                                        work()
-                                                    Next
-                                                End Sub) With {.IsBackground = True}
-                UiThread.SetApartmentState(Threading.ApartmentState.STA)
-                UiThread.Start()
-            End If
-        End SyncLock
-        Dim failure As Exception = Nothing
         UiHarness.Failure = Nothing
-        Using done As New Threading.ManualResetEventSlim()
-            UiWork.Add(Sub()
-                           Dim answer As New Timer With {.Interval = 30}
-                           AddHandler answer.Tick, Sub() AnswerDialog()
-                           answer.Start()
-                           Try
-                               body()
-                           Catch ex As Exception
-                               failure = ex
-                           Finally
-                               answer.Dispose()
-                               If failure Is Nothing Then failure = UiHarness.Failure
-                               done.Set()
-                           End Try
-                       End Sub)
-            done.Wait()
-        End Using
-        If failure IsNot Nothing Then Throw New Exception(failure.ToString())
+        UiThread.Run(Sub()
+                         Dim answer As New Timer With {.Interval = 30}
+                         AddHandler answer.Tick, Sub() AnswerDialog()
+                         answer.Start()
+                         Try
+                             body()
+                         Finally
+                             answer.Dispose()
+                         End Try
+                         If UiHarness.Failure IsNot Nothing Then Throw UiHarness.Failure
+                     End Sub)
     End Sub
 
     ''' <summary>
