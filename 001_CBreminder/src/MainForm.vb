@@ -103,6 +103,12 @@ Public Class MainForm
                     AddOneTimeEvent(dr)
                 Next
             End If
+            ' All-day rows alert at the wake time of their day, so those that began up to the wake
+            ' time ago are still due.
+            dt = GetDataTable("select a,k,y,h,e from tt where q < 148 and d=0 and p=12 and x>0 and y=1 and k>=@from and k<@to" & strExclude & ";", New SQLiteParameter("@from", m_lastoccurrence - m_waketime), New SQLiteParameter("@to", m_lastoccurrence))
+            For Each dr As DataRow In dt.Rows
+                AddOneTimeEvent(dr)
+            Next
             dt = Nothing
             AddRecurringEvents(dtNow)
             If m_dicEvents.Count > 0 Then ShowReminders()
@@ -135,13 +141,15 @@ Public Class MainForm
     Private Sub AddOneTimeEvent(ByVal dr As DataRow)
         Dim lngId As Long
         Dim ev As PendingEvent
-        ' A row is added only once its reminder slot k - h has been reached.
-        If CInt(dr("k")) - CInt(dr("h")) <= m_lastoccurrence Then
+        ' A row is added only once its reminder slot k - h has been reached; all-day rows (y=1)
+        ' start and alert at the wake time of their day.
+        Dim iWake As Integer = If(CInt(dr("y")) = 1, m_waketime, 0)
+        If CInt(dr("k")) - CInt(dr("h")) + iWake <= m_lastoccurrence Then
             ev = New PendingEvent
             With ev
                 .EventId = CLng(dr("a"))
                 .Category = CInt(dr("y"))
-                .StartSlot = CInt(dr("k"))
+                .StartSlot = CInt(dr("k")) + iWake
                 .Offset = CInt(dr("h"))
                 .Rank = CLng(dr("e"))
                 .SnoozedUntil = 0
@@ -487,7 +495,7 @@ Public Class MainForm
     ''' Returns Nothing when no database path is known. Errors are rethrown with only the original
     ''' message, and the connection is closed either way.
     ''' </summary>
-    Private Function GetDataTable(ByVal strSQL As String) As DataTable
+    Private Function GetDataTable(ByVal strSQL As String, ParamArray values() As SQLiteParameter) As DataTable
         Dim cn As New SQLiteConnection
         Dim dt As New DataTable
         Dim strFile As String = m_lastfile
@@ -499,6 +507,7 @@ Public Class MainForm
                 cn.Open()
                 Dim cmd As New SQLiteCommand(cn)
                 cmd.CommandText = strSQL
+                cmd.Parameters.AddRange(values)
                 Dim dr As SQLiteDataReader = cmd.ExecuteReader()
                 dt.Load(dr)
                 dr.Close()

@@ -16,6 +16,19 @@ Public Class ReminderJobTests
     End Sub
 
     <Fact>
+    Public Sub OneTimeAllDayEventAlertsAtTheSetTimeNotAtMidnight()
+        Dim db = NewDatabase()
+        AddEvent(db, 1, Meeting.Date, 0, allDay:=True)
+        UiThread.Run(Sub()
+                       Dim reminder = StartReminder(db)
+                       Global.CBreminder.My.MySettings.Default.waketime5 = 90
+                       Assert.Empty(Check(reminder, Meeting.Date))
+                       Assert.Equal({Shown(Meeting.Date.AddHours(7.5))}, Check(reminder, Meeting.Date.AddHours(7.5)))
+                       Global.CBreminder.My.MySettings.Default.Reload()
+                   End Sub)
+    End Sub
+
+    <Fact>
     Public Sub SnoozeBringsTheReminderBackAndCancelHidesIt()
         Dim db = NewDatabase()
         Dim weekly As Date = Meeting.AddDays(-21)
