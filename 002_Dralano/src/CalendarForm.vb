@@ -643,6 +643,9 @@ Partial Public Class CalendarForm
                 xDate = DateHelper.FromTimeIndex(CType(dr1("k"), Integer), #3/20/1997#)
                 uG = xDate.Day : uM = xDate.Month
                 uA = data2.Year
+                ' In a view that crosses the year end, months after data2's month fall in data1's
+                ' year. Example: 17 December in 29 November to 9 January.
+                If uM > data2.Month Then uA = data1.Year
                 ' 29 February is moved to the 28th when data2's year is not divisible by 4, so it
                 ' stays in February.
                 bExcl = (bBisestile = False And uG = 29 And uM = 2)
@@ -1522,15 +1525,16 @@ closed:
 
     ''' <summary>
     ''' Ignored while an item is selected, so double-clicking an item reaches ItemDoubleClick only.
+    ''' forceAllDay opens the editor on the selected days as an all-day event.
     ''' </summary>
-    Public Sub HandleNewItemClick(sender As Object, e As EventArgs) Handles MainCalendar.DoubleClick
+    Public Sub HandleNewItemClick(sender As Object, e As EventArgs, Optional ByVal forceAllDay As Boolean = False) Handles MainCalendar.DoubleClick
         ' new event
         If MainCalendar.GetSelectedItems.Count > 0 Then
 
             Exit Sub
         End If
 
-        UpdateSelectionRange()
+        UpdateSelectionRange(forceAllDay)
 
         EditEvent(Nothing, selectionStart, selectionEnd)
     End Sub
@@ -1614,6 +1618,12 @@ closed:
             Exit Sub
         End If
 
+        ' A "$" item (a yearly contact date) is no event: the view is drawn again as it was.
+        If IsNumeric(viii.Tag) = False Then
+            RefreshView(-1)
+            Exit Sub
+        End If
+
         SelectedEventId = CType(viii.Tag, ULong)
         '
 
@@ -1654,9 +1664,10 @@ closed:
     End Sub
 
     ''' <summary>
-    ''' itemTag must be numeric for this conversion.
+    ''' A non-numeric itemTag ("$" item) is no event and is not deleted.
     ''' </summary>
     Private Sub DeleteEvent(itemTag As String, startDate As Date, endDate As Date)
+        If IsNumeric(itemTag) = False Then Exit Sub
         EventStore.UpdateEvent(CType(itemTag, ULong), startDate, endDate, True, startDate)
         RefreshView()
     End Sub

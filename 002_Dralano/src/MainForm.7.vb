@@ -177,9 +177,9 @@ Partial Public Class MainForm
         CalendarForm.GoToDate(System.DateTime.Now.Date)
     End Sub
 
-    Private Sub RefreshCalendarView() Handles ModeButtonE.Click, ModeButtonF.Click, UndoMenuItem3.Click, RedoMenuItem.Click
+    Private Sub RefreshCalendarView(sender As Object, e As EventArgs) Handles ModeButtonE.Click, ModeButtonF.Click, UndoMenuItem3.Click, RedoMenuItem.Click
         ' New timed / all-day event
-        CalendarForm.HandleNewItemClick(Nothing, Nothing)
+        CalendarForm.HandleNewItemClick(Nothing, Nothing, sender Is ModeButtonF Or sender Is RedoMenuItem)
     End Sub
 
     Private Sub StartMonitoring_Click(sender As Object, e As EventArgs) Handles LockButton.Click, ContactsMenuItem.Click
