@@ -518,8 +518,11 @@ Partial Public Class EventEditForm2
 
                 ' Choice 1 rewrites the old series' start through ApplyRecurrenceStart and saves
                 ' the edit as a new single event. Choice 2 ends the old series and starts a new
-                ' one at this date. Choice 3 or closing the dialog updates this record in place.
+                ' one at this date. Choice 3 updates this record in place and keeps its excluded
+                ' dates. Cancel or closing the dialog saves nothing.
                 Select Case choice
+                    Case 0
+                        Exit Sub
                     Case 1 'update all recurrent events
                         ' The start day is passed as a 4-digit hex string counted from the same
                         ' base date as Fields(2).
@@ -560,6 +563,7 @@ Partial Public Class EventEditForm2
                         EndDateRadio.Checked = True
                         RangeStartPicker.Value = StartDate.Date
                     Case 3
+                        If recurrence <> "" Then recurrence &= oldRecurrence.Substring(6)
                 End Select
             End If
         End If
