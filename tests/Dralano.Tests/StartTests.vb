@@ -12,6 +12,8 @@ Friend Module UiHarness
     Public Mistypes As Integer = 0
     ''' <summary>The texts of the message boxes answered (Yes/No questions get No).</summary>
     Public ReadOnly Messages As New List(Of String)
+    ''' <summary>A test's own answers to the dialogs of a type not answered below.</summary>
+    Public ReadOnly Answers As New Dictionary(Of Type, Action(Of Form))
     Private Pending As Boolean
     Private Failure As Exception
 
@@ -68,6 +70,8 @@ Friend Module UiHarness
             DirectCast(dialog, HtmlMessageForm).OkButton.PerformClick()
         ElseIf TypeOf dialog Is CloudFolderForm Then
             DirectCast(dialog, CloudFolderForm).OkButton.PerformClick()
+        ElseIf Answers.ContainsKey(dialog.GetType()) Then
+            Answers(dialog.GetType())(dialog)
         ElseIf dialog IsNot Nothing Then
             ' Mono's own forms: the save dialog (file name box and Save) or a message box.
             Dim controls = AllControls(dialog)
