@@ -290,7 +290,7 @@ Public Class TaskListForm
                         Dim groupValue As String = CStr(My.Forms.MainForm.CategoryCombo.ComboBox.SelectedValue)
                         ' DeleteList takes only completed tasks (i=1) and DeleteGroup all tasks;
                         ' 9999 applies no category filter.
-                        Dim table As DataTable = Database.QueryTable(AppConfig.GetQueryByKey("c4502") & CStr(IIf(groupValue = "9999", "", " and g=" & CLng(Val(groupValue)))) & CStr(IIf(_pendingAction = gn.enAkcije.DeleteList, " and i=1", "")) & ";", "")
+                        Dim table As DataTable = Database.QueryTable(AppConfig.GetQueryByKey("c4503") & TaskObjectType & CStr(IIf(groupValue = "9999", "", " and g=" & CLng(Val(groupValue)))) & CStr(IIf(_pendingAction = gn.enAkcije.DeleteList, " and i=1", "")) & ";", "")
                         ' One timestamp is shared by every row's hash and update, and all
                         ' statements run in a single Execute call.
                         Dim timestamp As Long = Database.GetTimestamp(0)
@@ -303,6 +303,7 @@ Public Class TaskListForm
                         Next row
 
                         If sb.Length > 0 Then Database.Execute(sb.ToString, True, "")
+                        ReloadTasks()
 
                     Catch ex As Exception
                     End Try
