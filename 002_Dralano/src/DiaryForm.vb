@@ -490,10 +490,10 @@ Public Class DiaryForm
         Database.SetStatus(CType(EntryBrowser.Tag, ULong), 1, "", True)
         EntryBrowser.Tag = "0"
 
-        ' Only the mark on the active calendar is removed, and nothing is reloaded.
+        ' Only the mark on the active calendar is removed; the day is reloaded, which offers Add.
         Dim dateInfo = _activeCalendar.GetDateInfo(_selectedDate)
         _activeCalendar.RemoveDateInfo(dateInfo(0))
-        SetEntryControlsEnabled(False)
+        LoadEntriesForDate()
     End Sub
 
     Private Sub MonthCombo_SelectedIndexChanged(sender As Object, e As EventArgs) Handles MonthCombo.SelectedIndexChanged
