@@ -224,9 +224,9 @@ Public Class HtmlBrowser
             Return Nothing
         End Function
 
-        ' Formatting wraps the selection (block commands: its whole lines) in tags. Cut, Copy and
-        ' Paste go to the text box. Commands that would open a dialog (CreateLink, InsertImage) do
-        ' nothing here.
+        ' Formatting wraps the selection (block commands: its whole lines) in tags, named in upper
+        ' case as MSHTML writes them (<FONT color=...>...</FONT>). Cut, Copy and Paste go to the
+        ' text box. Commands that would open a dialog (CreateLink, InsertImage) do nothing here.
         Public Sub ExecCommand(command As String, showUI As Boolean, value As Object)
             Dim cmd As String = command.ToLowerInvariant()
             If cmd = "copy" Then owner.Copy() : Return
@@ -236,21 +236,21 @@ Public Class HtmlBrowser
                 Case "cut" : owner.Cut()
                 Case "paste" : owner.Paste()
                 Case "bold", "italic", "underline"
-                    Dim tag As String = CommandTags(cmd).Split("|"c)(0)
+                    Dim tag As String = CommandTags(cmd).Split("|"c)(0).ToUpperInvariant()
                     If queryCommandState(cmd) Then Wrap("</" & tag & ">", "<" & tag & ">", False) Else Wrap("<" & tag & ">", "</" & tag & ">", False)
-                Case "fontname" : Wrap("<font face=""" & v & """>", "</font>", False)
-                Case "fontsize" : Wrap("<font size=""" & v & """>", "</font>", False)
-                Case "forecolor" : Wrap("<font color=""" & v & """>", "</font>", False)
-                Case "backcolor" : Wrap("<span style=""background-color:" & v & """>", "</span>", False)
-                Case "insertorderedlist" : Wrap("<ol><li>", "</li></ol>", True)
-                Case "insertunorderedlist" : Wrap("<ul><li>", "</li></ul>", True)
-                Case "indent" : Wrap("<blockquote>", "</blockquote>", True)
+                Case "fontname" : Wrap("<FONT face=""" & v & """>", "</FONT>", False)
+                Case "fontsize" : Wrap("<FONT size=""" & v & """>", "</FONT>", False)
+                Case "forecolor" : Wrap("<FONT color=""" & v & """>", "</FONT>", False)
+                Case "backcolor" : Wrap("<SPAN style=""background-color:" & v & """>", "</SPAN>", False)
+                Case "insertorderedlist" : Wrap("<OL><LI>", "</LI></OL>", True)
+                Case "insertunorderedlist" : Wrap("<UL><LI>", "</LI></UL>", True)
+                Case "indent" : Wrap("<BLOCKQUOTE>", "</BLOCKQUOTE>", True)
                 Case "outdent" : Unwrap("blockquote")
                 Case "justifyleft", "justifycenter", "justifyright", "justifyfull"
-                    Wrap("<div align=""" & If(cmd = "justifyfull", "justify", cmd.Substring(7)) & """>", "</div>", True)
+                    Wrap("<DIV align=""" & If(cmd = "justifyfull", "justify", cmd.Substring(7)) & """>", "</DIV>", True)
                 Case "inserthorizontalrule"
                     Dim pos As Integer = HtmlPosition(owner.TextIndex(owner.SelectionStart))
-                    SetHtml(Html.Insert(pos, "<hr />"))
+                    SetHtml(Html.Insert(pos, "<HR />"))
             End Select
         End Sub
 
