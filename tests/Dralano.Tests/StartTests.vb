@@ -14,6 +14,8 @@ Friend Module UiHarness
     Public ReadOnly Messages As New List(Of String)
     Private Pending As Boolean
     Private Failure As Exception
+    ''' <summary>A test's own answers: True for a dialog it answered; the others are answered below.</summary>
+    Public Respond As Func(Of Form, Boolean)
 
     Public Sub OnUiThread(ByVal body As Action)
         UiHarness.Failure = Nothing
@@ -50,6 +52,7 @@ Friend Module UiHarness
     End Sub
 
     Private Sub Answer(ByVal dialog As Form)
+        If Respond IsNot Nothing AndAlso Respond(dialog) Then Return
         If TypeOf dialog Is LanguageSelectionForm Then
             DirectCast(dialog, LanguageSelectionForm).ConfirmButton.PerformClick()
         ElseIf TypeOf dialog Is DatabaseChoiceForm Then
@@ -120,7 +123,8 @@ Public Class StartFixture
                        AppSettings.DatabasePath = ""
                        AppSettings.c3440 = ""
                        Form = Global.Dralano.My.MyProject.Forms.MainForm
-                       Form.Show()
+                       ' A later fixture finds the window shown: File > New starts the same creation.
+                       If Form.Visible Then Form.PasteMenuItem.PerformClick() Else Form.Show()
                        Dim until As Date = Now.AddSeconds(60)
                        While AppSettings.DatabasePath = "" AndAlso Now < until
                            Application.DoEvents()
