@@ -12,12 +12,16 @@ Public Class CalendarTests
 
     Public Sub New(start As StartFixture)
         _start = start
-        UiHarness.Answers.Clear()
+        UiHarness.Respond = Nothing
     End Sub
 
     ''' <summary>Opens the editor on an event at a start (0: a new weekly series), gives it a subject and saves; the series question gets the button named.</summary>
     Private Function Save(id As ULong, start As Date, text As String, Optional choice As String = "") As ULong
-        UiHarness.Answers(GetType(EditRecurringEventForm)) = Sub(f) CType(f.Controls.Find(choice, True)(0), Button).PerformClick()
+        UiHarness.Respond = Function(f)
+                                If Not TypeOf f Is EditRecurringEventForm Then Return False
+                                CType(f.Controls.Find(choice, True)(0), Button).PerformClick()
+                                Return True
+                            End Function
         OnUiThread(Sub()
                        Using editor As New EventEditForm2 With {.EventId = id, .StartDate = start, .EndDate = start.AddHours(1)}
                            editor.Show()
@@ -103,12 +107,14 @@ Public Class CalendarTests
     <Fact>
     Public Sub NewAllDayEventOpensTheEditorOnTheSelectedDayAsAllDay()
         Dim opened As String = ""
-        UiHarness.Answers(GetType(EventEditForm2)) = Sub(f)
-                                                         With CType(f, EventEditForm2)
-                                                             opened = .StartDatePicker.Value.Date & " " & .AllDayCheck.Checked
-                                                             .DiscardButton.PerformClick()
-                                                         End With
-                                                     End Sub
+        UiHarness.Respond = Function(f)
+                                If Not TypeOf f Is EventEditForm2 Then Return False
+                                With CType(f, EventEditForm2)
+                                    opened = .StartDatePicker.Value.Date & " " & .AllDayCheck.Checked
+                                    .DiscardButton.PerformClick()
+                                End With
+                                Return True
+                            End Function
         OnUiThread(Sub()
                        Dim shown As Calendar.Calendar = OpenCalendar(Monday, _start.Form.SaveFileMenuItem)
                        Dim slot As New Point(shown.Width \ 2, shown.Height \ 2)

@@ -12,10 +12,10 @@ Friend Module UiHarness
     Public Mistypes As Integer = 0
     ''' <summary>The texts of the message boxes answered (Yes/No questions get No).</summary>
     Public ReadOnly Messages As New List(Of String)
-    ''' <summary>A test's own answers to the dialogs of a type not answered below.</summary>
-    Public ReadOnly Answers As New Dictionary(Of Type, Action(Of Form))
     Private Pending As Boolean
     Private Failure As Exception
+    ''' <summary>A test's own answers: True for a dialog it answered; the others are answered below.</summary>
+    Public Respond As Func(Of Form, Boolean)
 
     Public Sub OnUiThread(ByVal body As Action)
         UiHarness.Failure = Nothing
@@ -52,6 +52,7 @@ Friend Module UiHarness
     End Sub
 
     Private Sub Answer(ByVal dialog As Form)
+        If Respond IsNot Nothing AndAlso Respond(dialog) Then Return
         If TypeOf dialog Is LanguageSelectionForm Then
             DirectCast(dialog, LanguageSelectionForm).ConfirmButton.PerformClick()
         ElseIf TypeOf dialog Is DatabaseChoiceForm Then
@@ -70,8 +71,6 @@ Friend Module UiHarness
             DirectCast(dialog, HtmlMessageForm).OkButton.PerformClick()
         ElseIf TypeOf dialog Is CloudFolderForm Then
             DirectCast(dialog, CloudFolderForm).OkButton.PerformClick()
-        ElseIf Answers.ContainsKey(dialog.GetType()) Then
-            Answers(dialog.GetType())(dialog)
         ElseIf dialog IsNot Nothing Then
             ' Mono's own forms: the save dialog (file name box and Save) or a message box.
             Dim controls = AllControls(dialog)
@@ -119,12 +118,13 @@ Public Class StartFixture
         AppSettings.DataFolder = _folder
         UiHarness.Mistypes = 1
         UiHarness.Messages.Clear()
+        UiHarness.Respond = Nothing
         SettingsStore.SetValue("UserLanguage", "", "", True)
         OnUiThread(Sub()
                        AppSettings.DatabasePath = ""
                        AppSettings.c3440 = ""
                        Form = Global.Dralano.My.MyProject.Forms.MainForm
-                       ' Once an earlier test class has shown it, File > New Database runs the same creation.
+                       ' A later fixture finds the window shown: File > New starts the same creation.
                        If Form.Visible Then Form.PasteMenuItem.PerformClick() Else Form.Show()
                        Dim until As Date = Now.AddSeconds(60)
                        While AppSettings.DatabasePath = "" AndAlso Now < until
@@ -152,6 +152,7 @@ Public Class StartTests
         _start = start
         UiHarness.Passphrase = "correct horse 42"
         UiHarness.Messages.Clear()
+        UiHarness.Respond = Nothing
     End Sub
 
     ''' <summary>Opens the database once the last open's background check (POST /zzget) is done, as a user's typing allows.</summary>
