@@ -411,6 +411,7 @@ Partial Class BackupSettingsForm
         'IntervalMinutes
         Me.IntervalMinutes.Location = New System.Drawing.Point(100, 115)
         Me.IntervalMinutes.Maximum = New Decimal(New Integer() {240, 0, 0, 0})
+        Me.IntervalMinutes.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
         Me.IntervalMinutes.Name = "IntervalMinutes"
         Me.IntervalMinutes.Size = New System.Drawing.Size(56, 20)
         Me.IntervalMinutes.TabIndex = 5

@@ -140,9 +140,9 @@ Public Class LoginForm
         Dim tu As String = SettingsStore.ReadValue("LastUser", "", "", False)
         If tu <> "" Then
             For nn As Integer = 0 To UserComboBox.Items.Count - 1
-                ' Option Compare Text makes this match case-insensitive. It compares against the
-                ' displayed text, including any marker prefix.
-                If UserComboBox.Items(nn).value = tu Then
+                ' Option Compare Text makes this match case-insensitive. It compares the user's
+                ' name without the marker the list shows before it.
+                If UserName(UserComboBox.Items(nn).value) = tu Then
                     UserComboBox.SelectedIndex = nn
                     Exit For ' last username
                 End If
@@ -150,6 +150,10 @@ Public Class LoginForm
         End If
         If UserComboBox.SelectedIndex = -1 AndAlso UserComboBox.Items.Count > 0 Then UserComboBox.SelectedIndex = 0
         Return UserComboBox.Items.Count
+    End Function
+    ''' <summary>The user's name of a list entry, without the marker (" *   " self, " -   " removed) shown before it.</summary>
+    Private Function UserName(ByVal entry As String) As String
+        Return If(entry.StartsWith(" "), entry.Substring(5), entry)
     End Function
     Private Sub LoginForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         OkButton.NotifyDefault(False) ' OK button background change
@@ -208,7 +212,7 @@ Public Class LoginForm
                     MessageBox.Show(Localization.GetText(4523, "")) ' select an user
                     Exit Sub
                 Else '                               combo selected, username and objectid
-                    SelectedValue = UserComboBox.SelectedItem.value ' text
+                    SelectedValue = UserName(UserComboBox.SelectedItem.value) ' user's name
                     SelectedKey = UserComboBox.SelectedItem.key ' object id
                 End If
             Case 2

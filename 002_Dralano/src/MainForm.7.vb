@@ -58,7 +58,8 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub LogOut_Click(sender As Object, e As EventArgs) Handles NextToolButton.Click
+    ''' <summary>Hide private records: the Hide button, and the auto-lock when its minutes pass without a mouse move.</summary>
+    Private Sub LogOut_Click(sender As Object, e As EventArgs) Handles NextToolButton.Click, AutoLockTimer.Tick
         SetLoggedIn(False, False)
     End Sub
 
@@ -455,6 +456,25 @@ Partial Public Class MainForm
         DateHelper.BackupFile(AppSettings.DatabasePath, True, False)
     End Sub
 
+    ''' <summary>
+    ''' File > Restore Database > from Local Drive and Tools > Database Utilities > Restore database
+    ''' from local drive: a copy that Backup database to local drive made (name.mydb.yyMMddHHmmss in
+    ''' the backup folder) replaces the open database, which then opens with the log-in.
+    ''' </summary>
+    Private Sub RestoreLocal_Click(sender As Object, e As EventArgs) Handles ContentsMenuItem2.Click, HelpMenuItem.Click
+        Dim fileName As String = AppSettings.DatabasePath
+        If fileName = "" Then Exit Sub
+        Using ofd As New OpenFileDialog
+            ofd.InitialDirectory = SettingsStore.GetValue(AppConfig.GetConstantText(301), IO.Path.Combine(IO.Path.GetDirectoryName(fileName), "bkp"), "", False)
+            ofd.Filter = IO.Path.GetFileName(fileName) & ".*|" & IO.Path.GetFileName(fileName) & ".*"
+            If ofd.ShowDialog(Me) = DialogResult.Cancel Then Exit Sub
+            If MsgBox("Replace the database " & fileName & " with the backup " & ofd.FileName & "?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, AppConfig.AppTitle) = MsgBoxResult.No Then Exit Sub
+            CloseDatabase_Click(Nothing, Nothing)
+            IO.File.Copy(ofd.FileName, fileName, True)
+        End Using
+        OpenDatabase(fileName)
+    End Sub
+
     Private Sub ShowDatePicker_Click(sender As Object, e As EventArgs)
         DateHelper.ShowDatePicker()
 
@@ -466,9 +486,10 @@ Partial Public Class MainForm
         Dim iCount As Integer = 0
         Dim objAttach As Data.DataTable = Database.QueryTable(AppConfig.GetQueryByKey("c4527"), "")
         For Each drwA As DataRow In objAttach.Rows
-            ' The hash is recomputed from columns a, e, b, f and s and compared with column t.
-            ' Mismatching rows whose p is 6 are not counted.
-            If CStr(drwA.Item("t")) <> Database.ComputeRecordHash(CULng(drwA.Item("a")), CLng(drwA.Item("e")), CStr(drwA.Item("b")), CStr(drwA.Item("f")), CStr(drwA.Item("s")), "", "", "") Then
+            ' The hash is recomputed as the writers compute it, from columns a, e, b, f and s and
+            ' the row's u and o, and compared with column t. Mismatching rows whose p is 6 are not
+            ' counted.
+            If CStr(drwA.Item("t")) <> Database.GetRecordHash(CULng(drwA.Item("a")), CLng(drwA.Item("e")), CStr(drwA.Item("b")), CStr(drwA.Item("f")), CStr(drwA.Item("s"))) Then
                 If CLng(drwA.Item("p")) <> 6 Then
                     iCount += 1
                     Debug.Print(CStr(drwA.Item("a")))

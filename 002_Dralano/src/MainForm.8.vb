@@ -105,6 +105,8 @@ Partial Public Class MainForm
         Next
         RemoveHandler LanguageComboBox.SelectedIndexChanged, AddressOf OnLanguageChanged
         With LanguageComboBox.ComboBox
+            ' A combo hosted in a menu has no binding context of its own under Mono, and binds no items without one.
+            .BindingContext = BindingContext
             .DisplayMember = "Value"
             .ValueMember = "Key"
             .DataSource = New BindingSource(languages, Nothing)
