@@ -8,6 +8,10 @@ Imports Xunit
 Friend Module UiHarness
     Public Passphrase As String = ""
     Public SavePath As String = ""
+    ''' <summary>The passphrase typed where a new one is asked (twice, to confirm).</summary>
+    Public NewPassphrase As String = ""
+    ''' <summary>Yes/No questions get Yes instead of No.</summary>
+    Public AnswerYes As Boolean = False
     ''' <summary>New-user dialogs still to be answered with a confirmation that differs.</summary>
     Public Mistypes As Integer = 0
     ''' <summary>The texts of the message boxes answered (Yes/No questions get No).</summary>
@@ -66,19 +70,24 @@ Friend Module UiHarness
             DirectCast(dialog, PinEntryForm).OkButton.PerformClick()
         ElseIf TypeOf dialog Is HtmlMessageForm Then
             DirectCast(dialog, HtmlMessageForm).OkButton.PerformClick()
+        ElseIf TypeOf dialog Is PassphraseDialog Then
+            With DirectCast(dialog, PassphraseDialog)
+                .txtPassphrase.Text = If(.chkConfirm.Checked, NewPassphrase, Passphrase)
+                .btnOk.PerformClick()
+            End With
         ElseIf TypeOf dialog Is CloudFolderForm Then
             DirectCast(dialog, CloudFolderForm).OkButton.PerformClick()
         ElseIf dialog IsNot Nothing Then
-            ' Mono's own forms: the save dialog (file name box and Save) or a message box.
+            ' Mono's own forms: the save or open dialog (file name box and Save/Open) or a message box.
             Dim controls = AllControls(dialog)
-            Dim button = controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Save")
+            Dim button = controls.OfType(Of Button)().FirstOrDefault(Function(b) {"Save", "Open"}.Contains(b.Text.Replace("&", "")))
             If button IsNot Nothing Then
                 controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = SavePath
             Else
                 Dim text = dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 Messages.Add(If(text Is Nothing, dialog.Text, CStr(text.GetValue(dialog))))
-                ' No to a question, else the first button (OK, Retry).
-                button = controls.OfType(Of Button)().OrderBy(Function(b) If(b.Text.Replace("&", "") = "No", 0, 1)).First()
+                ' No (or Yes) to a question, else the first button (OK, Retry).
+                button = controls.OfType(Of Button)().OrderBy(Function(b) If(b.Text.Replace("&", "") = If(AnswerYes, "Yes", "No"), 0, 1)).First()
             End If
             button.PerformClick()
         End If
@@ -120,7 +129,8 @@ Public Class StartFixture
                        AppSettings.DatabasePath = ""
                        AppSettings.c3440 = ""
                        Form = Global.Dralano.My.MyProject.Forms.MainForm
-                       Form.Show()
+                       ' A later fixture of the run finds the window up and creates through File > New.
+                       If Form.Visible Then Form.PasteMenuItem.PerformClick() Else Form.Show()
                        Dim until As Date = Now.AddSeconds(60)
                        While AppSettings.DatabasePath = "" AndAlso Now < until
                            Application.DoEvents()
