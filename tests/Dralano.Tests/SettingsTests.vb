@@ -150,7 +150,7 @@ Public Class SettingsTests
     <Fact>
     Public Sub TheDaysBackupIsACopyOfTheDatabaseInTheChosenFolder()
         Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "bkp-" & Guid.NewGuid().ToString("N"))
-        Dim before As String = SettingsStore.GetValue("LocalBackupDirectory", "", "", False)
+        Dim before As String = SettingsStore.GetValue("LocalBackupDirectory", Nothing, "", False)
         Try
             SettingsStore.SetValue("LocalBackupDirectory", folder, "", False)
             BackupManager.Initialize()
@@ -159,7 +159,9 @@ Public Class SettingsTests
             Assert.Single(copies)
             Assert.Equal(IO.File.ReadAllBytes(_database), IO.File.ReadAllBytes(copies(0)))
         Finally
-            SettingsStore.SetValue("LocalBackupDirectory", before, "", False)
+            Using key = RegistrySettings.OpenSettingsKey("", False)
+                If before Is Nothing Then key.DeleteValue("LocalBackupDirectory") Else key.SetValue("LocalBackupDirectory", before)
+            End Using
             If IO.Directory.Exists(folder) Then IO.Directory.Delete(folder, True)
         End Try
     End Sub
