@@ -138,6 +138,7 @@ Public Class PasswordGeneratorForm
             Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Else
             Clipboard.SetText(PasswordBox.Text)
+            Me.DialogResult = System.Windows.Forms.DialogResult.OK
         End If
         Me.Close()
     End Sub
