@@ -677,8 +677,9 @@ Partial Public Class AuthForm
             End If
 
             ' Changing the group combo fires OnCategoryChanged, which reloads the list. The saved
-            ' entry is then reselected by its id.
-            If groupValue <> CInt(CType(Me.CategoryComboBox2.SelectedItem, CategoryItem).c3999) Then
+            ' entry is then reselected by its id. An entry kept archived in the archive view stays
+            ' there.
+            If groupValue <> CInt(CType(Me.CategoryComboBox2.SelectedItem, CategoryItem).c3999) And Not (archiveState = 2 And Me._hasChanges) Then
                 Me.CategoryComboBox2.SelectedValue = groupValue.ToString
                 Me.SelectItemByTag(Me._lastSyncTicks.ToString)
 
@@ -692,7 +693,7 @@ Partial Public Class AuthForm
             Else
                 ' An entry saved as archived is dropped from the list unless the archive view
                 ' (9998) is showing.
-                If (archiveState = 2) And (groupValue <> 9998) Then
+                If (archiveState = 2) And (Me._hasChanges = False) Then
                     Me.EntryList.Items.Remove(Me.EntryList.SelectedItems.Item(0))
                     Me.SetEditMode(False)
                     Me.AnchorPanel.Visible = False
