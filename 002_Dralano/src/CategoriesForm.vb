@@ -417,6 +417,13 @@ Public Class CategoriesForm
             Me.EditFieldsButton.Visible = .CategoryListView.Items.Count > 0
             Me.FieldsPanel.Visible = .CategoryListView.Items.Count > 0
         End With
+        ' The dialog replaced the vault's list of subcategories: this list follows it, and Back
+        ' stores it, compared with the list as it was when this form opened.
+        Dim openedXml As String = Me.originalSubcategoriesXml
+        Me.isLoading = True
+        Me.LoadCategories()
+        Me.isLoading = False
+        Me.originalSubcategoriesXml = openedXml
 
     End Sub
 
