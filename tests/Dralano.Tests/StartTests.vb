@@ -12,6 +12,8 @@ Friend Module UiHarness
     Public Mistypes As Integer = 0
     ''' <summary>The texts of the message boxes answered (Yes/No questions get No).</summary>
     Public ReadOnly Messages As New List(Of String)
+    ''' <summary>A test's own answers, tried first: True when it answered the dialog.</summary>
+    Public Answers As Func(Of Form, Boolean)
     Private Pending As Boolean
     Private Failure As Exception
 
@@ -50,6 +52,7 @@ Friend Module UiHarness
     End Sub
 
     Private Sub Answer(ByVal dialog As Form)
+        If Answers IsNot Nothing AndAlso Answers(dialog) Then Return
         If TypeOf dialog Is LanguageSelectionForm Then
             DirectCast(dialog, LanguageSelectionForm).ConfirmButton.PerformClick()
         ElseIf TypeOf dialog Is DatabaseChoiceForm Then
@@ -120,7 +123,8 @@ Public Class StartFixture
                        AppSettings.DatabasePath = ""
                        AppSettings.c3440 = ""
                        Form = Global.Dralano.My.MyProject.Forms.MainForm
-                       Form.Show()
+                       ' A form another class started already makes the new database through File > New.
+                       If Form.Visible Then Form.PasteMenuItem.PerformClick() Else Form.Show()
                        Dim until As Date = Now.AddSeconds(60)
                        While AppSettings.DatabasePath = "" AndAlso Now < until
                            Application.DoEvents()
