@@ -72,13 +72,16 @@ Public Class FileBrowserForm
         ' A tree with no nodes counts as missing, so a fresh default tree is written.
         If treeXml = "" OrElse InStr(treeXml, "<tv></tv>") > 0 Then treeXml = CreateDefaultTree()
         TreeSerializer.LoadTree(treeXml, FolderTreeView)
-        ' Folder 0 matches the tag of the default root node.
+        ' The root is selected, as new folders go under the selected one. Folder 0 matches the tag
+        ' of the default root node.
+        FolderTreeView.SelectedNode = FolderTreeView.Nodes(0)
         FileBrowser.LoadStoredFiles(0, 70, 0, 0)
     End Sub
 
     Private Function CreateDefaultTree() As String
         Dim timestamp As Long = Database.GetTimestamp(0)
         Dim recordId As ULong = Database.GetNowStamp
+        _treeRecordId = recordId
         Dim treeXml As String = "<?xml version=""1.0"" encoding=""utf-8"" ?>"
         ' One root node with tag 0.
         treeXml = treeXml & "<tv><n name=""" & Localization.GetText("w4041", "Documents") & """ tag=""0"" s=""0""></n></tv>"
@@ -156,7 +159,10 @@ Public Class FileBrowserForm
         If FileBrowser.FileList.Items.Count > 0 Then
             MessageBox.Show(Localization.GetText("w4042", ""))
         Else
-            FolderTreeView.Nodes.Remove(FolderTreeView.SelectedNode)
+            ' Mono leaves no folder selected after a removal; the parent is selected instead.
+            Dim parentNode As TreeNode = FolderTreeView.SelectedNode.Parent
+            FolderTreeView.SelectedNode.Remove()
+            FolderTreeView.SelectedNode = parentNode
             SaveFolderTree()
         End If
     End Sub
@@ -202,12 +208,12 @@ Public Class FileBrowserForm
                 If ancestor Is draggedNode Then Return
                 ancestor = ancestor.Parent
             Loop
-            ' The move changes the tree in memory only and is stored by the next SaveFolderTree
-            ' call. Failures are ignored.
+            ' The moved tree is stored at once. Failures are ignored.
             Try
                 draggedNode.Remove()
                 targetNode.Nodes.Add(draggedNode)
                 targetNode.Expand()
+                SaveFolderTree()
             Catch ex As Exception
             End Try
         ElseIf e.Data.GetDataPresent(AppConfig.ListViewItemTypeName, False) Then
