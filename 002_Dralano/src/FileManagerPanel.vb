@@ -841,12 +841,12 @@ Public Class FileManagerPanel
         'Copy the decrypted selected file to a chosen folder (called from Menu.Click)
         If FileList.SelectedItems.Count = 0 Then Exit Sub
         Dim filprm As AppConfig.TableRecord = CType(FileList.SelectedItems(0).Tag, AppConfig.TableRecord)
-        If PrepareFileForOpening(filprm, False) = "" Then Exit Sub
+        ' The copy prepared may be the one an earlier Open left, so its path is taken as returned.
+        Dim cCipherFilePath As String = PrepareFileForOpening(filprm, False)
+        If cCipherFilePath = "" Then Exit Sub
         ' The inactivity timer is paused while the save dialog is open and restarted afterwards.
         ' Temporary plaintext copies are cleaned before the restart.
         My.Forms.MainForm.AutoLockTimer.Stop()          'Stop timeout
-        Dim cExpFileName As String = EnsureExtension(filprm.Description, filprm.Address)
-        Dim cCipherFilePath As String = _editFolder + cExpFileName
         While (Not File.Exists(cCipherFilePath))
             System.Threading.Thread.Sleep(100)
         End While
