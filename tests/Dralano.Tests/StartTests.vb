@@ -69,9 +69,9 @@ Friend Module UiHarness
         ElseIf TypeOf dialog Is CloudFolderForm Then
             DirectCast(dialog, CloudFolderForm).OkButton.PerformClick()
         ElseIf dialog IsNot Nothing Then
-            ' Mono's own forms: the save dialog (file name box and Save) or a message box.
+            ' Mono's own forms: the save or open dialog (file name box and Save/Open) or a message box.
             Dim controls = AllControls(dialog)
-            Dim button = controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Save")
+            Dim button = controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Save" OrElse b.Text.Replace("&", "") = "Open")
             If button IsNot Nothing Then
                 controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = SavePath
             Else
@@ -120,7 +120,8 @@ Public Class StartFixture
                        AppSettings.DatabasePath = ""
                        AppSettings.c3440 = ""
                        Form = Global.Dralano.My.MyProject.Forms.MainForm
-                       Form.Show()
+                       ' Once an earlier test class has shown it, File > New Database runs the same creation.
+                       If Form.Visible Then Form.PasteMenuItem.PerformClick() Else Form.Show()
                        Dim until As Date = Now.AddSeconds(60)
                        While AppSettings.DatabasePath = "" AndAlso Now < until
                            Application.DoEvents()
