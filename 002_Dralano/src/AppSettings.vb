@@ -116,7 +116,7 @@ Public Module AppSettings
     Public ReadOnly Property IsSuperUser As Boolean = False
     Public ReadOnly Property ShowAllEntries As Boolean = False
     Public ReadOnly Property IsSoftwareServer As Boolean = False
-    Public ReadOnly Property UseAdvancedRights As Boolean = False
+    Public ReadOnly Property UseAdvancedRights As Boolean = True
     Public ReadOnly Property c1855 As Boolean = False
     Public ReadOnly Property c1869 As Boolean = False
     Public ReadOnly Property ExtendedMode As Boolean = True

@@ -52,7 +52,7 @@ Public Class ContactsForm
     '* Fields list for export
     Private _exportFields() As String = Nothing
     '**** Current user has permission 'export and share data'
-    Private _canExport As Boolean = AppSettings.FeatureRights(11) > 1
+    Private _canExport As Boolean = DateHelper.HasPermission(11)
     Private _filesTabCaption As String = "" 'Files tab caption
 
     Public Sub New()
@@ -695,6 +695,10 @@ Public Class ContactsForm
     End Sub
 
     Private Sub AddButton_Click(sender As Object, e As EventArgs) Handles AddButton.Click
+        If Not DateHelper.HasPermission(11) Then
+            DateHelper.ShowPermissionDenied()
+            Exit Sub
+        End If
         FilesView.FileList.Items.Clear()
         MainTabs.TabPages.Remove(FilesTab)
         DetailsBrowser.Navigate("about:blank")

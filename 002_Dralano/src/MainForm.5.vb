@@ -139,6 +139,10 @@ Partial Public Class MainForm
         If AppSettings.UseAdvancedRights = True Then
             'advanced permissions
             rights = AppSettings.c0096(userRights.Substring(1))
+            ' A module the user's group has no right to stays hidden, whatever his own list says.
+            For Each code As Integer In AppSettings.FunctionMap.Keys
+                If AppSettings.FeatureRights(code) = 0 Then rights(code) = 0
+            Next
             ' Each toolbar button and the menu item with the same number always share visibility;
             ' number 13 also needs ExtendedMode.
             FeatureToolButton12.Visible = rights(12) = 1
@@ -188,6 +192,12 @@ Partial Public Class MainForm
         'remote control
         ' we are software server or we have permission to remote
         AdminMenuItem.Visible = (AppSettings.IsSoftwareServer = True Or (AppSettings.FeatureRights(7) And 8) = 8) And AppSettings.UseAdvancedRights = True
+    End Sub
+
+    Private Sub OnUserManagementClick(sender As Object, e As EventArgs) Handles AdminMenuItem.Click
+        ' user management
+        AuthGroupsForm.ShowDialog()
+        AuthGroupsForm.Close()
     End Sub
 
     ''' <summary>
