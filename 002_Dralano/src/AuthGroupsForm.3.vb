@@ -87,6 +87,8 @@ Partial Public Class AuthGroupsForm
                                 _selectedRows.Add(CInt(tt(1)))
                             End If
                         End If
+                    Else
+                        _guardianId = iRoleId ' the heirs' row, rewritten by SaveSpecialEntry
                     End If
                 End If
             Catch ex As Exception
@@ -176,6 +178,7 @@ Partial Public Class AuthGroupsForm
         PanelFooter.Visible = True
         panEditLeft1.Enabled = False
         ButtonAdd.Visible = _autoSave
+        ButtonAdd.Enabled = True
         ButtonRemove.Visible = True
         ButtonRemove.Enabled = True
 
@@ -591,7 +594,12 @@ Partial Public Class AuthGroupsForm
     End Function
 
     Private Sub OnPlaceholderClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonAdd.Click
-
+        'Delete user
+        If MessageBox.Show(Localization.GetText(6, ""), "", MessageBoxButtons.OKCancel) <> DialogResult.OK Then Exit Sub
+        Database.SetStatus(_bytesRemaining, 1, "", False)
+        ExistingList.Items.RemoveByKey(_bytesRemaining.ToString)
+        ResetGrid2()
+        PanelToolbar.Visible = False : PanelFooter.Visible = False
     End Sub
 
 
@@ -985,8 +993,9 @@ Partial Public Class AuthGroupsForm
                 'At row level we should only allow for proper rights settings
                 '----------------------------------------------------------------------------------
                 bChecked = CBool(FlagGrid.Rows(newRowIndex).Cells(newColumnIndex).Value)
-                ' Within a row only two rules apply. Column 1 clears 2 to 5 and stays locked until
-                ' another column is checked, and checking 5 checks 2 to 4.
+                ' Within a row three rules apply. Column 1 clears 2 to 5 and stays locked until
+                ' another column is checked, column 3 (own data) carries the hidden read-own column
+                ' 2 with it, and checking 5 checks 2 to 4.
                 FlagGrid.Rows(newRowIndex).Cells(1).ReadOnly = ((newColumnIndex = 1) And (bChecked))
 
                 If newColumnIndex = 1 Then
@@ -1004,6 +1013,7 @@ Partial Public Class AuthGroupsForm
                         Next
                     Case 2
                     Case 3
+                        FlagGrid.Rows(newRowIndex).Cells(2).Value = bChecked
                     Case 4
                     Case 5
                         If bChecked Then

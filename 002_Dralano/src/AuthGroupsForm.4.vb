@@ -47,6 +47,7 @@ Partial Public Class AuthGroupsForm
         Dim cou14 As Integer = 0 ' number of rights
         Dim k5 As Integer = 0 ' temp key
         Dim f1 As Boolean = False ' sub-group selected if true
+        _isDirty = True ' the grid is being updated: the click rules of OnGridCellClick stay out
         With Me.FlagGrid
             For i As Integer = 0 To .RowCount - 1
                 cou14 = 0
@@ -75,6 +76,7 @@ Partial Public Class AuthGroupsForm
                 .Rows(i).Cells(1).Value = (cou14 = 0) ' otherwise default box is checked
             Next
         End With
+        _isDirty = False
 
         ' over-ride configuration if required
         _canEdit = (_currentKind <> AppSettings.TemplateLevel)
@@ -285,14 +287,14 @@ Partial Public Class AuthGroupsForm
         Dim opts As New CipherHelper.BackupOptions
 
         ' add password for vault (_passwordState set to nonzero if new password has been set)
-        Dim na As Boolean = (_bytesRemaining = 0) ' true if first user (vault does not exist)
+        Dim na As Boolean = (_guardianId = 0) ' true if first user (vault does not exist)
 
         If na Then
             If Me.InputTextBox.Text = "" Then
                 MessageBox.Show(Localization.GetText(70, "")) ' creating first entry - needs a new password
                 Exit Sub
             Else
-                _bytesRemaining = Database.GetNowStamp()
+                _guardianId = Database.GetNowStamp()
             End If
         ElseIf Me.InputTextBox.Text = "" Or _passwordState = 0 Then
             Exit Sub ' not creating a new vault - exit if no password entered
@@ -306,7 +308,7 @@ Partial Public Class AuthGroupsForm
         ' b1 can only be read through _keyBytes.
         Dim t1 As Byte() = crypt.GenerateRandomBytes(32, 0) ' id salt
 
-        opts.Fields(0) = _bytesRemaining.ToString()
+        opts.Fields(0) = _guardianId.ToString()
         opts.Fields(1) = AppConfig.DigitZeroText
         opts.Fields(2) = AppSettings.GuardianKind.ToString()
         opts.Fields(3) = crypt.HashToBase64(p2, 10437, HashAlgorithm.Sha256) ' hash of vault password
@@ -328,7 +330,7 @@ Partial Public Class AuthGroupsForm
         encRecord = Cnv.ToBase64(crypt.EncryptWithPassword(CipherHelper.JoinFields(opts.Fields, opts.FieldIds), pwHash, 32, 7437))
 
         ' generate seed
-        ecdsaPrivateKey = crypt.HashToBase64(Encoding.UTF8.GetBytes(_bytesRemaining.ToString() & opts.Fields(3)), AppSettings.HashRounds, HashAlgorithm.Sha256) ' seed for public key for vault
+        ecdsaPrivateKey = crypt.HashToBase64(Encoding.UTF8.GetBytes(_guardianId.ToString() & opts.Fields(3)), AppSettings.HashRounds, HashAlgorithm.Sha256) ' seed for public key for vault
 
         ' Nine fields joined by ChrW(31); the last three are empty.
         Dim f0 As String = opts.Fields(0) & ChrW(31) & opts.Fields(1) & ChrW(31) & AppSettings.GuardianKind.ToString() & ChrW(31) & p1 & ChrW(31) & _
@@ -346,16 +348,16 @@ Partial Public Class AuthGroupsForm
         Dim hashOffset As Integer = 17
 
         ' Calculate hash for the meta data key
-        Dim metaKey As Byte() = crypt.ComputeHash(Encoding.ASCII.GetBytes(_bytesRemaining.ToString & _saltPart1.ToString & _elapsedTicks.ToString), z2 + hashOffset, HashAlgorithm.Sha256)
+        Dim metaKey As Byte() = crypt.ComputeHash(Encoding.ASCII.GetBytes(_guardianId.ToString & _saltPart1.ToString & _elapsedTicks.ToString), z2 + hashOffset, HashAlgorithm.Sha256)
 
         ' Encrypt meta data of new guardian
-        z5 = Chr(z2 + 97).ToString & crypt.EncryptSuffixIv(_bytesRemaining.ToString & ChrW(31) & p1 & ChrW(31) & AppSettings.GuardianKind.ToString(), metaKey, "base64")
+        z5 = Chr(z2 + 97).ToString & crypt.EncryptSuffixIv(_guardianId.ToString & ChrW(31) & p1 & ChrW(31) & AppSettings.GuardianKind.ToString(), metaKey, "base64")
 
         ' The same stamp must go into both the record hash and the saved row.
         Dim cs As Int64 = Database.GetTimestamp(0) ' creates a preliminary time and date stamp
-        Dim s5 As String = Database.ComputeRecordHash(_bytesRemaining, cs, encRecord, ecdsaPrivateKey, b1, z5, u1, "")
+        Dim s5 As String = Database.ComputeRecordHash(_guardianId, cs, encRecord, ecdsaPrivateKey, b1, z5, u1, "")
 
-        Dim sql As String = Database.BuildSaveSql("b='" & encRecord & "', f='" & ecdsaPrivateKey & "', s='" & b1 & "', o='" & u1 & "', u='" & z5 & "', t='" & s5 & "'", _bytesRemaining, 2, 0, cs)
+        Dim sql As String = Database.BuildSaveSql("b='" & encRecord & "', f='" & ecdsaPrivateKey & "', s='" & b1 & "', o='" & u1 & "', u='" & z5 & "', t='" & s5 & "'", _guardianId, 2, 0, cs)
         Database.Execute(sql, False, "")
 
         ' Leaves the form on the guardian entry and clears the password so it is not reused.
@@ -543,6 +545,7 @@ Partial Public Class AuthGroupsForm
             Next
             ' commit to data store
             If s5.Length > 0 Then Database.Execute(s5, True, AppSettings.DatabasePath)
+            _guardianId = 0
         End If
 
         ResetGrid()

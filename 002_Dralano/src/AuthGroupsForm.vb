@@ -60,6 +60,8 @@ Partial Public Class AuthGroupsForm
     Dim _elapsedTicks As Long = 0
     Dim _bytesProcessed As ULong = 0
     Dim _bytesRemaining As ULong = 0
+    ''' <summary>Row id (a) of the heirs' p=2 row; the Users tab keeps its own selection in _bytesRemaining.</summary>
+    Dim _guardianId As ULong = 0
     Dim _pageIndex As Integer = 0
     Dim _pageCount As Integer = 0
     Dim _sourcePath As String = ""
