@@ -94,7 +94,7 @@ Public Module AppSettings
         c3440 = "" : PrimaryTable = Nothing : CurrentUserId = 0 : DefaultTag = 0
         AuthLevels = New Dictionary(Of Integer, Integer)
         Modules.Clear()
-        IsLoggedIn = False : CanWrite = False : IsReadOnly = False
+        IsLoggedIn = False : CanWrite = False : IsReadOnly = False : NoSensitiveData = False
         ResetValues()
     End Sub
 #End Region
@@ -111,6 +111,8 @@ Public Module AppSettings
     Public ReadOnly Property ChiefExaminerId As Integer = 0
     Public IsCreator As Boolean, IsAdmin As Boolean, g_bAdminNotCreator As Boolean, IsChiefExaminer As Boolean
     Public CanWrite As Boolean, FullMenu As Boolean, ShowAllTabs As Boolean = True
+    ''' <summary>The user's group has "No access to sensitive data": the private records stay closed to him.</summary>
+    Public NoSensitiveData As Boolean = False
     ''' <summary>Read-only mode: the user's setting, or an unlicensed database.</summary>
     Public IsReadOnly As Boolean = False
     Public ReadOnly Property IsSuperUser As Boolean = False

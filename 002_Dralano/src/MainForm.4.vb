@@ -354,7 +354,10 @@ Partial Public Class MainForm
                                     If parts(0) = authCode.ToString Then
                                         AppSettings.AuthLevels = DateHelper.AuthStr2AuthDicc(parts(2), 0)
                                         Try
-                                            AppSettings.CanWrite = parts(3).Length = 4  ' Writable flag now
+                                            ' A 3-character suffix is the group's "No access to sensitive data";
+                                            ' what may be written follows the group's rights.
+                                            AppSettings.NoSensitiveData = parts(3).Length = 3
+                                            AppSettings.CanWrite = True
                                         Catch ex As Exception
                                             AppSettings.CanWrite = authCode = AppSettings.TemplateLevel
                                         End Try
@@ -411,9 +414,9 @@ Partial Public Class MainForm
                         AppSettings.IsReadOnly = AppSettings.IsReadOnly Or (r4 = 0)
 
                         NextToolButton.Visible = AppSettings.FullMenu And AppSettings.CanWrite
-                        PreviousToolButton.Visible = (Not AppSettings.FullMenu) And AppSettings.CanWrite
+                        PreviousToolButton.Visible = (Not AppSettings.FullMenu) And AppSettings.CanWrite And Not AppSettings.NoSensitiveData
                         LogMenuItem2.Enabled = AppSettings.FullMenu And AppSettings.CanWrite
-                        LogMenuItem2.Visible = AppSettings.CanWrite And AppSettings.CanWrite
+                        LogMenuItem2.Visible = AppSettings.CanWrite And Not AppSettings.NoSensitiveData
                         LockButton.Visible = Not AppSettings.IsReadOnly And AppSettings.CanWrite And Not AppSettings.IsChiefExaminer
                         ExportMenuItem.Visible = (Not AppSettings.IsReadOnly And Not AppSettings.IsChiefExaminer) And AppSettings.CanWrite
                         OptionsMenuItem2.Visible = Not AppSettings.IsReadOnly Or AppSettings.CanWrite

@@ -9,7 +9,7 @@ Partial Public Class MainForm
         Dim iRowsFailed As Integer = 0
         Dim strPIP As String = ""
 
-        If AppSettings.PrimaryTable Is Nothing Then Exit Sub
+        If AppSettings.PrimaryTable Is Nothing OrElse AppSettings.NoSensitiveData Then Exit Sub
 
         ' Non-numeric values are reset so the string comparisons below always see either
         ' DigitOneText or DigitZeroText.
