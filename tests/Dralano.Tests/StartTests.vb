@@ -12,6 +12,8 @@ Friend Module UiHarness
     Public Mistypes As Integer = 0
     ''' <summary>The texts of the message boxes answered (Yes/No questions get No).</summary>
     Public ReadOnly Messages As New List(Of String)
+    ''' <summary>What the user does in Tools > User Management once it shows.</summary>
+    Public UserManagement As Action(Of AuthGroupsForm)
     Private Pending As Boolean
     Private Failure As Exception
 
@@ -61,6 +63,14 @@ Friend Module UiHarness
                 .PasswordBox.Text = Passphrase
                 .OkButton.PerformClick()
             End With
+        ElseIf TypeOf dialog Is PassphraseDialog Then
+            DirectCast(dialog, PassphraseDialog).txtPassphrase.Text = Passphrase
+            DirectCast(dialog, PassphraseDialog).btnOk.PerformClick()
+        ElseIf TypeOf dialog Is AuthGroupsForm Then
+            ' The user's steps run once; the dialogs they open are answered meanwhile.
+            Dim steps As Action(Of AuthGroupsForm) = UserManagement
+            UserManagement = Nothing
+            If steps IsNot Nothing Then steps(DirectCast(dialog, AuthGroupsForm))
         ElseIf TypeOf dialog Is PinEntryForm Then
             DirectCast(dialog, PinEntryForm).PinTextBox.Text = "1234"
             DirectCast(dialog, PinEntryForm).OkButton.PerformClick()
@@ -120,6 +130,7 @@ Public Class StartFixture
                        AppSettings.DatabasePath = ""
                        AppSettings.c3440 = ""
                        Form = Global.Dralano.My.MyProject.Forms.MainForm
+                       If Form.Visible Then Form.PasteMenuItem.PerformClick()   ' started already: File > New
                        Form.Show()
                        Dim until As Date = Now.AddSeconds(60)
                        While AppSettings.DatabasePath = "" AndAlso Now < until
