@@ -16,6 +16,8 @@ Friend Module UiHarness
     Public Mistypes As Integer = 0
     ''' <summary>The texts of the message boxes answered (Yes/No questions get No).</summary>
     Public ReadOnly Messages As New List(Of String)
+    ''' <summary>What the user does in Tools > User Management once it shows.</summary>
+    Public UserManagement As Action(Of AuthGroupsForm)
     Private Pending As Boolean
     Private Failure As Exception
     ''' <summary>A test's own answers: True for a dialog it answered; the others are answered below.</summary>
@@ -68,6 +70,11 @@ Friend Module UiHarness
                 .PasswordBox.Text = Passphrase
                 .OkButton.PerformClick()
             End With
+        ElseIf TypeOf dialog Is AuthGroupsForm Then
+            ' The user's steps run once; the dialogs they open are answered meanwhile.
+            Dim steps As Action(Of AuthGroupsForm) = UserManagement
+            UserManagement = Nothing
+            If steps IsNot Nothing Then steps(DirectCast(dialog, AuthGroupsForm))
         ElseIf TypeOf dialog Is PinEntryForm Then
             DirectCast(dialog, PinEntryForm).PinTextBox.Text = "1234"
             DirectCast(dialog, PinEntryForm).OkButton.PerformClick()
@@ -75,7 +82,7 @@ Friend Module UiHarness
             DirectCast(dialog, HtmlMessageForm).OkButton.PerformClick()
         ElseIf TypeOf dialog Is PassphraseDialog Then
             With DirectCast(dialog, PassphraseDialog)
-                .txtPassphrase.Text = If(.chkConfirm.Checked, NewPassphrase, Passphrase)
+                .txtPassphrase.Text = If(.chkConfirm.Checked AndAlso NewPassphrase <> "", NewPassphrase, Passphrase)
                 .btnOk.PerformClick()
             End With
         ElseIf TypeOf dialog Is CloudFolderForm Then
