@@ -135,6 +135,7 @@ Public Class StartFixture
         UiHarness.Mistypes = 1
         UiHarness.Messages.Clear()
         UiHarness.Respond = Nothing
+        UiHarness.NewPassphrase = ""
         SettingsStore.SetValue("UserLanguage", "", "", True)
         OnUiThread(Sub()
                        AppSettings.DatabasePath = ""
