@@ -60,10 +60,10 @@ Partial Public Class CalendarForm
     Private toolTipText As String = ""
 
     ''' <summary>
-    ''' EditEvent and the right-click menus check this. A level of 1 or below leaves the calendar
-    ''' read-only.
+    ''' EditEvent and the right-click menus check this. Without a write right (own or all data)
+    ''' the calendar is read-only.
     ''' </summary>
-    Private canEdit As Boolean = AppSettings.FeatureRights(12) > 1
+    Private canEdit As Boolean = DateHelper.HasPermission(12)
     '
     Public Sub ApplyLocalizedText()
         '

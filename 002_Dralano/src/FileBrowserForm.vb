@@ -17,7 +17,7 @@ Public Class FileBrowserForm
     ''' Read once when the form is built, so a permission change is seen only when the form is
     ''' recreated.
     ''' </summary>
-    Dim _canManageFolders As Boolean = AppSettings.FeatureRights(70) > 1
+    Dim _canManageFolders As Boolean = DateHelper.HasPermission(70)
     ''' <summary>
     ''' Message 132 is WM_NCHITTEST. Turning HTCLIENT (1) into HTCAPTION (2) lets a drag anywhere on
     ''' the client area move this borderless window.
