@@ -459,10 +459,10 @@ Public Class ContactsForm
                         html.Append("<tr><td width=""30%""><span style=""font-style: italic;font-weight:bold;font-size: 0.8em;color:#888888;"">ID</span></td><td class=""td2"">" & HtmlText(contact.c3767(31)) & "</td></tr>" + vbCrLf)
                     End If
                     If contact.c3767(17).Length > 0 Then
-                        ' Fields 17 and 29 hold dates, and CDate parses them with the current
+                        ' Fields 17 and 29 hold dates, and DateText parses them with the current
                         ' culture. A value it cannot parse raises an exception that reaches the
                         ' caller's handler.
-                        html.Append("<tr><td width=""30%""><span style=""font-style: italic;font-weight:bold;font-size: 0.8em;color:#888888;"">" & Localization.GetText("w2194", "") & "</span></td><td class=""td2"">" & CDate(contact.c3767(17)) & "</td></tr>" + vbCrLf)
+                        html.Append("<tr><td width=""30%""><span style=""font-style: italic;font-weight:bold;font-size: 0.8em;color:#888888;"">" & Localization.GetText("w2194", "") & "</span></td><td class=""td2"">" & DateText(contact.c3767(17)) & "</td></tr>" + vbCrLf)
                     End If
                     If contact.c3767(29).Length > 0 Then
 
@@ -472,7 +472,7 @@ Public Class ContactsForm
                         items = Split(contact.c3767(29), Chr(17))
                         For d = 0 To items.Length - 1
                             pair = Split(items(d), Chr(31))
-                            html.Append("<tr><td width=""30%""><span style=""font-style: italic;font-weight:bold;font-size: 0.8em;color:#888888;"">" & HtmlText(pair(0)) & "</span></td><td class=""td2"">" & CDate(pair(1)) & "</td></tr>" + vbCrLf)
+                            html.Append("<tr><td width=""30%""><span style=""font-style: italic;font-weight:bold;font-size: 0.8em;color:#888888;"">" & HtmlText(pair(0)) & "</span></td><td class=""td2"">" & DateText(pair(1)) & "</td></tr>" + vbCrLf)
                         Next
                     End If
                     html.Append("</table>" + vbCrLf)
@@ -652,6 +652,15 @@ Public Class ContactsForm
         ' longer than 20 characters gives a negative count, which StrDup rejects with an
         ' exception.
         Return "---- " & title & " " & StrDup(20 - Len(title), "-")
+    End Function
+
+    ''' <summary>
+    ''' A date of the card. A date without a year, --MM-DD as Google writes a birthday, shows as
+    ''' day and month.
+    ''' </summary>
+    Private Shared Function DateText(ByVal value As String) As String
+        If value.StartsWith("--") Then Return Format(CDate("2000" & value.Substring(1)), "M")
+        Return CDate(value)
     End Function
 
     Private Shared Function HtmlText(ByVal value As String) As String
@@ -907,7 +916,7 @@ Public Class ContactsForm
         Select Case groupFilterValue
             Case 0
                 '* Только для контактов без категории
-                labelFilter = " and (s='' or s is null)"
+                labelFilter = " and (s='' or s is null or s='0')"
             ' 9999 exports every contact with its own confirmation text. Any other value exports
             ' only that label, using the same whole-id match as LoadContacts.
             Case 9999
@@ -937,7 +946,7 @@ Public Class ContactsForm
 
         For Each row As DataRow In table.Rows
             contact = New CipherHelper.ContactRecord
-            If CipherHelper.DecryptRecord(row.Item("b").ToString, 11, contact.c3767, contact.c2018, SelectedContactId) > 0 AndAlso DateHelper.IsLevelAllowed(contact.c3767(1)) Then
+            If CipherHelper.DecryptRecord(row.Item("b").ToString, 11, contact.c3767, contact.c2018, CULng(row.Item("a"))) > 0 AndAlso DateHelper.IsLevelAllowed(contact.c3767(1)) Then
                 For i = 21 To 30
                     If contact.c3767(i) <> "" Then
                         itemCount = Split(contact.c3767(i), Chr(17)).Length
@@ -949,13 +958,22 @@ Public Class ContactsForm
             End If
         Next
 
-        csvText.Append(vbCrLf)
+        ' The header holds the Google column names the import reads back, one for each value below.
+        headerFields = Split("Name,Given Name,Additional Name,Family Name,Yomi Name,Given Name Yomi,Additional Name Yomi,Family Name Yomi,Name Prefix,Name Suffix,Initials,Nickname," &
+            "Short Name,Maiden Name,Birthday,Gender,Occupation,Notes,E-mail 1 - Type,E-mail 1 - Value,E-mail 2 - Type,E-mail 2 - Value,E-mail 3 - Type,E-mail 3 - Value," &
+            "Phone 1 - Type,Phone 1 - Value,Phone 2 - Type,Phone 2 - Value,Phone 3 - Type,Phone 3 - Value,Phone 4 - Type,Phone 4 - Value,Phone 5 - Type,Phone 5 - Value,Phone 6 - Type,Phone 6 - Value," &
+            "Address 1 - Type,Address 1 - Formatted,Address 1 - Street,Address 1 - City,Address 1 - PO Box,Address 1 - Region,Address 1 - Postal Code,Address 1 - Country,Address 1 - Extended Address,Address 2 - Type,Address 2 - Formatted,Address 2 - Street," &
+            "Address 2 - City,Address 2 - PO Box,Address 2 - Region,Address 2 - Postal Code,Address 2 - Country,Address 2 - Extended Address,Address 3 - Type,Address 3 - Formatted,Address 3 - Street,Address 3 - City,Address 3 - PO Box,Address 3 - Region," &
+            "Address 3 - Postal Code,Address 3 - Country,Address 3 - Extended Address,Address 4 - Type,Address 4 - Formatted,Address 4 - Street,Address 4 - City,Address 4 - PO Box,Address 4 - Region,Address 4 - Postal Code,Address 4 - Country,Address 4 - Extended Address," &
+            "Organization 1 - Type,Organization 1 - Name,Organization 1 - Yomi Name,Organization 1 - Title,Organization 1 - Department,Organization 1 - Symbol,Organization 1 - Location,Organization 1 - Job Description,Website 1 - Type,Website 1 - Value,Custom Field 1 - Type,Custom Field 1 - Value," &
+            "Custom Field 2 - Type,Custom Field 2 - Value,Custom Field 3 - Type,Custom Field 3 - Value,Custom Field 4 - Type,Custom Field 4 - Value,Event 1 - Type,Event 1 - Value,Internet Phone 1 - Type,Internet Phone 1 - Value,ID,Company", ",")
+        csvText.Append(Join(headerFields, sSep) & vbCrLf)
         Dim values() As String
-        ReDim values(csvText.ToString.Split(CChar(",")).Length - 1)
+        ReDim values(headerFields.Length - 1)
 
         For Each row As DataRow In table.Rows
             contact = New CipherHelper.ContactRecord
-            If CipherHelper.DecryptRecord(row.Item("b").ToString, 11, contact.c3767, contact.c2018, SelectedContactId) > 0 AndAlso DateHelper.IsLevelAllowed(contact.c3767(1)) Then
+            If CipherHelper.DecryptRecord(row.Item("b").ToString, 11, contact.c3767, contact.c2018, CULng(row.Item("a"))) > 0 AndAlso DateHelper.IsLevelAllowed(contact.c3767(1)) Then
                 For i = 0 To values.Length - 1
                     values(i) = ""
                 Next
@@ -1084,7 +1102,7 @@ Public Class ContactsForm
                         pair = Split(items(i), Chr(31))
                         Try
                             For j = 0 To pair.Length - 1
-                                values(target + i * 2 + j) = pair(j)
+                                values(target + i * 9 + j) = pair(j)
                             Next
                         Catch exx As Exception
                         End Try
@@ -1099,7 +1117,7 @@ Public Class ContactsForm
                     End If
                 Next
 
-                csvText.Append(Join(values, ",") & vbCrLf)
+                csvText.Append(Join(values, sSep) & vbCrLf)
             End If
 
         Next
@@ -1168,6 +1186,11 @@ Public Class ContactsForm
         Dim nsql As New StringBuilder
         Dim groupNames As New List(Of String)
         Dim groupIds As New List(Of Integer)
+        ' The stored labels come first, so a group of that name keeps its id.
+        For Each label As CategoryItem In New CategoryList(10, 11, -1, False, False, True, False, False)
+            groupNames.Add(label.c1375)
+            groupIds.Add(CInt(label.c3999))
+        Next
         Dim contact As CipherHelper.ContactRecord
         '* Headers 
         Using _csv As New Microsoft.VisualBasic.FileIO.TextFieldParser(Filepath)
@@ -1371,13 +1394,13 @@ Public Class ContactsForm
                                                 If groupIndex = -1 Then
                                                     '** добавляем новую группу к контакту
                                                     groupNames.Add(groupsInRow(groupNo))
-                                                    ' Each group name new to this import gets id 1000
-                                                    ' plus the count of names so far, so the first gets
-                                                    ' 1001 and the second 1002. A repeated name reuses
-                                                    ' its id. These ids must match the ones
-                                                    ' BuildGroupLabelsSql writes into the label list.
-                                                    groupIds.Add(groupNames.Count + 1000)
-                                                    labelIds &= " " & (groupNames.Count + 1000).ToString
+                                                    ' Each new group name gets the id after the highest
+                                                    ' one so far, at least 1001, so the first of a new
+                                                    ' list gets 1001 and the second 1002. A repeated or
+                                                    ' stored name reuses its id. These ids must match the
+                                                    ' ones BuildGroupLabelsSql writes into the label list.
+                                                    groupIds.Add(Math.Max(1000, groupIds.DefaultIfEmpty(0).Max()) + 1)
+                                                    labelIds &= " " & groupIds.Last().ToString
                                                 Else
                                                     labelIds &= " " & groupIds(groupIndex).ToString
                                                 End If
@@ -1484,9 +1507,9 @@ Public Class ContactsForm
                                         separatorCount = 2
 
                                     Case 24
-                                        separatorCount = 7
+                                        separatorCount = 8
                                     Case 25
-                                        separatorCount = 6
+                                        separatorCount = 7
                                     Case Else
                                         separatorCount = 1
                                 End Select
@@ -1567,6 +1590,8 @@ Public Class ContactsForm
         ' n - 1 is the number of data rows read, header excluded, including rows skipped for
         ' lacking a name.
         MessageBox.Show(Localization.GetText("w2674", "").Replace("[1]", (n - 1).ToString), "Imported " & (n - 1).ToString & " records")
+        ' The labels of the imported groups are offered at once, as after the label editor.
+        MainForm.LoadCategoryItems()
         LoadContacts()
 
         MainForm.StatusLabel2.Text = Localization.GetText("w0155", "") & ": " & AppSettings.DatabasePath

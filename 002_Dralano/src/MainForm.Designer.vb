@@ -834,7 +834,6 @@ Partial Class MainForm
         Me.PasteEntryMenuItem.Name = "PasteEntryMenuItem"
         Me.PasteEntryMenuItem.Size = New System.Drawing.Size(278, 30)
         Me.PasteEntryMenuItem.Text = "TSV tab-separated"
-        Me.PasteEntryMenuItem.Visible = False
         '
         'ArchiveMenuItem
         '
