@@ -117,7 +117,6 @@ Public Partial Class ContactForm
     End Sub
     Private Sub ContactForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.DoubleBuffered = True
-        SetClientSizeCore(843, 566)
         DateHelper.RoundCorners(Me, 20)
         LocalizeControls()
 
@@ -254,8 +253,16 @@ Public Partial Class ContactForm
             CalendarLabel.Visible = BirthdayCheck.Checked
             CalendarCheck.Visible = BirthdayCheck.Checked
             If BirthdayCheck.Checked Then
-                ' Slot 17 holds yyyy-MM-dd as written by CollectFields.
-                Me.BirthdayPicker.Value = CDate(Record.c3767(17))
+                ' Slot 17 holds yyyy-MM-dd as written by CollectFields, or --MM-dd for a birthday
+                ' without a year (as Google writes it): the picker then shows day and month only,
+                ' and CollectFields keeps the form.
+                If Record.c3767(17).StartsWith("--") Then
+                    Me.BirthdayPicker.Format = DateTimePickerFormat.Custom
+                    Me.BirthdayPicker.CustomFormat = "dd MMMM"
+                    Me.BirthdayPicker.Value = CDate("2000" & Record.c3767(17).Substring(1))
+                Else
+                    Me.BirthdayPicker.Value = CDate(Record.c3767(17))
+                End If
 
                 Dim eventTable As DataTable = Database.QueryTable(AppConfig.GetQueryByKey("c4508") & CStr(Me.ContactId) & " and d=0 limit 1;", "")
 
@@ -504,8 +511,9 @@ Public Partial Class ContactForm
         Record.c3767(32) = CompanyBox.Text
 
         If Me.BirthdayCheck.Checked Then
-            ' The format gives e.g. "1990-03-05", the form LoadContact parses back.
-            Record.c3767(17) = Format(BirthdayPicker.Value, "yyyy-MM-dd")
+            ' The format gives e.g. "1990-03-05" (or "--03-05" without a year), the form LoadContact
+            ' parses back.
+            Record.c3767(17) = Format(BirthdayPicker.Value, If(BirthdayPicker.Format = DateTimePickerFormat.Custom, "--MM-dd", "yyyy-MM-dd"))
         Else
             Record.c3767(17) = ""
         End If
@@ -583,7 +591,7 @@ Public Partial Class ContactForm
             Dim timestampText As String = CStr(timestamp)
 
             If BirthdayCheck.Checked Then
-                Record.c3767(17) = Format(BirthdayPicker.Value, "yyyy-MM-dd")
+                Record.c3767(17) = Format(BirthdayPicker.Value, If(BirthdayPicker.Format = DateTimePickerFormat.Custom, "--MM-dd", "yyyy-MM-dd"))
 
                 If eventId = 0 Then
                     eventId = Database.GetNowStamp()
