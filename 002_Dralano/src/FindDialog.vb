@@ -136,6 +136,7 @@ Public Class FindDialog
         With SearchInList 'build the checked list of allowed areas
 
             .Items.Clear()
+            sectionIndexes.Clear()
 
             ' Drops the first character of the stored setting; an empty setting makes Substring
             ' throw. The parsed permissions must hold every section listed below, or the lookup
@@ -475,18 +476,18 @@ Public Class FindDialog
         secondText = selectedItem.SubItems(2).Text 'item 2
         indexText = selectedItem.SubItems(3).Text 'index to selected station
 
-        ' The number kept in the hidden fourth column is the row's position in SearchInList. The
-        ' Choose lists below turn it back into a section by position, so they hold only while that
-        ' list shows the seven sections in the order 12, 11, 15, 14, 13, 16, 17. Outside 1 to 7,
-        ' Choose yields Nothing, which CByte turns into 0.
-        listIndex = CByte(indexText)
+        ' The number kept in the hidden fourth column is the row's position in SearchInList;
+        ' sectionIndexes turns it into its section, and the section's place in c1935 picks from
+        ' the Choose lists below, which follow that order (12, 11, 15, 14, 13, 16, 17, 70, 30).
+        ' A list that leaves out a section the user has no right to shifts no row.
+        listIndex = CByte(AppSettings.c1935.IndexOf(sectionIndexes(CInt(indexText))) - 1)
 
         ' Closing does not end this method; the rest still runs and reads this form's controls
         ' after Close.
         Me.Close()
 
         'get the section index
-        Dim sectionIndex As Byte = CByte(Choose(listIndex + 1, CByte(12), CByte(11), CByte(15), CByte(14), CByte(13), CByte(16), CByte(17)))
+        Dim sectionIndex As Byte = CByte(Choose(listIndex + 1, CByte(12), CByte(11), CByte(15), CByte(14), CByte(13), CByte(16), CByte(17), CByte(70), CByte(30)))
 
         If My.Forms.MainForm.ActiveFormCode <> sectionIndex Then
             'change current section
@@ -496,7 +497,7 @@ Public Class FindDialog
         End If
 
         ''get the cat id
-        Dim categoryName As String = Choose(listIndex + 1, "Calendar", "Contacts", "Tasks", "Notes", "Diary", "Class", "Budget").ToString
+        Dim categoryName As String = Choose(listIndex + 1, "Calendar", "Contacts", "Tasks", "Notes", "Diary", "Class", "Budget", "Files", "Customers").ToString
 
         'get current Item Cat
         Dim savedCategory As String = SettingsStore.c3027("Cat" & categoryName, "", AppSettings.UserSection, False)
