@@ -12,6 +12,8 @@ Friend Module UiHarness
     Public Mistypes As Integer = 0
     ''' <summary>The texts of the message boxes answered (Yes/No questions get No).</summary>
     Public ReadOnly Messages As New List(Of String)
+    ''' <summary>Answers a dialog the test itself handles; True when it did.</summary>
+    Public Handle As Func(Of Form, Boolean)
     Private Pending As Boolean
     Private Failure As Exception
 
@@ -50,7 +52,8 @@ Friend Module UiHarness
     End Sub
 
     Private Sub Answer(ByVal dialog As Form)
-        If TypeOf dialog Is LanguageSelectionForm Then
+        If Handle IsNot Nothing AndAlso Handle(dialog) Then
+        ElseIf TypeOf dialog Is LanguageSelectionForm Then
             DirectCast(dialog, LanguageSelectionForm).ConfirmButton.PerformClick()
         ElseIf TypeOf dialog Is DatabaseChoiceForm Then
             DirectCast(dialog, DatabaseChoiceForm).CreateDatabaseButton.PerformClick()
@@ -69,9 +72,9 @@ Friend Module UiHarness
         ElseIf TypeOf dialog Is CloudFolderForm Then
             DirectCast(dialog, CloudFolderForm).OkButton.PerformClick()
         ElseIf dialog IsNot Nothing Then
-            ' Mono's own forms: the save dialog (file name box and Save) or a message box.
+            ' Mono's own forms: the save or open dialog (file name box and Save/Open) or a message box.
             Dim controls = AllControls(dialog)
-            Dim button = controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Save")
+            Dim button = controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Save" OrElse b.Text.Replace("&", "") = "Open")
             If button IsNot Nothing Then
                 controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = SavePath
             Else
@@ -120,7 +123,8 @@ Public Class StartFixture
                        AppSettings.DatabasePath = ""
                        AppSettings.c3440 = ""
                        Form = Global.Dralano.My.MyProject.Forms.MainForm
-                       Form.Show()
+                       ' Shown once per run; a later fixture creates its database with File > New.
+                       If Form.Visible Then Form.PasteMenuItem.PerformClick() Else Form.Show()
                        Dim until As Date = Now.AddSeconds(60)
                        While AppSettings.DatabasePath = "" AndAlso Now < until
                            Application.DoEvents()
