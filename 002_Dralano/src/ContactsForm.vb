@@ -1523,8 +1523,8 @@ Public Class ContactsForm
                                 ' is cut only while InStrRev finds it at the very end. For a
                                 ' 10-character field and a 2-character tail, tailStart is 8, and a
                                 ' match at 1-based position 9 passes 9 >= 9, so the field is cut
-                                ' to its first 8 characters. An empty first item is never removed
-                                ' because it has no leading Chr(17).
+                                ' to its first 8 characters. An empty first item has no leading
+                                ' Chr(17); when it is the only one left the field is emptied below.
                                 If contact.c3767(i).Length - emptyTail.Length > 0 Then
                                     Do While True
                                         tailStart = contact.c3767(i).Length - emptyTail.Length
@@ -1535,6 +1535,7 @@ Public Class ContactsForm
                                         contact.c3767(i) = Mid(contact.c3767(i), 1, pos - 1)
                                     Loop
                                 End If
+                                If Replace(contact.c3767(i), Chr(31), "") = "" Then contact.c3767(i) = ""
                             End If
 
                         Next

@@ -52,14 +52,12 @@ Public Class ContactsFindTests
         Dim lines() As String = IO.File.ReadAllLines(exported)
         Assert.StartsWith("Name" & separator & "Given Name" & separator, lines(0))
         Assert.Equal(96, lines(0).Split(CChar(separator)).Length)
-        ' Both contacts came back a second time, with the fields the export carries.
+        ' Both contacts came back a second time, field for field.
         Dim records = Contacts(tag)
         For Each name In {"Anna " & tag, "Carl " & tag}
             Dim pair = records.Where(Function(r) r(3) = name).ToList()
             Assert.Equal(2, pair.Count)
-            For Each slot In {4, 6, 17, 20, 21, 23, 24}
-                Assert.Equal(pair(0)(slot), pair(1)(slot))
-            Next
+            Assert.Equal(pair(0), pair(1))
         Next
         Assert.Equal({"Home", "Work"}, records.Last(Function(r) r(4) = "Anna")(24).Split(ChrW(17)).Select(Function(item) item.Split(ChrW(31))(0)))
     End Sub
