@@ -1558,7 +1558,7 @@ Public Class ContactsForm
                         Dim firstLetter As Short = BitConverter.ToInt16(System.Text.Encoding.Unicode.GetBytes(contact.c3767(3).Substring(0, 1).ToLower), 0)
                         Dim stamp As Long = Database.GetTimestamp(0)
 
-                        Dim recordHash As String = Database.ComputeRecordHash(SelectedContactId, stamp, recordBody, recordSummary, Trim(labelIds), "", "", "")
+                        Dim recordHash As String = Database.ComputeRecordHash(id, stamp, recordBody, recordSummary, Trim(labelIds), "", "", "")
 
                         nsql.Append(Database.BuildSaveSql("b='" & recordBody & "',f='" & recordSummary & "', s='" & Trim(labelIds) & "',t='" & recordHash & "',i=" & CInt(firstLetter), id, 11, 0, stamp))
                         ' n also counts the header and skipped rows. The first flush at n = 100

@@ -60,6 +60,10 @@ Public Class ContactsFindTests
             Assert.Equal(pair(0), pair(1))
         Next
         Assert.Equal({"Home", "Work"}, records.Last(Function(r) r(4) = "Anna")(24).Split(ChrW(17)).Select(Function(item) item.Split(ChrW(31))(0)))
+        ' Each imported contact carries its own hash, the one the integrity check computes.
+        For Each r As DataRow In Database.QueryTable(AppConfig.GetQueryByKey("c4527"), "").Select("p=11")
+            Assert.Equal(CStr(r("t")), Database.GetRecordHash(CULng(r("a")), CLng(r("e")), CStr(r("b")), CStr(r("f")), CStr(r("s"))))
+        Next
     End Sub
 
     <Fact>
