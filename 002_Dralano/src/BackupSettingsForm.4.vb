@@ -86,6 +86,7 @@ Partial Public Class BackupSettingsForm
             End If
 
             opts = New CipherHelper.BackupOptions
+            Dim ugRow As DataRow = Nothing
             For Each dr1 As DataRow In dt.Rows
                 ' Only the first row whose f equals this hash is used; Exit For ends the search.
                 If dr1("f").ToString = clsAES.HashToBase64(Encoding.UTF8.GetBytes(AppSettings.CurrentUserId.ToString & MainForm.CurrentKeyHash), AppSettings.HashRounds, HashAlgorithm.Sha256) Then
@@ -99,6 +100,7 @@ Partial Public Class BackupSettingsForm
                     End If
                     CreateDataStore()
                     CipherHelper.ParseFields(old_ugPP, opts.Fields, opts.FieldIds)
+                    ugRow = dr1
                     Exit For
                 End If
             Next
@@ -154,7 +156,14 @@ Partial Public Class BackupSettingsForm
             ' is the hash over those same values.
             sql = sql & Database.BuildSaveSql("b='" & sdbb64 & "', f='" & sdbchk & "', s='" & kdkb64 & "', t='" & un2 & "'", sid, 1, 0, seq)
 
-            un2 = Database.ComputeRecordHash(AppSettings.CurrentUserId, seq, ugks, ugkfv, "", "", "", "")
+            ' The user row keeps s and o; its u (id, name, type) is keyed by the p=1 row's id and time
+            ' (LoginForm), so it is encrypted again under those of the new p=1 row.
+            Dim ugu As String = ugRow("u").ToString
+            Dim ugp1 As DataRow = Database.QueryTable(AppConfig.GetQueryByKey("c4504"), src).Rows(0)
+            Dim ugn As Integer = Asc(ugu.Substring(0, 1)) - 97
+            ugu = clsAES.DecryptSuffixIv(ugu.Substring(1), clsAES.ComputeHash(Encoding.UTF8.GetBytes(AppSettings.CurrentUserId.ToString & ugp1("a").ToString & ugp1("c").ToString), ugn + 17, HashAlgorithm.Sha256), "base64")
+            ugu = Chr(ugn + 97) & clsAES.EncryptSuffixIv(ugu, clsAES.ComputeHash(Encoding.UTF8.GetBytes(AppSettings.CurrentUserId.ToString & sid.ToString & seq.ToString), ugn + 17, HashAlgorithm.Sha256), "base64")
+            un2 = Database.ComputeRecordHash(AppSettings.CurrentUserId, seq, ugks, ugkfv, ugRow("s").ToString, ugu, ugRow("o").ToString, "")
             sql = sql & Database.BuildSaveSql("e=" & seq & ",b='" & ugks & "', f='" & ugkfv & "', t='" & un2 & "'", AppSettings.CurrentUserId, 2, 0, seq)
             ' The schema and both key records go into dst in a single call, before any user row.
             Database.Execute(sql, False, dst)
@@ -208,9 +217,12 @@ Partial Public Class BackupSettingsForm
                         End If
                 End Select
                 pwd910 = CStr(dr1("s"))
+                ' The p=3 row's s begins with the KDK, which OpenDatabase compares with the session's: it is
+                ' encrypted again with the new KDK in place of the old.
+                If CInt(dr1("p")) = 3 Then pwd910 = clsAES.EncryptWithMetadata(Encoding.UTF8.GetString(clsAES.DecryptWithMetadataToBytes(pwd910, 41, sid)).Replace(oldKdk, AppSettings.c3440), sid, AppSettings.DefaultTag, Sdb)
                 ' The row hash is recomputed over the new field values, so it matches what is
                 ' written.
-                un2 = Database.ComputeRecordHash(sid, CLng(dr1("e")), pwd34, pwd56, pwd910, "", "", "")
+                un2 = Database.ComputeRecordHash(sid, CLng(dr1("e")), pwd34, pwd56, pwd910, dr1("u").ToString, dr1("o").ToString, "")
 
                 sb_csv.Append(AppConfig.GetQueryByKey("c4573"))
                 sb_csv.Append(CStr(sid) & "," & CLng(dr1("c")) & ",0," & CLng(dr1("e")))
@@ -238,6 +250,10 @@ Partial Public Class BackupSettingsForm
 
             ' Finally, reset invalid bad login attempts
             Database.Execute(AppConfig.UpdateStatementPrefix & " i=0,j=0 where p=6", False, dst)
+            ' c4573 leaves out x, y, u, o, m, w, z, n and v: they are taken from src as they are; the user
+            ' row gets its s and its new u.
+            Database.ExecuteWithValues("attach database @p0 as nd; update nd.tt as r set x=o.x, y=o.y, u=o.u, o=o.o, m=o.m, w=o.w, z=o.z, n=o.n, v=o.v from main.tt as o where o.a=r.a; " &
+                                       "update nd.tt set s=@p1, u=@p2 where a=@p3; detach database nd;", Path.GetFullPath(dst), ugRow("s").ToString, ugu, AppSettings.CurrentUserId)
             ' This runs on the old file src only after every row has been copied into dst.
             Database.RandomizeRowFields(src)
 
@@ -296,10 +312,10 @@ Partial Public Class BackupSettingsForm
             End With
 
 
-            ' RESTART MAIN WINDOW WITH NEW DATABASE
+            ' RESTART MAIN WINDOW WITH NEW DATABASE (src is the re-encrypted file now). The form is closed,
+            ' not disposed: its modal loop still runs until the log-in below is done.
             Me.Close()
-            Me.Dispose()
-            MainForm.OpenDatabase(dst)
+            MainForm.OpenDatabase(src)
             GoTo ext
 
         End If
