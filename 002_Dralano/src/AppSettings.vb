@@ -148,14 +148,16 @@ Public Module AppSettings
             Case 17 : Return "w0037"
             Case 70 : Return "w4036"
             Case 30 : Return "w4500"
+            Case 32 : Return "w4036"
+            Case 37 : Return "w4506"
             Case 7 : Return "w4554"
             Case Else : Return ""
         End Select
     End Function
 
     ''' <summary>The functions a group's rights cover (7 = user management), each to its name.</summary>
-    Public ReadOnly FunctionMap As New Dictionary(Of Integer, Integer) From {{12, 12}, {11, 11}, {15, 15}, {14, 14}, {13, 13}, {16, 16}, {17, 17}, {70, 70}, {30, 30}, {7, 7}}
-    Public ReadOnly DefaultRights As New Dictionary(Of Integer, Integer) From {{12, 0}, {11, 0}, {15, 0}, {14, 0}, {13, 0}, {16, 0}, {17, 0}, {70, 0}, {30, 0}, {7, 0}}
+    Public ReadOnly FunctionMap As New Dictionary(Of Integer, Integer) From {{12, 12}, {11, 11}, {15, 15}, {14, 14}, {13, 13}, {16, 16}, {17, 17}, {70, 70}, {30, 30}, {32, 32}, {37, 37}, {7, 7}}
+    Public ReadOnly DefaultRights As New Dictionary(Of Integer, Integer) From {{12, 0}, {11, 0}, {15, 0}, {14, 0}, {13, 0}, {16, 0}, {17, 0}, {70, 0}, {30, 0}, {32, 0}, {37, 0}, {7, 0}}
 
     Public Function FunctionNames(ByVal code As Integer) As String
         Return Localization.GetText(c2054(code), "")
