@@ -307,6 +307,7 @@ Partial Public Class BudgetForm
     End Sub
 
     Private Sub ManageBudgets(sender As Object, e As EventArgs) Handles ApplyButton.Click
+        Dim budgetId As Integer = Me._budgetId
         With CategoryForm
             .CategoryType = 17
             .ParentId = Me._currentPage
@@ -318,9 +319,10 @@ Partial Public Class BudgetForm
             .DisplayMember = "c1375"
             .ValueMember = "c3999"
 
-            ' Setting SelectedValue raises OnBudgetChanged, which reloads the list.
-            If Not Me._budgetId = AppConfig.PendingCount Then
-                Me._budgetId = AppConfig.PendingCount
+            ' The new data source moves the selection; setting SelectedValue back to the budget the
+            ' user had raises OnBudgetChanged, which reloads the list.
+            If Not Me._budgetId = budgetId Then
+                Me._budgetId = budgetId
                 Me.CurrencySource.SelectedValue = Me._budgetId.ToString
             End If
 

@@ -216,6 +216,7 @@ Partial Public Class MainForm
         Dim arch As New LicenseClient()
         ' The day number must fit in UInt16 for this conversion.
         arch.SetExpiryDate(ValueConverter.DayNumberToDate(CType(today, UInt16)), 0, False)
+        AppSettings.ExpiryDate = ValueConverter.DayNumberToDate(CType(today, UInt16))   ' the trial's end, as the licence check at open sets it
 
         Dim archrow As ULong = Database.GetNowStamp()
         Dim arch0 As String = CipherHelper.EncryptField(today.ToString() & "@0", archrow, -1, Nothing)
