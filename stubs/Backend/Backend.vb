@@ -4,7 +4,13 @@
 ' reply its caller reads as a refusal. No key is made and no check is passed.
 ' Usage: mono Backend.exe [port]   (default 18091; listens on 127.0.0.1 only)
 Module Backend
-    Const Page As String = "<html><body><p>Licences are not sold through this local stand-in of the vendor server.</p></body></html>"
+    ' The plan choices the licence window reads: radio inputs rdo00-rdo04, each with its plan code as value.
+    Const Page As String = "<html><body><p>Licences are not sold through this local stand-in of the vendor server.</p><form>" &
+        "<p><input type=""radio"" name=""plan"" id=""rdo00"" value=""5""> Plan 5: 12 months</p>" &
+        "<p><input type=""radio"" name=""plan"" id=""rdo01"" value=""6""> Plan 6: 12 months</p>" &
+        "<p><input type=""radio"" name=""plan"" id=""rdo02"" value=""8""> Plan 8: 3 months</p>" &
+        "<p><input type=""radio"" name=""plan"" id=""rdo03"" value=""9""> Plan 9: 3 months</p>" &
+        "<p><input type=""radio"" name=""plan"" id=""rdo04"" value=""7""> Plan 7</p></form></body></html>"
 
     Sub Main(args As String())
         Dim port As Integer = If(args.Length > 0, CInt(args(0)), 18091)

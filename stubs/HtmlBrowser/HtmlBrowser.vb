@@ -1,8 +1,8 @@
 ' Plain stand-in for the WebBrowser control, which never loads a page under Mono here (no HTML
 ' engine is installed). It is not a renderer: it keeps the page's HTML and shows the body's text
 ' (tags dropped, line breaks for <br> and block tags, entities decoded). ReadyState is Complete at
-' once. Only "about:blank" and DocumentText can be loaded; any other address leaves Document
-' Nothing, as a page that could not be reached. When the page's designMode is "On" the text can be
+' once. Navigate loads "about:blank" and an http(s) address (a plain GET); any other address, or
+' one that cannot be reached, leaves Document Nothing. When the page's designMode is "On" the text can be
 ' edited: each edit is written back into the HTML at the place of the changed characters, so the
 ' body's InnerHtml holds it and the markup around it stays. ExecCommand wraps the selected text in
 ' the matching tags. Own code written from the forms' calls.
@@ -66,6 +66,15 @@ Public Class HtmlBrowser
         End If
         If target IsNot Nothing AndAlso target.ToString = "about:blank" Then
             LoadPage("", target)
+        ElseIf target IsNot Nothing AndAlso (target.Scheme = Uri.UriSchemeHttp OrElse target.Scheme = Uri.UriSchemeHttps) Then
+            Try
+                Using client As New Net.WebClient With {.Encoding = System.Text.Encoding.UTF8}
+                    LoadPage(client.DownloadString(target), target)
+                End Using
+            Catch ex As Net.WebException
+                pageDoc = Nothing
+                ShowText("")
+            End Try
         Else
             pageDoc = Nothing
             ShowText("")
