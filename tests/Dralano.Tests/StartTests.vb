@@ -12,6 +12,8 @@ Friend Module UiHarness
     Public Mistypes As Integer = 0
     ''' <summary>The texts of the message boxes answered (Yes/No questions get No).</summary>
     Public ReadOnly Messages As New List(Of String)
+    ''' <summary>A test's own answer to the dialogs it opens: True when it answered the dialog.</summary>
+    Public AnswerFirst As Func(Of Form, Boolean)
     Private Pending As Boolean
     Private Failure As Exception
 
@@ -50,6 +52,7 @@ Friend Module UiHarness
     End Sub
 
     Private Sub Answer(ByVal dialog As Form)
+        If AnswerFirst IsNot Nothing AndAlso AnswerFirst(dialog) Then Return
         If TypeOf dialog Is LanguageSelectionForm Then
             DirectCast(dialog, LanguageSelectionForm).ConfirmButton.PerformClick()
         ElseIf TypeOf dialog Is DatabaseChoiceForm Then
