@@ -22,7 +22,7 @@ Public Class CipherTests
         Next
         AppSettings.PrimaryTable = table
         AppSettings.DefaultTag = 1
-        AppSettings.AuthLevels = New Dictionary(Of Integer, Integer) From {{11, rights}, {12, rights}, {13, rights}, {14, rights}, {15, rights}, {16, rights}, {17, rights}, {30, rights}}
+        AppSettings.AuthLevels = DateHelper.DefaultAuthLevels(rights)
         AppSettings.CanWrite = True
         AppSettings.IsReadOnly = False
     End Sub
