@@ -19,6 +19,7 @@ Friend Module UiHarness
     ''' <summary>What the user does in Tools > User Management once it shows.</summary>
     Public UserManagement As Action(Of AuthGroupsForm)
     Private Pending As Boolean
+    Private ReadOnly Answering As New HashSet(Of Form)
     Private Failure As Exception
     ''' <summary>A test's own answers: True for a dialog it answered; the others are answered below.</summary>
     Public Respond As Func(Of Form, Boolean)
@@ -44,15 +45,19 @@ Friend Module UiHarness
     ''' </summary>
     Private Sub AnswerDialog()
         Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso f.Modal)
-        If dialog Is Nothing OrElse Pending Then Return
+        ' A dialog whose answer is still running (it opens the next one) is not answered twice.
+        If dialog Is Nothing OrElse Pending OrElse Answering.Contains(dialog) Then Return
         Pending = True
         dialog.BeginInvoke(New Action(Sub()
                                           Pending = False
                                           If Failure IsNot Nothing Then dialog.Close() : Return
+                                          Answering.Add(dialog)
                                           Try
                                               Answer(dialog)
                                           Catch ex As Exception
                                               Failure = ex
+                                          Finally
+                                              Answering.Remove(dialog)
                                           End Try
                                       End Sub))
     End Sub
