@@ -498,6 +498,8 @@ Public Class HtmlBrowser
 
         Public Function GetAttribute(attributeName As String) As String
             Dim value As String = Nothing
+            ' The checked state reads "True" or "False", as MSHTML gives it.
+            If String.Equals(attributeName, "checked", StringComparison.OrdinalIgnoreCase) Then Return CStr(attributes.TryGetValue(attributeName, value) AndAlso value <> "False")
             Return If(attributes.TryGetValue(attributeName, value), value, "")
         End Function
 
