@@ -13,14 +13,6 @@ Public Class CoreTests
         _start = start
     End Sub
 
-    ''' <summary>Waits as a user would until the last open's background check is done.</summary>
-    Friend Shared Sub WaitForLoader(ByVal form As MainForm)
-        Dim until As Date = Now.AddSeconds(20)
-        While form.BackgroundLoader.IsBusy AndAlso Now < until
-            Application.DoEvents()
-        End While
-    End Sub
-
     ''' <summary>File > Open of the fixture's database, logging in with the given passphrase.</summary>
     Friend Shared Sub Open(ByVal start As StartFixture, Optional ByVal passphrase As String = "correct horse 42")
         UiHarness.Passphrase = passphrase

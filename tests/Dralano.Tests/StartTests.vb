@@ -108,7 +108,15 @@ Friend Module UiHarness
         End If
     End Sub
 
-    Private Function AllControls(ByVal parent As Control) As List(Of Control)
+    ''' <summary>Waits as a user would until the last open's background check (POST /zzget) is done.</summary>
+    Friend Sub WaitForLoader(ByVal form As MainForm)
+        Dim until As Date = Now.AddSeconds(20)
+        While form.BackgroundLoader.IsBusy AndAlso Now < until
+            Application.DoEvents()
+        End While
+    End Sub
+
+    Friend Function AllControls(ByVal parent As Control) As List(Of Control)
         Dim found As New List(Of Control)
         For Each child As Control In parent.Controls
             found.Add(child)
@@ -180,10 +188,7 @@ Public Class StartTests
     ''' <summary>Opens the database once the last open's background check (POST /zzget) is done, as a user's typing allows.</summary>
     Private Sub Open()
         OnUiThread(Sub()
-                       Dim until As Date = Now.AddSeconds(20)
-                       While _start.Form.BackgroundLoader.IsBusy AndAlso Now < until
-                           Application.DoEvents()
-                       End While
+                       WaitForLoader(_start.Form)
                        _start.Form.OpenDatabase(_start.Path)
                    End Sub)
     End Sub

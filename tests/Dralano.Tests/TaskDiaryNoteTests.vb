@@ -110,13 +110,4 @@ Public Class TaskDiaryNoteTests
         button.PerformClick()
         Return True
     End Function
-
-    Private Shared Function AllControls(parent As Control) As List(Of Control)
-        Dim found As New List(Of Control)
-        For Each child As Control In parent.Controls
-            found.Add(child)
-            found.AddRange(AllControls(child))
-        Next
-        Return found
-    End Function
 End Class

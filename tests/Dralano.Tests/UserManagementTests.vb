@@ -70,10 +70,7 @@ Public Class UserManagementTests
         SettingsStore.WriteValue("LastUser", user, "", False)
         UiHarness.Passphrase = passphrase
         OnUiThread(Sub()
-                       Dim until As Date = Now.AddSeconds(20)
-                       While _start.Form.BackgroundLoader.IsBusy AndAlso Now < until
-                           Application.DoEvents()
-                       End While
+                       WaitForLoader(_start.Form)
                        _start.Form.OpenDatabase(_start.Path)
                    End Sub)
         UiHarness.Passphrase = CreatorPassphrase
