@@ -470,11 +470,14 @@ Namespace System.Windows.Forms.Calendar
             MyBase.OnMouseUp(e)
         End Sub
 
+        ' The control's own DoubleClick comes first, while a clicked item is still selected; then the
+        ' item where the double-click was, which may be one that handler has just added, gets its
+        ' ItemDoubleClick.
         Protected Overrides Sub OnDoubleClick(e As EventArgs)
-            Dim item As CalendarItem = TryCast(HitTest(PointToClient(MousePosition)), CalendarItem)
             dragMode = 0 : dragItem = Nothing
-            If item IsNot Nothing Then RaiseEvent ItemDoubleClick(Me, New CalendarItemEventArgs(item))
             MyBase.OnDoubleClick(e)
+            Dim item As CalendarItem = TryCast(HitTest(dragOrigin), CalendarItem)
+            If item IsNot Nothing Then RaiseEvent ItemDoubleClick(Me, New CalendarItemEventArgs(item))
         End Sub
 
         ' Typing on a selected range starts a new item with that text.
