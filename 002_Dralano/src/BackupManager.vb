@@ -18,7 +18,7 @@ Public NotInheritable Class BackupManager
 
     Public Shared Sub Poll()
         If _database = "" OrElse _database <> AppSettings.DatabasePath OrElse _lastBackupDay = Date.Today Then Return
-        Dim folder As String = SettingsStore.ReadSetting(AppConfig.GetConstantText(301), IO.Path.Combine(IO.Path.GetDirectoryName(_database), "bkp"), "", False)
+        Dim folder As String = DateHelper.BackupFolder(_database)
         Dim target As String = IO.Path.Combine(folder, IO.Path.GetFileNameWithoutExtension(_database) & "_" & Date.Today.ToString("yyyy-MM-dd") & IO.Path.GetExtension(_database))
         Try
             IO.Directory.CreateDirectory(folder)

@@ -294,6 +294,11 @@ Module DateHelper
 #End Region
 
 #Region "Files and checks"
+    ''' <summary>The local backup folder from Settings, by default "bkp" beside the database file.</summary>
+    Public Function BackupFolder(fileName As String) As String
+        Return SettingsStore.GetValue(AppConfig.GetConstantText(301), IO.Path.Combine(IO.Path.GetDirectoryName(fileName), "bkp"), "", False)
+    End Function
+
     ''' <summary>
     ''' Copies a database file ("" is the open one) as name.yyMMddHHmmss, beside it (as before an
     ''' upgrade) or into the local backup folder from Settings. A failure is always reported,
@@ -301,8 +306,7 @@ Module DateHelper
     ''' </summary>
     Public Sub BackupFile(fileName As String, confirm As Boolean, besideDatabase As Boolean)
         If fileName = "" Then fileName = AppSettings.DatabasePath
-        Dim folder As String = IO.Path.GetDirectoryName(fileName)
-        If Not besideDatabase Then folder = SettingsStore.GetValue(AppConfig.GetConstantText(301), IO.Path.Combine(folder, "bkp"), "", False)
+        Dim folder As String = If(besideDatabase, IO.Path.GetDirectoryName(fileName), BackupFolder(fileName))
         Dim copyName As String = IO.Path.Combine(folder, IO.Path.GetFileName(fileName) & "." & Now.ToString("yyMMddHHmmss"))
         Try
             IO.Directory.CreateDirectory(folder)

@@ -465,7 +465,7 @@ Partial Public Class MainForm
         Dim fileName As String = AppSettings.DatabasePath
         If fileName = "" Then Exit Sub
         Using ofd As New OpenFileDialog
-            ofd.InitialDirectory = SettingsStore.GetValue(AppConfig.GetConstantText(301), IO.Path.Combine(IO.Path.GetDirectoryName(fileName), "bkp"), "", False)
+            ofd.InitialDirectory = DateHelper.BackupFolder(fileName)
             ofd.Filter = IO.Path.GetFileName(fileName) & ".*|" & IO.Path.GetFileName(fileName) & ".*"
             If ofd.ShowDialog(Me) = DialogResult.Cancel Then Exit Sub
             If MsgBox("Replace the database " & fileName & " with the backup " & ofd.FileName & "?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, AppConfig.AppTitle) = MsgBoxResult.No Then Exit Sub
