@@ -159,7 +159,8 @@ Public Module AppSettings
 
     ''' <summary>The functions a group's rights cover (7 = user management), each to its name.</summary>
     Public ReadOnly FunctionMap As New Dictionary(Of Integer, Integer) From {{12, 12}, {11, 11}, {15, 15}, {14, 14}, {13, 13}, {16, 16}, {17, 17}, {70, 70}, {30, 30}, {32, 32}, {37, 37}, {7, 7}}
-    Public ReadOnly DefaultRights As New Dictionary(Of Integer, Integer) From {{12, 0}, {11, 0}, {15, 0}, {14, 0}, {13, 0}, {16, 0}, {17, 0}, {70, 0}, {30, 0}, {32, 0}, {37, 0}, {7, 0}}
+    ''' <summary>No right to any of those functions: the rights a new group starts with.</summary>
+    Public ReadOnly DefaultRights As Dictionary(Of Integer, Integer) = FunctionMap.ToDictionary(Function(f) f.Key, Function(f) 0)
 
     Public Function FunctionNames(ByVal code As Integer) As String
         Return Localization.GetText(c2054(code), "")
