@@ -183,6 +183,7 @@ Partial Public Class BackupSettingsForm
 
             r_count = 0
 
+            Dim thumbs As New Dictionary(Of ULong, String)
             sql = AppConfig.GetQueryByKey("c4506")
             dt = Database.QueryTable(sql, src)
             For Each dr1 As DataRow In dt.Rows
@@ -220,6 +221,14 @@ Partial Public Class BackupSettingsForm
                 ' The p=3 row's s begins with the KDK, which OpenDatabase compares with the session's: it is
                 ' encrypted again with the new KDK in place of the old.
                 If CInt(dr1("p")) = 3 Then pwd910 = clsAES.EncryptWithMetadata(Encoding.UTF8.GetString(clsAES.DecryptWithMetadataToBytes(pwd910, 41, sid)).Replace(oldKdk, AppSettings.c3440), sid, AppSettings.DefaultTag, Sdb)
+                ' A stored file's key (s) and thumbnail (u) are encrypted with the database key too.
+                If CInt(dr1("p")) = 70 Then
+                    pwd910 = clsAES.EncryptWithMetadata(clsAES.DecryptWithMetadataToBytes(pwd910, 41, sid), sid, AppSettings.DefaultTag, Sdb)
+                    If dr1("u").ToString <> "" Then
+                        dr1("u") = clsAES.EncryptWithMetadata(clsAES.DecryptWithMetadataToBytes(dr1("u").ToString, 41, sid), sid, AppSettings.DefaultTag, Sdb)
+                        thumbs(sid) = dr1("u").ToString
+                    End If
+                End If
                 ' The row hash is recomputed over the new field values, so it matches what is
                 ' written.
                 un2 = Database.ComputeRecordHash(sid, CLng(dr1("e")), pwd34, pwd56, pwd910, dr1("u").ToString, dr1("o").ToString, "")
@@ -254,6 +263,14 @@ Partial Public Class BackupSettingsForm
             ' row gets its s and its new u.
             Database.ExecuteWithValues("attach database @p0 as nd; update nd.tt as r set x=o.x, y=o.y, u=o.u, o=o.o, m=o.m, w=o.w, z=o.z, n=o.n, v=o.v from main.tt as o where o.a=r.a; " &
                                        "update nd.tt set s=@p1, u=@p2 where a=@p3; detach database nd;", Path.GetFullPath(dst), ugRow("s").ToString, ugu, AppSettings.CurrentUserId)
+            For Each thumb As KeyValuePair(Of ULong, String) In thumbs
+                Database.ExecuteWithValues("attach database @p0 as nd; update nd.tt set u=@p1 where a=@p2; detach database nd;", Path.GetFullPath(dst), thumb.Value, thumb.Key)
+            Next
+            ' The data folder is named after the user section, which comes from the KDK: it takes the new
+            ' KDK's name, and the folder setting that PrepareWorkspace reads at the next log-in follows it.
+            Dim newFolder As String = AppSettings.EncryptedFolder.Replace("\" & AppSettings.UserSection & "_", "\" & MainForm.ExtractKeyCharacters() & "_")
+            If Directory.Exists(AppSettings.EncryptedFolder) Then Directory.Move(AppSettings.EncryptedFolder.Replace("\enc\", ""), newFolder.Replace("\enc\", ""))
+            SettingsStore.SetValue(AppConfig.GetConstantText(329), newFolder, "", False)
             ' This runs on the old file src only after every row has been copied into dst.
             Database.RandomizeRowFields(src)
 
@@ -352,7 +369,10 @@ ext:
             Dim clsAES As New EncryptionHelper
             ' The whole list, including the new entry, is encrypted again before it is saved.
             keyList = clsAES.EncryptWithMetadata(keyList & keyText, recId, -1, Nothing)
-            Database.Execute(AppConfig.UpdateStatementPrefix & " f='" & keyList & "' where a=" & CStr(recId) & ";", True, dbFile)
+            ' The row's hash is computed again over the new list.
+            Dim row As DataRow = Database.QueryRow(AppConfig.ParamThreeFilter, dbFile)
+            Dim hash As String = Database.ComputeRecordHash(recId, CLng(row("e")), row("b").ToString, keyList, row("s").ToString, row("u").ToString, row("o").ToString)
+            Database.Execute(AppConfig.UpdateStatementPrefix & " f='" & keyList & "', t='" & hash & "' where a=" & CStr(recId) & ";", True, dbFile)
 
         Catch ex As Exception
 

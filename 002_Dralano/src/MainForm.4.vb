@@ -477,7 +477,7 @@ CleanUp:
         Return (r.Length \ 64)
     End Function
 
-    Private Function ExtractKeyCharacters() As String
+    Friend Function ExtractKeyCharacters() As String
         Dim sb As New StringBuilder
         For z As Integer = 0 To AppSettings.c3440.Length - 1 Step 8
             sb.Append(AppSettings.c3440.Substring(z, 1))
