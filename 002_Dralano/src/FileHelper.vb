@@ -57,5 +57,19 @@ Module FileHelper
     End If
     Return retv
   End Function
+  ''' <summary>
+  ''' Starts a file or an address as the shell does. Where the shell cannot start it (Mono off
+  ''' Windows), the same target goes to xdg-open, which hands it to the desktop's handler.
+  ''' </summary>
+  Public Function StartShell(startInfo As ProcessStartInfo) As Process
+    Try
+      Return Process.Start(startInfo)
+    Catch ex As System.ComponentModel.Win32Exception
+      Dim target As String = startInfo.FileName
+      ' A file path is passed on with the host's separator.
+      If File.Exists(target) Then target = target.Replace("\"c, Path.DirectorySeparatorChar)
+      Return Process.Start("xdg-open", """" & target & """")
+    End Try
+  End Function
 #End Region
 End Module

@@ -795,7 +795,7 @@ Public Class FileManagerPanel
                 Dim fileProcess As New Process
                 Dim startInfo As New ProcessStartInfo
                 startInfo.FileName = cfileFullPath
-                fileProcess = Diagnostics.Process.Start(startInfo)
+                fileProcess = FileHelper.StartShell(startInfo)
             Catch ex As Exception
 
             End Try
@@ -826,7 +826,7 @@ Public Class FileManagerPanel
                     Case ".docx", ".doc"
                         If Not bEdit Then startInfo.Arguments = "/r"
                 End Select
-                fileProcess = Diagnostics.Process.Start(startInfo)
+                fileProcess = FileHelper.StartShell(startInfo)
             Catch ex As Exception
 
             Finally

@@ -246,7 +246,7 @@ Partial Public Class MainForm
 
     Private Sub OpenHelp_Click(sender As Object, e As EventArgs) Handles ValidateMenuItem.Click
         Dim strTestKit As String = AppConfig.GetConstantText(330)
-        Process.Start(strTestKit)
+        FileHelper.StartShell(New ProcessStartInfo(strTestKit))
     End Sub
 
     Private Sub About_Click(sender As Object, e As EventArgs) Handles PrintMenuItem.Click
@@ -505,7 +505,7 @@ Partial Public Class MainForm
     Private Sub OpenOnlineHelp_Click(sender As Object, e As EventArgs) Handles OpenMenuItem.Click
         Dim strTestKit As String = AppConfig.GetConstantText(330) & AppConfig.GetConstantText(331)
         Try
-            Process.Start(strTestKit)
+            FileHelper.StartShell(New ProcessStartInfo(strTestKit))
 
         Catch ex As Exception
 

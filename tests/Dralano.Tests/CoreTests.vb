@@ -2,7 +2,7 @@ Imports Xunit
 
 ''' <summary>
 ''' The main window's core jobs on a database the start created: the user's name after log-in, the
-''' auto-lock, the integrity check and the restore of a local backup.
+''' auto-lock, the integrity check, the restore of a local backup and Help > Website.
 ''' </summary>
 <Collection("AppSettings")>
 Public Class CoreTests
@@ -84,6 +84,27 @@ Public Class CoreTests
             UiHarness.SavePath = _start.Path
             SettingsStore.SetValue("LocalBackupDirectory", folder, "", False)
             Database.SetStatus(card, 0, _start.Path)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub HelpWebsiteHandsTheAddressToTheBrowserAndTheProgramStaysOpen()
+        Dim got As String = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(got & ".sh", "echo ""$1"" > " & got)
+        Dim browser As String = Environment.GetEnvironmentVariable("BROWSER")
+        Environment.SetEnvironmentVariable("BROWSER", "sh " & got & ".sh")   ' what xdg-open starts, with no desktop
+        Try
+            OnUiThread(Sub() _start.Form.ValidateMenuItem.PerformClick())   ' Help > Website
+            Dim until As Date = Now.AddSeconds(10)
+            While IO.File.ReadAllText(got) = "" AndAlso Now < until
+                Threading.Thread.Sleep(100)
+            End While
+            Assert.Equal(AppConfig.GetConstantText(330), IO.File.ReadAllText(got).Trim())
+            Assert.True(_start.Form.Visible)
+        Finally
+            Environment.SetEnvironmentVariable("BROWSER", browser)
+            IO.File.Delete(got)
+            IO.File.Delete(got & ".sh")
         End Try
     End Sub
 End Class
