@@ -5,8 +5,7 @@ Option Explicit On
 Module LocalizationHelper
 #Region "Translation Variables"
     ''' <summary>
-    ''' This stays empty unless InitializeLanguage reaches its Else branch. A saved language that
-    ''' already passes the availability check leaves it untouched.
+    ''' This stays empty until InitializeLanguage fills it from the user language.
     ''' </summary>
     Public g_dicMsg As Dictionary(Of String, String) = New Dictionary(Of System.String, System.String)
     Public MessageResources As System.Resources.ResourceManager
@@ -18,11 +17,14 @@ Module LocalizationHelper
         Dim sTranslation As String = sDefault
         ' Each lookup first forces the thread UI culture to the saved user_language, so the
         ' calling thread's culture changes as a side effect. A name that is not a valid culture
-        ' throws here, outside the Try below.
-        If System.Globalization.CultureInfo.CurrentUICulture.Name <> My.Settings.user_language Then
-            Dim culture As New System.Globalization.CultureInfo(My.Settings.user_language)
-            System.Threading.Thread.CurrentThread.CurrentUICulture = culture
-        End If
+        ' leaves the thread culture as it is.
+        Try
+            If System.Globalization.CultureInfo.CurrentUICulture.Name <> My.Settings.user_language Then
+                Dim culture As New System.Globalization.CultureInfo(My.Settings.user_language)
+                System.Threading.Thread.CurrentThread.CurrentUICulture = culture
+            End If
+        Catch ex As System.ArgumentException
+        End Try
         ' Any exception, including MessageResources still being Nothing, is swallowed, and
         ' sTranslation keeps sDefault. A missing key returns Nothing, which VB compares equal to
         ' "", so the English lookup then runs.
@@ -32,6 +34,9 @@ Module LocalizationHelper
         End Try
         If sTranslation = "" Then
             sTranslation = GetFallbackString(sKey)
+        End If
+        If sTranslation = "" Then
+            sTranslation = sDefault
         End If
         Return sTranslation
     End Function
@@ -75,6 +80,13 @@ Module LocalizationHelper
         'Try to find a language
         If sUiLanguage.Length > 0 AndAlso InStr(sAvailableLanguages, sUiLanguage) > 0 Then
             'note: i could set the objCultureInfo here
+            Dim objUserCulture As System.Globalization.CultureInfo = System.Globalization.CultureInfo.CurrentUICulture
+            Try
+                objUserCulture = New System.Globalization.CultureInfo(sUiLanguage)
+            Catch ex As System.ArgumentException
+            End Try
+            System.Threading.Thread.CurrentThread.CurrentUICulture = objUserCulture
+            g_dicMsg = CreateLangDic(objUserCulture.ToString)
         Else
             'Get the language codes
             Dim sUiLanguage_user As String = My.Settings.user_language
