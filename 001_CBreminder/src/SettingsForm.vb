@@ -3,6 +3,7 @@ Public Class SettingsForm
     Private _default_language As String = "en-US"
 
     Private Sub CancelButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelButton.Click
+        LocalizationHelper.g_dicMsg = LocalizationHelper.CreateLangDic(_default_language)
         Me.Close()
         Me.Dispose()
     End Sub
