@@ -103,8 +103,8 @@ Public Class AddressForm
                     ' m_lCountry and CountryBox.Items are appended in the same step, so
                     ' m_lCountry(i) is the layout of item i, which FormatAddress reads by
                     ' SelectedIndex. A line with fewer than three "|" fields throws here before
-                    ' either add, so they stay aligned and the built-in list is appended after the
-                    ' entries already read.
+                    ' either add, so they stay aligned; the catch then discards the entries already
+                    ' read and loads the built-in list.
                     m_lCountry.Add(asParts(2))
                     CountryBox.Items.Add(asParts(0))
 
@@ -117,6 +117,10 @@ Public Class AddressForm
                 Next
 
             Catch ex As Exception
+
+                m_lCountry.Clear()
+                CountryBox.Items.Clear()
+                m_sEnglishCountryName = ""
 
                 Dim asDefaultCountries() As String = {"Albania|AL|",
                                                       "Algeria|DZ|",
@@ -418,7 +422,7 @@ Public Class AddressForm
             sFormat = sFormat.Replace("[z]", ZipBox.Text.ToUpper)
             sFormat = sFormat.Replace("[p]", StateBox.Text.ToUpper)
 
-            If InStr(m_lCountry(CountryBox.SelectedIndex), "[C]") > 0 Then
+            If sFormat.Contains("[C]") Then
                 sFormat = sFormat.Replace("[C]", CountryBox.SelectedItem.ToString.ToUpper)
             End If
 
@@ -437,8 +441,8 @@ Public Class AddressForm
         End If
 
         ' The uppercased country goes on its own last line unless the selected entry's stored
-        ' layout contains "[C]"; with no selection no country line is added.
-        If CountryBox.SelectedIndex > -1 AndAlso InStr(m_lCountry(CountryBox.SelectedIndex), "[C]") = 0 Then
+        ' layout contains "C"; with no selection no country line is added.
+        If CountryBox.SelectedIndex > -1 AndAlso Not m_lCountry(CountryBox.SelectedIndex).Contains("C") Then
             sResult = sResult & vbNewLine & CountryBox.SelectedItem.ToString.ToUpper
         Else
             ' do not double
