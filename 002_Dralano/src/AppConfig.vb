@@ -213,9 +213,9 @@ Module AppConfig
             Case 4505
                 Return GetQueryFragment(4503) & "2;"
             Case 4506
-                ' Replace changes every "=", including the one in d=0, so this yields "select *
-                ' from tt where d>0 and p>2;".
-                Return GetQueryFragment(4505).Replace("=", ">")
+                ' Replace changes only "p=", leaving d=0, so this yields "select *
+                ' from tt where d=0 and p>2;".
+                Return GetQueryFragment(4505).Replace("p=", "p>")
 
             Case 4507
                 ' The only "*" in these fragments is the column list, so Replace swaps just the
