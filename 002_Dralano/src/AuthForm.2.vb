@@ -177,7 +177,7 @@ Partial Class AuthForm
                 .ValueMember = "c3999"
                 _isBusy = False
             End With
-            If CategoryComboBox2.Items.Count = 0 Then Return
+            If LookupComboBox.Items.Count = 0 Then Return
             Try
                 Dim saved As String = SettingsStore.ReadValue("CatClass" & categoryId, "9999", AppSettings.UserSection, False)
                 If saved = "" Then saved = "9999"
