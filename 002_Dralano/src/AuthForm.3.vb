@@ -188,7 +188,7 @@ Partial Public Class AuthForm
                 Me.CommentTextBox.Text = _pageData.Fields(7)
                 ' Any modified-date text that is not a date becomes empty, so the hint label shows
                 ' a blank instead of raw text.
-                If IsNumeric(_pageData.Fields(8)) Then _pageData.Fields(8) = CDate(_pageData.Fields(8)).ToString
+                If IsNumeric(_pageData.Fields(8)) Then _pageData.Fields(8) = ""
                 If IsDate(_pageData.Fields(8)) = False Then _pageData.Fields(8) = ""
                 Dim level As Integer = CInt(_pageData.Fields(1))
                 Me.ProfileSetting.SelectOption(level)
@@ -490,7 +490,7 @@ Partial Public Class AuthForm
                 valueBox.PasswordChar = "•"c
             Else
                 valueBox.PasswordChar = ControlChars.NullChar
-                valueBox.Font = New System.Drawing.Font("Courier New", 11)
+                valueBox.Font = Me._monoValueFont
             End If
 
         Next i
@@ -541,6 +541,10 @@ Partial Public Class AuthForm
         BuildSnapshot = builder.ToString
     End Function
 
+    Private ReadOnly _monoValueFont As New System.Drawing.Font("Courier New", 11)
+    Private ReadOnly _maskedValueFont As New System.Drawing.Font("Wingdings", 11)
+    Private ReadOnly _plainValueFont As New System.Drawing.Font("Verdana", 11)
+
     Private Sub ApplyFieldFonts(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnableCheckBox.CheckedChanged
         Dim fieldType As Integer = 0
         Dim valueBox As TextBox
@@ -554,16 +558,16 @@ Partial Public Class AuthForm
             If (fieldType = 3) Then
                 If showPlain = True Then
                     valueBox.PasswordChar = ControlChars.NullChar
-                    valueBox.Font = New System.Drawing.Font("Courier New", 11)
+                    valueBox.Font = Me._monoValueFont
                 Else
                     ' In Wingdings, "l" draws a filled dot, so each hidden character shows as a
                     ' dot.
                     valueBox.PasswordChar = "l"c
-                    valueBox.Font = New System.Drawing.Font("Wingdings", 11)
+                    valueBox.Font = Me._maskedValueFont
 
                 End If
             Else
-                valueBox.Font = New System.Drawing.Font("Verdana", 11)
+                valueBox.Font = Me._plainValueFont
             End If
         Next index
     End Sub
@@ -684,6 +688,12 @@ Partial Public Class AuthForm
                 Me.SelectItemByTag(Me._lastSyncTicks.ToString)
 
             ElseIf Me._lastChangeTicks = 0 Then
+                If (archiveState = 2) And (Me._hasChanges = False) Then
+                    Me.SetEditMode(False)
+                    Me.AnchorPanel.Visible = False
+                    Me.UpdateButtonStates(False)
+                    Exit Sub
+                End If
                 Dim newItem As ListViewItem
                 newItem = Me.EntryList.Items.Add(Me.FilterBox.Text)
                 newItem.Tag = Me._lastSyncTicks.ToString
