@@ -337,8 +337,8 @@ Partial Public Class AuthGroupsForm
             AppConfig.ShowFatalError("p3gu-s")
         Else
             With table.Rows(0)
-                ' Any failure while decrypting or parsing ends the loop silently. The picker then
-                ' keeps only the groups added so far.
+                ' Any failure while decrypting or parsing is reported as a fatal error and the
+                ' form exits.
                 Try
                     _bytesProcessed = .Item("a")
                     _filterText = f.DecryptWithMetadata(.Item("s").ToString, 7, _bytesProcessed)
@@ -369,6 +369,8 @@ Partial Public Class AuthGroupsForm
                     ' bound to the pair.
                     ComboAlgorithm.Sorted = True
                 Catch ex As Exception
+                    AppConfig.ShowFatalError(ex.Message)
+                    OnExitClicked(Nothing, Nothing)
                 End Try
             End With
         End If
