@@ -47,9 +47,9 @@ Partial Public Class AuthGroupsForm
 
                     tt = cPut.Split(Chr(31))
 
-                    ' Only one missing field is supplied, so a record shorter than eight fields
-                    ' still has fewer than nine after this.
-                    If tt.Length < 9 Then
+                    ' Only one missing field is supplied, so a record shorter than seven fields
+                    ' still has fewer than eight after this.
+                    If tt.Length < 8 Then
                         '## Missing fields - a default is added
                         cPut &= Chr(31) & AppConfig.DigitZeroText
                         tt = cPut.Split(Chr(31))
