@@ -184,7 +184,11 @@ Partial Public Class BackupSettingsForm
         Catch ex As Exception
             AppSettings.Values(10) = "7"
         End Try
-        AppSettings.Values(11) = Me.HostCombo.SelectedValue.ToString
+        Try
+            AppSettings.Values(11) = Me.HostCombo.SelectedValue.ToString
+        Catch ex As Exception
+            AppSettings.Values(11) = "30"
+        End Try
         AppSettings.Values(12) = CStr(Me.IntervalUpDown.SelectedItem)
         AppSettings.Values(13) = CStr(Me.DelayUpDown.SelectedItem)
         AppSettings.Values(14) = CStr(Me.LimitUpDown.SelectedItem)
@@ -243,15 +247,15 @@ Partial Public Class BackupSettingsForm
         Dim folderName As String, targetFolder As String, timescale As String
         If AppSettings.PrimaryTable IsNot Nothing Then
             folderName = AppSettings.UserSection & "_" & System.IO.Path.GetFileNameWithoutExtension(AppSettings.DatabasePath) & "\enc\"
-            ' This collapses the doubled separator produced when the chosen folder ends in a
+            ' This avoids a doubled separator when the chosen folder ends in a
             ' backslash. For example, "C:\Data\" & "\" & "P_main\enc\" gives
             ' "C:\Data\P_main\enc\".
-            targetFolder = (Me.BackupFolderText.Text & "\" & folderName).Replace("\\", "\")
+            targetFolder = Me.BackupFolderText.Text.TrimEnd("\"c) & "\" & folderName
             If AppSettings.EncryptedFolder <> targetFolder Then
                 Try
                     Directory.CreateDirectory(targetFolder)
-                    ' Both the profile folder and its enc subfolder are marked hidden. Failures
-                    ' are ignored, and the file move below is still attempted.
+                    ' Both the profile folder and its enc subfolder are marked hidden. Attribute
+                    ' failures are ignored, and the file move below is still attempted.
                     Dim folder As New DirectoryInfo(targetFolder.Replace("\enc\", ""))
                     If (folder.Attributes And FileAttributes.Hidden) <> FileAttributes.Hidden Then folder.Attributes = folder.Attributes Or FileAttributes.Hidden
                     folder = New DirectoryInfo(targetFolder)
@@ -259,6 +263,10 @@ Partial Public Class BackupSettingsForm
 
                 Catch ex As Exception
                     'OK.
+                    If Not Directory.Exists(targetFolder) Then
+                        MessageBox.Show(ex.Message)
+                        Exit Sub
+                    End If
                 End Try
                 If Directory.GetFiles(AppSettings.EncryptedFolder).Length > 0 Then
                     If MessageBox.Show(Localization.GetText("w4068", ""), "", MessageBoxButtons.YesNo) = DialogResult.Yes Then
@@ -421,6 +429,10 @@ Partial Public Class BackupSettingsForm
                 End If
             End If
             table = Nothing
+            If masterKey Is Nothing Then
+                MsgBox(Localization.GetText("w2151", ""))
+                GoTo zx
+            End If
             password = DateHelper.PromptPassword(Localization.GetText("w2749", ""), Localization.GetText("w2518", ""), "PaleGreen", True, True, False)
             If password.Length < 8 Then GoTo zx
             keyLength = Encoding.UTF8.GetString(password).Length
