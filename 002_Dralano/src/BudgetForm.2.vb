@@ -127,9 +127,10 @@ Partial Public Class BudgetForm
             Catch ex As Exception
                 ' se ho fallito lo scarico, verifico se ne ho già uno precedente
                 If _filetext = "" Then
-                    CurrencyCaption.Text = Localization.GetText("w2920", "")
+                    Me.BeginInvoke(New MethodInvoker(Sub() CurrencyCaption.Text = Localization.GetText("w2920", "")))
                     Return ""
                 End If
+                _docxml.InnerXml = _filetext
             End Try
         End If
 
@@ -703,8 +704,9 @@ Partial Public Class BudgetForm
             _isLoading = False
             Try
                 .SelectedValue = _def.ToString
+                If .SelectedIndex = -1 Then .SelectedIndex = .Items.Count - 1
             Catch ex As Exception
-                ' The last item is the fallback when selecting the stored value throws.
+                ' The last item is the fallback when the stored value cannot be selected.
                 .SelectedIndex = .Items.Count - 1
             End Try
         End With
