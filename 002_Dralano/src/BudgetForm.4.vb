@@ -456,7 +456,7 @@ Partial Public Class BudgetForm
         ' the amount columns.
         If e.ColumnIndex = 0 Then
 
-            HeaderPanel.Left = (HistoryListView.Left + HistoryListView.Margin.Left) + HistoryListView.Columns(0).Width
+            HeaderPanel.Left = (HistoryListView.Left + HistoryListView.Margin.Left) + e.NewWidth
             ButtonsLayout.Left = HeaderPanel.Left
 
         Else
@@ -485,6 +485,8 @@ Partial Public Class BudgetForm
         columnHeaderStyle.LineAlignment = StringAlignment.Center
         e.Graphics.FillRectangle(Brushes.LightGray, e.Bounds)
         e.Graphics.DrawString(e.Header.Text, columnHeaderFont, Brushes.Black, e.Bounds, columnHeaderStyle)
+        columnHeaderFont.Dispose()
+        columnHeaderStyle.Dispose()
     End Sub
 
 
