@@ -406,7 +406,7 @@ Partial Public Class CalendarForm
                     ' cItem(4) must be 6 hex digits without "#".
                     sb.Append("<td class=""col3""><div style=""width:10px;height:10px;background-color:#" & cItem(4) & """></div></td>")
 
-                    sb.Append("<td>" & cItem(3) & "</td>")
+                    sb.Append("<td>" & System.Net.WebUtility.HtmlEncode(cItem(3)) & "</td>")
 
                     sb.Append("</tr>")
                 Next
@@ -496,7 +496,8 @@ Partial Public Class CalendarForm
         '
         My.Settings.controlLocations = ""
         For Each ctl1 As Control In CalendarPanel.Controls
-            My.Settings.controlLocations = ctl1.Name & "!" & ctl1.Location.X.ToString & "!" & ctl1.Location.Y.ToString
+            If My.Settings.controlLocations <> "" Then My.Settings.controlLocations &= "!"
+            My.Settings.controlLocations &= ctl1.Name & "!" & ctl1.Location.X.ToString & "!" & ctl1.Location.Y.ToString
         Next
         My.Settings.Save()
     End Sub
@@ -845,9 +846,10 @@ Partial Public Class CalendarForm
             Case 1, 3
                 ' For types 1 and 3, characters 5-6 give the repeat interval in weeks.
                 xFreq = CInt(RecursRule.Substring(4, 2))
-                ' settSS1 is the week count from six days before the first day to rangeStart, Mod
-                ' xFreq. It is added as whole weeks to currDate, and nGiorni loses the same days.
-                Dim settSS1 As Integer = CInt(DateDiff("w", DateAdd("d", -6, initialDate), rangeStart, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) Mod xFreq)
+                ' settSS1 is the number of weeks from currDate to the next cycle week, with weeks
+                ' counted from six days before the first day. It is added as whole weeks to
+                ' currDate, and nGiorni loses the same days.
+                Dim settSS1 As Integer = CInt((xFreq - DateDiff("w", DateAdd("d", -6, initialDate), currDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) Mod xFreq) Mod xFreq)
                 Dim numo As Integer = 0
                 Dim ww(6) As Byte
                 Dim dayIdx As Byte
@@ -909,9 +911,9 @@ Partial Public Class CalendarForm
                         End If
                     End If
 
-                    ' On the weekday equal to (weekStartDay + 6) Mod 7, the loop skips (xFreq - 1)
-                    ' whole weeks. Example: weekStartDay 2 gives 1, which is DayOfWeek.Monday.
-                    If (weekStartDay + 6) Mod 7 = actualDate.DayOfWeek Then
+                    ' On the weekday equal to (weekStartDay + 5) Mod 7, the loop skips (xFreq - 1)
+                    ' whole weeks. Example: weekStartDay 2 gives 0, which is DayOfWeek.Sunday.
+                    If (weekStartDay + 5) Mod 7 = actualDate.DayOfWeek Then
                         ' raddoppio l'intervallo ad ogni settimana
                         If xFreq > 1 Then i = i + ((xFreq - 1) * 7)
 
@@ -1658,7 +1660,7 @@ closed:
         If MainCalendar.GetSelectedItems.Count = 0 Then Exit Sub
 
         ' Delete and Backspace remove the first selected item.
-        If e.KeyCode = Keys.Delete Or e.KeyCode = Keys.Back Then
+        If (e.KeyCode = Keys.Delete Or e.KeyCode = Keys.Back) AndAlso IsNumeric(MainCalendar.GetSelectedItems(0).Tag) Then
             DeleteEvent(MainCalendar.GetSelectedItems(0).Tag.ToString, MainCalendar.GetSelectedItems(0).StartDate, MainCalendar.GetSelectedItems(0).EndDate)
         End If
     End Sub
@@ -1707,9 +1709,9 @@ closed:
             MainCalendar.VerticalScroll.Value = 0
         Else
             If visibleRange = maxValue Then
-                MainCalendar.VerticalScroll.Value = (MainCalendar.Height)
+                MainCalendar.VerticalScroll.Value = (MainCalendar.VerticalScroll.Maximum)
             Else
-                MainCalendar.VerticalScroll.Value = CInt((MainCalendar.Height * cTime2) / (maxValue - cTime1))
+                MainCalendar.VerticalScroll.Value = Math.Min(MainCalendar.VerticalScroll.Maximum, CInt((MainCalendar.VerticalScroll.Maximum * cTime2) / (maxValue - cTime1)))
 
             End If
         End If
@@ -1840,12 +1842,12 @@ closed:
         If Not clickedItem Is Nothing Then
             originalStart = clickedItem.StartDate
             originalEnd = clickedItem.EndDate
-            If originalEnd.TimeOfDay.TotalMinutes Mod 1440 = 1439 Then Exit Sub
+            If originalEnd.TimeOfDay.TotalMinutes Mod 1440 = 1439 Then suppressEvents = hScr : Exit Sub
         End If
         '
         If e.Button = Windows.Forms.MouseButtons.Right Then
 
-            If canEdit = False Then Exit Sub
+            If canEdit = False Then suppressEvents = hScr : Exit Sub
 
             If MainCalendar.SelectedElementStart IsNot Nothing And MainCalendar.SelectedElementEnd IsNot Nothing Then
                 ' A right-click outside the current selection moves the selection to the clicked
@@ -1865,6 +1867,9 @@ closed:
                     If IsNumeric(clickedItem.Tag) = False Then
                         ItemContextMenu.Items.Item("EditMenuItem").Visible = False
                         ItemContextMenu.Items.Item("DeleteMenuItem").Visible = False
+                    Else
+                        ItemContextMenu.Items.Item("EditMenuItem").Visible = True
+                        ItemContextMenu.Items.Item("DeleteMenuItem").Visible = True
                     End If
                 End If
 

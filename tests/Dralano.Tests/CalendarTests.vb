@@ -104,6 +104,37 @@ Public Class CalendarTests
         Return shown.Items.FirstOrDefault(Function(i) i.Tag.ToString.StartsWith("$"))
     End Function
 
+    ''' <summary>A series every third week on Monday and Wednesday from 25 May, in weeks that begin on Monday: June shows only its week of the 15th.</summary>
+    <Fact>
+    Public Sub SeriesEveryThirdWeekKeepsBothWeekdaysInItsWeeks()
+        Dim weekStart As String = AppSettings.Values(26)
+        AppSettings.Values(26) = "2"
+        Global.Dralano.My.MyProject.Forms.CalendarForm = Nothing
+        Dim days As New List(Of Integer)
+        Try
+            UiHarness.Respond = Nothing
+            Dim series As ULong = 0
+            OnUiThread(Sub()
+                           Using editor As New EventEditForm2 With {.StartDate = Monday.AddDays(-7), .EndDate = Monday.AddDays(-7).AddHours(1)}
+                               editor.Show()
+                               editor.SubjectText.Text = "Every third week"
+                               editor.WeeklyRadio.PerformClick()
+                               editor.MondayCheck.Checked = True
+                               editor.WednesdayCheck.Checked = True
+                               editor.WeeklyInterval.Value = 3
+                               editor.NoEndDateRadio.Checked = True
+                               editor.SaveButton.PerformClick()
+                               series = editor.EventId
+                           End Using
+                           days = OpenCalendar(Monday, _start.Form.ExitMenuItem3).Items.Where(Function(i) i.Tag.ToString = series.ToString AndAlso i.StartDate.Month = 6).Select(Function(i) i.StartDate.Day).ToList()
+                       End Sub)
+        Finally
+            AppSettings.Values(26) = weekStart
+            OnUiThread(Sub() Global.Dralano.My.MyProject.Forms.CalendarForm = Nothing)
+        End Try
+        Assert.Equal({15, 17}, days)
+    End Sub
+
     <Fact>
     Public Sub NewAllDayEventOpensTheEditorOnTheSelectedDayAsAllDay()
         Dim opened As String = ""
