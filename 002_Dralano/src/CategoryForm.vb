@@ -7,6 +7,7 @@ Public Class CategoryForm
     Private storedCategories As String = ""
     Private storedExtra As String = ""
     Private originalList As String = ""
+    Private originalColors As String = ""
     Private maxKey As Integer = 0
     Private recordId As ULong
     Private keepRootParent As Boolean
@@ -75,6 +76,8 @@ Public Class CategoryForm
             End If
 
         End With
+
+        originalColors = BuildColorString()
 
         AddButton.Focus()
     End Sub
@@ -423,7 +426,7 @@ Public Class CategoryForm
                 CategoryListView.Items.Remove(CategoryListView.SelectedItems(0))
 
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message)
             End Try
         End If
 
@@ -451,7 +454,7 @@ Public Class CategoryForm
     ''' </summary>
     Private Sub CancelButton_Click(sender As Object, e As EventArgs) Handles CancelButton.Click
 
-        If BuildCategoryString() <> originalList Then
+        If BuildCategoryString() <> originalList Or BuildColorString() <> originalColors Then
             If MsgBox(Localization.GetText("w0064", ""), MsgBoxStyle.YesNo) = MsgBoxResult.No Then
                 ' The designer gives CancelButton DialogResult.Cancel, so None is needed here to
                 ' keep the dialog open when the user declines to discard changes.
