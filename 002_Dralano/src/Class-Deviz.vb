@@ -144,6 +144,7 @@ Public Class RowLayout
                 rowHeight = CInt(rowHeight * 3.0F)
             End If
             Dim rowPanel As New Panel, combo As New ComboBox
+            AddHandler rowPanel.Disposed, Sub() toolTip.Dispose()
             With rowPanel
                 .Margin = New Padding(0)
                 .Name = "A10_" & index
@@ -400,7 +401,7 @@ Public Class RowLayout
                 Dim combo As ComboBox = DirectCast(rowPanel.Controls("A13_" & indexText), ComboBox)
                 ' A service row asks for confirmation only if it differs from a fresh row, meaning
                 ' the date is not today or the dropdown is not on its first item.
-                If datePicker.Value.Date <> Date.Now.Date Or combo.Text <> combo.Items(0).ToString Then
+                If datePicker.Value.Date <> Date.Now.Date Or combo.Text <> If(combo.Items.Count > 0, combo.Items(0).ToString, "") Then
                     If MsgBox(Localization.GetText("w0006", ""), MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then Exit Sub
                 End If
             Else
@@ -414,6 +415,7 @@ Public Class RowLayout
             flowPanel = DirectCast(rowPanel.Parent, FlowLayoutPanel)
             flowPanel.SetFlowBreak(rowPanel, False)
             flowPanel.Controls.Remove(rowPanel)
+            rowPanel.Dispose()
 
         End Sub
 
