@@ -257,8 +257,9 @@ Public Class CloudBackupDialog
         ' *** Do all work ***
         Dim email As String = ResetEmailBox.Text
         Dim client As New LicenseClient
-        Dim resetResult As String = client.ResetForgottenPassword(email, ResetPasswordBox.Text) ' Result is an empty string or a Fault message
+        Dim resetResult As String = client.ResetForgottenPassword(email, ResetPasswordBox.Text) ' Result is the new password, or an empty string when the reset failed and was reported
         client = Nothing
+        If resetResult = "" Then Exit Sub
         ' *** Complete filling of userdata ***
         ' Fill username
         LoginEmailBox.Text = ResetEmailBox.Text
