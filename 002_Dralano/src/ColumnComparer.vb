@@ -46,7 +46,7 @@ Public Class ColumnComparer
             ' Both values must pass a test for that comparison to apply; a numeric value against a
             ' non-numeric one falls through to text comparison.
             If (IsNumeric(item_x_text) And IsNumeric(item_y_text)) Then
-                Return Val(item_x_text).CompareTo(Val(item_y_text))
+                Return CDbl(item_x_text).CompareTo(CDbl(item_y_text))
             ElseIf (IsDate(item_x_text) And IsDate(item_y_text)) Then
                 Return Date.Parse(item_x_text).CompareTo(Date.Parse(item_y_text))
             Else
@@ -55,7 +55,7 @@ Public Class ColumnComparer
         Else
             ' Descending order swaps the operands rather than negating the result.
             If (IsNumeric(item_x_text) And IsNumeric(item_y_text)) Then
-                Return Val(item_y_text).CompareTo(Val(item_x_text))
+                Return CDbl(item_y_text).CompareTo(CDbl(item_x_text))
             ElseIf (IsDate(item_x_text) And IsDate(item_y_text)) Then
                 Return Date.Parse(item_y_text).CompareTo(Date.Parse(item_x_text))
             Else
