@@ -63,7 +63,7 @@ Partial Class EditRecurringEventForm
         Me.OnlyThisEventButton.Size = New System.Drawing.Size(379, 44)
         Me.OnlyThisEventButton.TabIndex = 17
         Me.OnlyThisEventButton.Text = "Only this event"
-        Me.HoverTips.SetToolTip(Me.OnlyThisEventButton, "1")
+        Me.HoverTips.SetToolTip(Me.OnlyThisEventButton, "All other events in the series will remain the same.")
         Me.OnlyThisEventButton.UseVisualStyleBackColor = True
         '
         'FollowingEventsButton
@@ -74,7 +74,7 @@ Partial Class EditRecurringEventForm
         Me.FollowingEventsButton.Size = New System.Drawing.Size(379, 44)
         Me.FollowingEventsButton.TabIndex = 18
         Me.FollowingEventsButton.Text = "Following events"
-        Me.HoverTips.SetToolTip(Me.FollowingEventsButton, "2")
+        Me.HoverTips.SetToolTip(Me.FollowingEventsButton, "This and all the following events will be changed")
         Me.FollowingEventsButton.UseVisualStyleBackColor = True
         '
         'AllEventsButton
