@@ -12,8 +12,8 @@ Module FontTagConverter
 
         ' String.Replace ignores Option Compare Text, so upper-case tag names are lowered first
         ' for the later Replace calls to match.
-        html = html.Replace("<FONT ", "<span ")
-        html = html.Replace("</FONT>", "</span>")
+        html = Replace(html, "<FONT ", "<span ", 1, -1, CompareMethod.Text)
+        html = Replace(html, "</FONT>", "</span>", 1, -1, CompareMethod.Text)
         html = html.Replace("<SPAN ", "<span ")
         html = html.Replace("</SPAN>", "</span>")
         html = html.Replace("<A ", "<a ")
@@ -23,6 +23,7 @@ Module FontTagConverter
             i1 = InStr(i1, html, "<span ", CompareMethod.Text)
             If i1 = 0 Then Exit Do
             i2 = InStr(i1, html, ">", CompareMethod.Text)
+            If i2 = 0 Then Exit Do
             ' InStr is 1-based and Substring 0-based, so st is the tag without its angle brackets:
             ' "<span size=3>" gives i1 1, i2 13, st "span size=3".
             Dim st As String = html.Substring(i1, i2 - i1 - 1)
@@ -47,7 +48,7 @@ Module FontTagConverter
                 If i > 0 Then    ' only first is considered
                     x2 = ReadAttributeValue(st.Substring(i + s.Length - 1), i)
                     ' Legacy sizes 1 to 7 map to points, 3 giving 12pt.
-                    If atts(q) = "size" Then x2 = CStr(Choose(CInt(x2), "8", "10", "12", "14", "18", "24", "36")) + "pt"
+                    If atts(q) = "size" Then x2 = CStr(Choose(Math.Max(1, Math.Min(7, CInt(x2) + If(x2.StartsWith("+") OrElse x2.StartsWith("-"), 3, 0))), "8", "10", "12", "14", "18", "24", "36")) + "pt"
                     x1 += styles(q) + ": " + x2 + ";"
                 End If
             Next
@@ -66,6 +67,8 @@ Module FontTagConverter
                 ' Every copy of this opening tag is removed, so the next search finds a different
                 ' link.
                 html = html.Replace("<" + html.Substring(linkStart, i - linkStart - 1) + ">", "")
+            Else
+                Exit Do
             End If
         Loop
         html = html.Replace("</a>", "")
