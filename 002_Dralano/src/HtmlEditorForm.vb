@@ -129,6 +129,11 @@ Public Class HtmlEditorForm
             BodyHtml = BodyHtml.Replace(vbCrLf, "").Replace("<P>", "").Replace("<p>", "").Replace("</P>", "<br />").Replace("</p>", "<br />")
             EditorBrowser.Document.Body.InnerHtml = BodyHtml
         Catch ex As Exception
+            ' The stored body could not be shown, so the form closes without saving anything.
+            MessageBox.Show(ex.Message, Application.ProductName)
+            Me.DialogResult = Windows.Forms.DialogResult.Cancel
+            Me.Close()
+            Exit Sub
         End Try
 
         ' The baseline is read back from the browser rather than taken from BodyHtml, so the
