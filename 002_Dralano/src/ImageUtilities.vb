@@ -63,27 +63,28 @@ Module ImageUtilities
             Dim yj As Integer
             Dim wx As Integer
             Dim wy As Integer
-            ' The image is centred on the l-by-l canvas. The two w\2 bands beside it are painted
+            ' The image is centred on the l-by-l canvas. The two bands beside it are painted
             ' white, as a new bitmap is transparent and JPEG stores no transparency.
             If source.Width > source.Height Then
                 xi = 0
                 yi = w \ 2
                 xj = 0
-                yj = l - w \ 2
+                yj = l - (w - w \ 2)
                 wx = l
-                wy = w \ 2
+                wy = w - w \ 2
             Else
                 xi = w \ 2
                 yi = 0
-                xj = l - w \ 2
+                xj = l - (w - w \ 2)
                 yj = 0
-                wx = w \ 2
+                wx = w - w \ 2
                 wy = l
             End If
-            g.DrawImage(source, xi, yi, source.Width, source.Height)
             Dim cb = New SolidBrush(Color.White)
             g.FillRectangle(cb, 0, 0, wx, wy)
             g.FillRectangle(cb, xj, yj, wx, wy)
+            g.DrawImage(source, xi, yi, source.Width, source.Height)
+            cb.Dispose()
             g.Dispose()
             Dim thumbnail As Image = bi.GetThumbnailImage(ThumbnailWidth, ThumbnailHeight, Function() False, IntPtr.Zero)
             Dim stream As MemoryStream = New MemoryStream()
@@ -93,7 +94,11 @@ Module ImageUtilities
             Dim jpegImage As Image = System.Drawing.Image.FromStream(stream)
             source.Dispose()
             bi.Dispose()
-            Return ImageToBase64(jpegImage)
+            result = ImageToBase64(jpegImage)
+            jpegImage.Dispose()
+            stream.Dispose()
+            thumbnail.Dispose()
+            Return result
         Catch ex As Exception
 
         End Try
@@ -109,7 +114,10 @@ Module ImageUtilities
 
     Public Function Base64ToBitmap(ByVal base64 As String) As Bitmap
         Dim stream As New MemoryStream(Convert.FromBase64String(base64))
-        Dim bitmap As Bitmap = New Bitmap(stream)
+        Dim bitmap As Bitmap
+        Using loaded As New Bitmap(stream)
+            bitmap = New Bitmap(loaded)
+        End Using
         stream.Close()
         stream = Nothing
         Return bitmap
