@@ -815,7 +815,7 @@ EXITTRY:
         Dim myReq As HttpWebRequest = CType(WebRequest.Create(url), HttpWebRequest)
         myReq.AllowAutoRedirect = False
         myReq.ContentType = "application/x-www-form-urlencoded"
-        myReq.ContentLength = postData.Length
+        myReq.ContentLength = System.Text.Encoding.UTF8.GetByteCount(postData)
         myReq.Method = "POST"
         myReq.KeepAlive = True
         Dim myResp As HttpWebResponse
@@ -828,6 +828,8 @@ EXITTRY:
         Dim myDataStream As IO.Stream = myResp.GetResponseStream
         Dim myStreamReader As New IO.StreamReader(myDataStream)
         Dim responseString As String = myStreamReader.ReadToEnd()
+        myStreamReader.Close()
+        myResp.Close()
         Console.WriteLine(responseString)
         Return responseString
 
@@ -955,14 +957,14 @@ EXITTRY:
         ExportImportDatabase = ""
         AppConfig.IsClosing = False
         If AppSettings.c3440 = "" Then Exit Function
-        If My.Computer.Network.IsAvailable = False Then Exit Function
+        If My.Computer.Network.IsAvailable = False Then My.Forms.MainForm.RefreshTimer.Start() : Exit Function
 
         showMessages = showUi
 
 loopagain:
         Select Case StartSync()
             Case 9, 10
-                Exit Function
+                My.Forms.MainForm.RefreshTimer.Start() : Exit Function
             Case 0
             Case 1
                 fullSync = True
@@ -972,13 +974,13 @@ loopagain:
 
             Case 3
                 If showUi Then MessageBox.Show(Localization.GetText("w2521", ""))
-                Exit Function
+                My.Forms.MainForm.RefreshTimer.Start() : Exit Function
             Case 5
-                MessageBox.Show(Localization.GetText("w2148", ""))
+                If MessageBox.Show(Localization.GetText("w2148", ""), "", MessageBoxButtons.RetryCancel) = Windows.Forms.DialogResult.Cancel Then My.Forms.MainForm.RefreshTimer.Start() : Exit Function
                 Threading.Thread.Sleep(300)
                 GoTo loopagain
             Case 6
-                MessageBox.Show(Localization.GetText("w2528", ""))
+                If MessageBox.Show(Localization.GetText("w2528", ""), "", MessageBoxButtons.RetryCancel) = Windows.Forms.DialogResult.Cancel Then My.Forms.MainForm.RefreshTimer.Start() : Exit Function
                 Threading.Thread.Sleep(300)
                 GoTo loopagain
             Case Else
@@ -1049,7 +1051,7 @@ loopagain:
                           ": " & IIf(nMin > 0, nMin.ToString & " " & Localization.GetText("w2799", ""), "").ToString &
                           nSec.ToString & " " & Localization.GetText("w0227", "") & ". " &
                           Localization.GetText("w2876", "") & "?",
-                          MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then Exit Function
+                          MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then My.Forms.MainForm.RefreshTimer.Start() : Exit Function
 
             End If
         End If
@@ -1131,14 +1133,14 @@ loopagain:
                     cPayloads(fileNew) = EncryptPayload(sk, System.Text.Encoding.UTF8.GetBytes(sbData.ToString), "Base64")
                     nPart = nPart + Len(cPayloads(fileNew))
                     If nPart > 6000000 Or fileNew + 1 >= stepnum Or rowCount = cDT.Rows.Count Then
-                        cLastBatch = SendBlock(i, rowCount, nRec, nPart, fullSync, cKex, fileNew, nLastID, syncStamp, cMid, exportedCount, cPayloads, cIds, cRecArray)
+                        cLastBatch = SendBlock(i, rowCount, cDT.Rows.Count, nPart, fullSync, cKex, fileNew, nLastID, syncStamp, cMid, exportedCount, cPayloads, cIds, cRecArray)
                     End If
                 Else
                     DateHelper.Logg.Log("    integrity check failed " & rec("a").ToString)
                     If rowCount = cDT.Rows.Count Then
                         If cPayloads IsNot Nothing Then
                             If cPayloads.Length > 0 Then
-                                cLastBatch = SendBlock(i, rowCount, nRec, nPart, fullSync, cKex, fileNew, nLastID, syncStamp, cMid, exportedCount, cPayloads, cIds, cRecArray)
+                                cLastBatch = SendBlock(i, rowCount, cDT.Rows.Count, nPart, fullSync, cKex, fileNew, nLastID, syncStamp, cMid, exportedCount, cPayloads, cIds, cRecArray)
                             End If
                         End If
                     End If
@@ -1186,7 +1188,7 @@ loopagain:
                 Dim uDec As String = System.Text.Encoding.UTF8.GetString(System.Convert.FromBase64String(hashText))
                 Dim cBody As String = Mid(cLastBatch, partPos)
                 If CryptoSysPKI.Hash.HexFromBytes(System.Text.Encoding.UTF8.GetBytes(cBody), CryptoSysPKI.HashAlgorithm.Md5) <> uDec Then
-                    Exit Function
+                    My.Forms.MainForm.RefreshTimer.Start() : Exit Function
                 End If
                 cBody = cBody.Replace("-", "+").Replace("_", "/")
                 Dim records() As String = cBody.Split("@"c)
