@@ -22,7 +22,7 @@ Public Class ListViewEx
         'A double-click with either the left or the right mouse button
         'raises the DoubleClick event.
 
-        If (m.Msg = WM_LBUTTONDBLCLK OrElse m.Msg = WM_RBUTTONDBLCLK) Then
+        If (m.Msg = WM_RBUTTONDBLCLK) Then
             MyBase.OnDoubleClick(EventArgs.Empty)
         End If
 
