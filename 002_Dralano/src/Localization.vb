@@ -19,13 +19,13 @@ Module Localization
 
     Public Function GetText(ByVal sCode As String, Optional ByVal defaultText As String = "") As String
         Dim ret As String = ""
-        ResourceManager = System.Resources.ResourceManager.CreateFileBasedResourceManager("resource", System.Windows.Forms.Application.StartupPath, Nothing)
+        ResourceManager = System.Resources.ResourceManager.CreateFileBasedResourceManager("resource", IO.Path.Combine(CStr(Application.StartupPath), "Resources"), Nothing)
         Try
             ' Throws when the culture in AppSettings.Language is invalid, or when GetString
             ' returns Nothing and .Replace runs on it; either way the default text is used.
             ret = ResourceManager.GetString(sCode, New System.Globalization.CultureInfo(AppSettings.Language)).Replace("[\n]", vbCrLf).Replace("[]", vbCrLf)
         Catch ex As Exception
-            ret = defaultText.Replace("[]", "\n")
+            ret = defaultText.Replace("[]", vbCrLf)
         End Try
         ' An empty result, from the default or the resource itself, falls back to the English
         ' text.
