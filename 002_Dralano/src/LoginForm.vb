@@ -132,6 +132,7 @@ Public Class LoginForm
                 End If
             Next
         Catch ex As Exception
+            AppConfig.ShowFatalError("p2-96")
         End Try
         If UserComboBox.Items.Count > 0 Then
             UserComboBox.ValueMember = "Key"
@@ -238,9 +239,9 @@ Public Class LoginForm
                         End If
                     End If
                 End If
-                ' The confirm text is compared untrimmed against the trimmed passphrase, so any
-                ' leading or trailing spaces in the confirm box cause a mismatch.
-                If vp <> ConfirmBox.Text Then '
+                ' The confirm text is trimmed the same way as the passphrase before comparing, so
+                ' leading or trailing spaces in both boxes do not cause a mismatch.
+                If vp <> ConfirmBox.Text.Trim Then '
                     If MsgBox(Localization.GetText("w2730", ""), MsgBoxStyle.RetryCancel) = MsgBoxResult.Retry Then
                         PasswordBox.Text = "" '                                   confirm pw
                         ConfirmBox.Text = ""
