@@ -508,7 +508,7 @@ Partial Public Class MainForm
         ElseIf Not AppSettings.DataFolder = "" AndAlso Directory.Exists(AppSettings.DataFolder) Then
             v = AppSettings.DataFolder & "\".Replace("\\", "\")
         Else
-            v = System.Environment.GetFolderPath(Environment.SpecialFolder.Personal)
+            v = System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\"
         End If
         ' String.Replace is case-sensitive, unlike the Option Compare Text comparisons elsewhere.
         ' Stripping an existing \Dralano\ before appending one makes D:\Data\ and
