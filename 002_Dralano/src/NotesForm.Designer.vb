@@ -366,7 +366,7 @@ Partial Class NotesForm
         Me.tlpDetailTop.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
         Me.tlpDetailTop.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
         Me.tlpDetailTop.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 71.0!))
-        Me.tlpDetailTop.Controls.Add(Me.ArchiveButton, 0, 0)
+        Me.tlpDetailTop.Controls.Add(Me.ArchiveButton, 1, 0)
         Me.tlpDetailTop.Controls.Add(Me.AddButton, 3, 0)
         Me.tlpDetailTop.Controls.Add(Me.EditButton, 2, 0)
         Me.tlpDetailTop.Controls.Add(Me.DeleteButton, 0, 0)
