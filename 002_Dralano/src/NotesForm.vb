@@ -189,9 +189,10 @@ Public Class NotesForm
             Exit Sub
         End If
 
-        ' Cancelling the input box returns an empty title, and EditNote then returns without
+        ' Cancelling the input box returns an empty title, and the sub then returns without
         ' opening the editor.
         Dim newTitle As String = InputBox(Localization.GetText("w0301", ""), Localization.GetText("w0391", ""))
+        If newTitle = "" Then Exit Sub
         _note = New CipherHelper.NoteRecord()
         EditNote(0, newTitle)
     End Sub
@@ -360,7 +361,7 @@ Public Class NotesForm
 
         Dim selected As ListViewItem = bList.SelectedItems(0)
 
-        If Not CipherHelper.CanWrite(11, selected.SubItems(0).Tag, False) Then Exit Sub
+        If Not CipherHelper.CanWrite(ModuleId, selected.SubItems(0).Tag, False) Then Exit Sub
 
         Dim index As Integer = bList.Items.IndexOf(selected)
 
@@ -447,11 +448,10 @@ Public Class NotesForm
                 If Not ((.Document) Is Nothing) Then
                     Try
                         ' Erase all highlights if any
-                        .Document.Body.InnerHtml = Replace(.Document.Body.InnerHtml, "<span style=""background-color: #44AA44"">", "")
-                        .Document.Body.InnerHtml = Replace(.Document.Body.InnerHtml, "</span>", "")
+                        .Document.Body.InnerHtml = System.Text.RegularExpressions.Regex.Replace(.Document.Body.InnerHtml, "<span style=""background-color: #44AA44"">([^<]*)</span>", "$1", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
 
                         ' Highlight search string
-                        .Document.Body.InnerHtml = Replace(.Document.Body.InnerHtml, searchText, "<span style=""background-color: #44AA44"">" & searchText & "</span>")
+                        .Document.Body.InnerHtml = HighlightText(.Document.Body.InnerHtml, searchText)
                     Catch ex As Exception
                     End Try
                 End If
@@ -460,6 +460,17 @@ Public Class NotesForm
 
         FindButton.Enabled = True
     End Sub
+
+    Private Shared Function HighlightText(html As String, searchText As String) As String
+        Dim parts() As String = System.Text.RegularExpressions.Regex.Split(html, "(<[^>]*>|&[#\w]+;)")
+        Dim pattern As String = System.Text.RegularExpressions.Regex.Escape(searchText)
+        For i As Integer = 0 To parts.Length - 1
+            If Not (parts(i).StartsWith("<") OrElse parts(i).StartsWith("&")) Then
+                parts(i) = System.Text.RegularExpressions.Regex.Replace(parts(i), pattern, "<span style=""background-color: #44AA44"">$0</span>", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+            End If
+        Next
+        Return String.Join("", parts)
+    End Function
 
     Private Sub NoteList_DoubleClick(sender As Object, e As EventArgs) Handles NoteList.DoubleClick
         EditButton_Click(Me, New EventArgs())
@@ -539,6 +550,9 @@ Public Class NotesForm
                         Catch ex As Exception
                             CategoryCombo.SelectedIndex = 0
                         End Try
+                    Else
+                        TitleTextBox.Text = ""
+                        NoteBrowser.DocumentText = ""
                     End If
                     HeaderToolTable.Enabled = True
 

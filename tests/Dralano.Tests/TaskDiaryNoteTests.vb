@@ -102,6 +102,22 @@ Public Class TaskDiaryNoteTests
         Assert.Contains("color: Red;", html)
         Assert.Equal(3, Text.RegularExpressions.Regex.Matches(html, "<span ").Count)
         Assert.Equal(3, Text.RegularExpressions.Regex.Matches(html, "</span>").Count)
+        ' Add again with the title question cancelled: the note shown stays loaded, so Edit opens its text.
+        Dim edited As String = Nothing
+        UiHarness.Respond = Function(dialog)
+                                If TypeOf dialog Is HtmlEditorForm Then
+                                    edited = DirectCast(dialog, HtmlEditorForm).BodyHtml
+                                    dialog.Close()
+                                    Return True
+                                End If
+                                Return ClickButton(dialog, "Cancel")
+                            End Function
+        OnUiThread(Sub()
+                       Dim notes = Global.Dralano.My.MyProject.Forms.NotesForm
+                       notes.AddButton.PerformClick()
+                       notes.EditButton.PerformClick()
+                   End Sub)
+        Assert.Contains("color: Red;", edited)
     End Sub
 
     Private Shared Function ClickButton(dialog As Form, text As String) As Boolean
