@@ -78,6 +78,7 @@ Public Class PassphraseDialog
             btnCancel_Click(Nothing, Nothing)
             Exit Sub
         End If
+        If Not btnOk.Enabled Then Exit Sub
         If chkCheckStrength.Checked Then
             Dim xPw1$ = Trim(txtPassphrase.Text)
             If Not DateHelper.CheckPasswordRules(xPw1, MinLength, 1, 2, 2, 1) Then
@@ -115,7 +116,7 @@ Public Class PassphraseDialog
                         firstEntry = ""
                         DialogResult = DialogResult.Cancel
                         Me.Close()
-                        End
+                        Exit Sub
                     Else
                         txtPassphrase.Text = ""
                         Exit Sub
