@@ -178,9 +178,9 @@ Public Class SecureRandomSource
     Function NextRandomInt() As Integer
         Dim bytes(3) As Byte
 
-        Dim rng As New System.Security.Cryptography.RNGCryptoServiceProvider
-
-        rng.GetBytes(bytes)
+        Using rng As New System.Security.Cryptography.RNGCryptoServiceProvider
+            rng.GetBytes(bytes)
+        End Using
 
         Dim value As Integer = BitConverter.ToInt32(bytes, 0)
         Return value
