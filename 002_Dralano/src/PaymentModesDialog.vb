@@ -62,6 +62,7 @@ Public Class PaymentModesDialog
                     ' Leaves RecordId at the matching row, so Save updates that row.
                     Exit For
                 End If
+                RecordId = 0
 
             Next
         End With
@@ -117,7 +118,7 @@ Public Class PaymentModesDialog
             End If
             sOldTitle = .SelectedItems.Item(0).Text
             sTitle = InputBox(Localization.GetText("w0434", "") & ":", Localization.GetText("w0469", ""), sOldTitle)
-            If sTitle <> "" And sTitle <> sOldTitle Then
+            If sTitle <> "" And Not String.Equals(sTitle, sOldTitle, StringComparison.Ordinal) Then
                 .SelectedItems.Item(0).Text = sTitle
             End If
         End With
