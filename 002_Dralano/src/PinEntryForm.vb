@@ -37,8 +37,8 @@ Public Class PinEntryForm
 	End Sub
 
 	Private Sub PinTextBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles PinTextBox.KeyPress
-		' Chr(0) discards the key, so only characters IsNumeric accepts reach the box.
-		If Not IsNumeric(e.KeyChar) Then e.KeyChar = Chr(0)
+		' Chr(0) discards the key, so only characters IsNumeric accepts, and Backspace, reach the box.
+		If Not IsNumeric(e.KeyChar) AndAlso e.KeyChar <> ControlChars.Back Then e.KeyChar = Chr(0)
 	End Sub
 
 End Class
