@@ -32,6 +32,8 @@ Public Class ProhibitionSignForm
         ' The 40-pixel pen straddles the disc edge, half inside and half outside.
         e.Graphics.DrawArc(blackPen, cx - (2 + dif / 2), cy - (2 + dif1 - dif / 2), 2 * rad - 10, 2 * rad - 10, 0, 360)
         e.Graphics.DrawLine(blackPen, CSng(Me.Width / 2 - rad * Math.Sin(45) + cx * 0.75), CSng(Me.Height / 2 + rad * Math.Sin(45) - cy * 0.75), CSng(Me.Width / 2 + rad * Math.Sin(45) - cx * 0.75), CSng(Me.Height / 2 - rad * Math.Sin(45) + cy * 0.75))
+        blackPen.Dispose()
+        blackPen1.Dispose()
     End Sub
 
     Private Sub ProhibitionSignForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
