@@ -92,8 +92,8 @@ Public Class SensitivityPicker
                     ' With designer sizes this is 32 + 38 = 70.
                     Me.Width = CrownRadio.Width + spacing
                 Case Else
-                    CrownRadio.Visible = False
-                    UsersRadio.Visible = False
+                    CrownRadio.Visible = AppSettings.c1869
+                    UsersRadio.Visible = AppSettings.c1869
                     If AppSettings.c1869 = False Then
                         Me.Width = EyeRadio.Left + spacing + CrossedEyeRadio.Width
                     Else
