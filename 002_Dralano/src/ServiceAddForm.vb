@@ -48,10 +48,17 @@ Public Class ServiceAddForm
 
     End Sub
     Private _lastMousePosition As Point
+    Private _needsRefill As Boolean = True
+
+    Private Sub ServiceAddForm_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+        If Not Me.Visible Then _needsRefill = True
+    End Sub
 
     Private Sub ServiceAddForm_Activated(sender As Object, e As EventArgs) Handles Me.Activated
-        ' The fields are refilled from the public values each time the form is activated, so edits
-        ' that were not confirmed are overwritten.
+        ' The fields are refilled from the public values on the first activation after the form is
+        ' shown, so edits that were not confirmed are overwritten when it is shown again.
+        If Not _needsRefill Then Exit Sub
+        _needsRefill = False
         DetailsPanel.Visible = (_selectedItemId <> 0)
         DatePicker.Value = _serviceDate
         SelectTextBox.Text = _selectionText
