@@ -44,6 +44,7 @@ Public Class ServicePriceForm
     ''' Receive focus
     ''' </summary>
     Private Sub ServicePriceForm_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
+        If ConfirmPanel.Visible Then Exit Sub
         suppressSelection = True
         ServiceListView.SelectedItems.Clear()
         suppressSelection = False
@@ -172,7 +173,7 @@ Public Class ServicePriceForm
 
         ' The name must not match an item that belongs to another record. A record being edited
         ' may keep its own name.
-        Dim itm As ListViewItem = ServiceListView.FindItemWithText(NameTextBox.Text)
+        Dim itm As ListViewItem = If(ServiceListView.Items.Count = 0, Nothing, ServiceListView.FindItemWithText(NameTextBox.Text, False, 0, False))
         If Not (itm Is Nothing) Then
             If recordId <> CType(itm.Tag, ULong) Then
                 s = Localization.GetText("w4568", "")
@@ -201,14 +202,18 @@ Public Class ServicePriceForm
 
         If Not newRec Then
             If ServiceListView.SelectedIndices.Count = 0 Then
+                itm = Nothing
                 For n As Integer = 0 To ServiceListView.Items.Count - 1
                     If recordId = CType(ServiceListView.Items(n).Tag, ULong) Then
                         itm = ServiceListView.Items(n)
                         Exit For
                     End If
                 Next
-                If ServiceListView.SelectedIndices.Count = 0 Then
+                If itm Is Nothing Then
                     newRec = True
+                Else
+                    itm.Text = NameTextBox.Text
+                    itm.SubItems(1).Text = Format(CDec(PriceTextBox.Text), "0.00")
                 End If
             Else
                 If ServiceListView.SelectedIndices.Count > 0 Then
@@ -333,7 +338,7 @@ Public Class ServicePriceForm
             Case Else
                 ServiceListView.Items(ServiceListView.Items.Count - 1).Selected = True
         End Select
-        SetMode(0)
+        If ServiceListView.SelectedIndices.Count = 0 Then SetMode(0)
     End Sub
 
 
