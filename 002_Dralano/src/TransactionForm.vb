@@ -486,7 +486,7 @@ THEEND:
                 Try
                     Clipboard.SetText(AmountTextBox.Text)
                 Catch ex As Exception
-                    Clipboard.SetText("")
+                    Clipboard.Clear()
                 End Try
             End If
         End If
@@ -561,7 +561,7 @@ THEEND:
         PartnerTextBox.Text = PartnerName
 
         ' The chosen contact category is written back only when it differs from the stored one.
-        If CType(lc_sSTK, Integer) <> lc_frm.SelectedCategoryId Then _
+        If Not IsNumeric(lc_sSTK) OrElse CType(lc_sSTK, Integer) <> lc_frm.SelectedCategoryId Then _
             SettingsStore.SetValue("CatOfficeContacts", lc_frm.SelectedCategoryId.ToString, AppSettings.UserSection, False)
 
         lc_frm.Hide()
