@@ -1,5 +1,5 @@
 ' Stand-in for the exchange-rate sources the budget reads (AppConfig keys 310-312 and the ETH
-' fallback in BudgetForm.2.vb; My.Settings.rates_url points them here): the ECB daily XML, the
+' fallback in BudgetForm.Rates.vb; My.Settings.rates_url points them here): the ECB daily XML, the
 ' two plain-number answers (/tobtc, /toeth) and the JSON widget, served in the same formats from
 ' a data file the run provides (read again at each request; see rates.txt beside this file).
 ' Usage: mono Rates.exe [data file] [port]   (defaults rates.txt beside the exe, 18092; 127.0.0.1 only)

@@ -1,6 +1,70 @@
 Partial Class MainForm
     Inherits System.Windows.Forms.Form
 
+    Friend WithEvents OpenMenuItem As ToolStripMenuItem
+    Friend WithEvents SaveMenuItem As ToolStripMenuItem
+    Friend WithEvents HelpMenuItem3 As ToolStripMenuItem
+    Friend WithEvents AboutMenuItem2 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As ToolStripSeparator
+    Friend WithEvents PrintMenuItem As ToolStripMenuItem
+    Friend WithEvents PrintPreviewMenuItem As ToolStripMenuItem
+    Friend WithEvents RefreshButton As ToolStripButton
+    Friend WithEvents HintToolTip As ToolTip
+    Friend WithEvents StatusLabel2 As ToolStripStatusLabel
+    Friend WithEvents StatusBar As StatusStrip
+    Friend WithEvents NewButton As ToolStripButton
+    Friend WithEvents SaveButton As ToolStripButton
+    Friend WithEvents MainToolStrip As ToolStrip
+    Friend WithEvents OpenButton As ToolStripButton
+    Friend WithEvents PrintButton As ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents FileMenu As ToolStripMenuItem
+    Friend WithEvents EditMenu As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As ToolStripSeparator
+    Friend WithEvents UndoMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As ToolStripSeparator
+    Friend WithEvents CutMenuItem2 As ToolStripMenuItem
+    Friend WithEvents CopyMenuItem As ToolStripMenuItem
+    Friend WithEvents PasteMenuItem As ToolStripMenuItem
+    Friend WithEvents SelectAllMenuItem2 As ToolStripMenuItem
+    Friend WithEvents FindMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As ToolStripSeparator
+    Friend WithEvents ReplaceMenuItem As ToolStripMenuItem
+    Friend WithEvents MainMenuStrip As MenuStrip
+    Friend WithEvents ViewMenu As ToolStripMenuItem
+    Friend WithEvents ToolsMenu As ToolStripMenuItem
+    Friend WithEvents OptionsMenuItem3 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As ToolStripSeparator
+    Friend WithEvents WindowMenuItem As ToolStripMenuItem
+    Friend WithEvents HelpTopicsMenuItem As ToolStripMenuItem
+    Friend WithEvents CheckForUpdatesMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As ToolStripSeparator
+    Friend WithEvents ExitMenuItem As ToolStripMenuItem
+    Friend WithEvents RecentFilesMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuToggle As ToolStripMenuItem
+    Friend WithEvents LanguageMenuItem2 As ToolStripMenuItem
+    Friend WithEvents ExportMenuItem As ToolStripMenuItem
+    Friend WithEvents MainToolStrip2 As ToolStrip
+    Friend WithEvents FeatureToolButton12 As ToolStripButton
+    Friend WithEvents FeatureToolButton15 As ToolStripButton
+    Friend WithEvents HighlightToggleButton As ToolStripButton
+    Friend WithEvents BoldButton As ToolStripButton
+    Friend WithEvents FeatureToolButton13 As ToolStripButton
+    Friend WithEvents FeatureToolButton16 As ToolStripButton
+    Friend WithEvents AlignLeftButton As ToolStripButton
+    Friend WithEvents FontLabel As ToolStripLabel
+    Friend WithEvents CategoryCombo As ToolStripComboBox
+    Friend WithEvents AlignCenterButton As ToolStripButton
+    Friend WithEvents AlignRightButton As ToolStripButton
+    Friend WithEvents BulletButton As ToolStripButton
+    Friend WithEvents EditButton As ToolStripButton
+    Friend WithEvents StatusMessageLabel As ToolStripLabel
+    Friend WithEvents LockButton As ToolStripButton
+    Friend WithEvents ExtraToolButton As ToolStripButton
+    Friend WithEvents ContentsMenuItem As ToolStripMenuItem
+    Friend WithEvents IndexMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As ToolStripSeparator
+    Friend WithEvents FooterSeparator As ToolStripSeparator
     Friend WithEvents HelpMenuItem2 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents StatusLabel3 As System.Windows.Forms.ToolStripLabel
     Friend WithEvents ModeButtonA As System.Windows.Forms.ToolStripButton

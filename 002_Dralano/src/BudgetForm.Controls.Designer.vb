@@ -1,6 +1,69 @@
 Partial Class BudgetForm
     Inherits System.Windows.Forms.Form
 
+    Friend WithEvents MainTabControl As TabControl
+    Friend WithEvents GeneralTabPage As TabPage
+    Friend WithEvents panB_middle As Panel
+    Friend WithEvents LeftListBox As ListBox
+    Friend WithEvents RightListBox As ListBox
+    Friend WithEvents FileListView As ListView
+    Friend WithEvents id As ColumnHeader
+    Friend WithEvents SizeColumnHeader As ColumnHeader
+    Friend WithEvents TypeColumnHeader As ColumnHeader
+    Friend WithEvents DateColumnHeader As ColumnHeader
+    Friend WithEvents StatusColumnHeader As ColumnHeader
+    Friend WithEvents PathColumnHeader As ColumnHeader
+    Friend WithEvents NotesColumnHeader As ColumnHeader
+    Friend WithEvents OwnerColumnHeader As ColumnHeader
+    Friend WithEvents SourceColumnHeader As ColumnHeader
+    Protected Friend WithEvents TargetColumnHeader As ColumnHeader
+    Friend WithEvents panA_down As Panel
+    Friend WithEvents ButtonTableLayout As TableLayoutPanel
+    Friend WithEvents TitleLabel As Label
+    Friend WithEvents HintLabel As Label
+    Friend WithEvents panA_up As Panel
+    Friend WithEvents HeaderLabel As Label
+    Friend WithEvents FooterLabel As Label
+    Friend WithEvents ApplyButton As Button
+    Friend WithEvents CancelButton2 As Button
+    Friend WithEvents OkButton As Button
+    Friend WithEvents CurrencySource As ComboBox
+    Friend WithEvents OptionsGroupBox As GroupBox
+    Friend WithEvents EnableCheckBox As CheckBox
+    Friend WithEvents VerboseCheckBox As CheckBox
+    Friend WithEvents LogoPictureBox As PictureBox
+    Friend WithEvents AdvancedTabPage As TabPage
+    Friend WithEvents HistoryListView As ListView
+    Friend WithEvents HashColumnHeader As ColumnHeader
+    Friend WithEvents ChecksumColumnHeader As ColumnHeader
+    Friend WithEvents LengthColumnHeader As ColumnHeader
+    Friend WithEvents OffsetColumnHeader As ColumnHeader
+    Friend WithEvents ModeColumnHeader As ColumnHeader
+    Friend WithEvents FlagsColumnHeader As ColumnHeader
+    Friend WithEvents CountColumnHeader As ColumnHeader
+    Friend WithEvents ValueColumnHeader As ColumnHeader
+    Friend WithEvents KeyColumnHeader As ColumnHeader
+    Friend WithEvents LabelColumnHeader As ColumnHeader
+    Friend WithEvents panB_up As Panel
+    Friend WithEvents HeaderPanel As TableLayoutPanel
+    Friend WithEvents StatusLabel As Label
+    Friend WithEvents DescriptionLabel As Label
+    Friend WithEvents ValueLabel As Label
+    Friend WithEvents ContentPanel As Panel
+    Friend WithEvents optP0 As RadioButton
+    Friend WithEvents FastRadioButton As RadioButton
+    Friend WithEvents BalancedRadioButton As RadioButton
+    Friend WithEvents FirstRadio As RadioButton
+    Friend WithEvents MinimalRadioButton As RadioButton
+    Friend WithEvents optP12 As RadioButton
+    Friend WithEvents optP11 As RadioButton
+    Friend WithEvents optP10 As RadioButton
+    Friend WithEvents optP9 As RadioButton
+    Friend WithEvents optP34 As RadioButton
+    Friend WithEvents optP33 As RadioButton
+    Friend WithEvents MaximalRadioButton As RadioButton
+    Friend WithEvents optP32 As RadioButton
+    Friend WithEvents optP31 As RadioButton
     Friend WithEvents OptionP9 As System.Windows.Forms.RadioButton
     Friend WithEvents optP8 As System.Windows.Forms.RadioButton
     Friend WithEvents optP7 As System.Windows.Forms.RadioButton
