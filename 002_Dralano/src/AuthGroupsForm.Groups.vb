@@ -348,7 +348,7 @@ Partial Public Class AuthGroupsForm
         Dim hashOffset As Integer = 17
 
         ' Calculate hash for the meta data key
-        Dim metaKey As Byte() = crypt.ComputeHash(Encoding.ASCII.GetBytes(_guardianId.ToString & _saltPart1.ToString & _elapsedTicks.ToString), z2 + hashOffset, HashAlgorithm.Sha256)
+        Dim metaKey As Byte() = crypt.ComputeHash(Encoding.ASCII.GetBytes(_guardianId.ToString & _databaseId.ToString & _databaseCreated.ToString), z2 + hashOffset, HashAlgorithm.Sha256)
 
         ' Encrypt meta data of new guardian
         z5 = Chr(z2 + 97).ToString & crypt.EncryptSuffixIv(_guardianId.ToString & ChrW(31) & p1 & ChrW(31) & AppSettings.GuardianKind.ToString(), metaKey, "base64")
@@ -370,18 +370,18 @@ Partial Public Class AuthGroupsForm
         Dim crypt As New EncryptionHelper
 
         Dim p0 As String = BuildStateString() ' get serialized version of dictionary
-        ' _filterText holds the last list written, so an unchanged list causes no database write.
-        If p0 <> _filterText Then
+        ' _groupListText holds the last list written, so an unchanged list causes no database write.
+        If p0 <> _groupListText Then
             ' update tt entry of the state record
             Dim rc1 As Int64 = Database.GetTimestamp(0)
             Dim bIV As Byte() = Nothing
-            Dim eid As String = crypt.EncryptWithMetadata(p0, _bytesProcessed, -1, bIV)
-            Dim eck As String = Database.GetRecordHash(_bytesProcessed, rc1, "", "", eid, "", "") ' no monitoring password or ECDSA signature in null vault
+            Dim eid As String = crypt.EncryptWithMetadata(p0, _groupListId, -1, bIV)
+            Dim eck As String = Database.GetRecordHash(_groupListId, rc1, "", "", eid, "", "") ' no monitoring password or ECDSA signature in null vault
             ' rc1 is used both in the record hash and as the stored time, so the two agree.
-            Dim sql As String = "update tt set e=" & rc1 & ",s='" & eid & "',t='" & eck & "' where a=" & _bytesProcessed & ";"
+            Dim sql As String = "update tt set e=" & rc1 & ",s='" & eid & "',t='" & eck & "' where a=" & _groupListId & ";"
             Database.Execute(sql, False, AppSettings.DatabasePath)
             ' This is updated only after the write, so a later call with the same list is skipped.
-            _filterText = p0
+            _groupListText = p0
 
             ' update combobox (tag=key, text=value)
             ' dictionary is serialized having the key and value fields as columns 1 and 2
@@ -394,7 +394,7 @@ Partial Public Class AuthGroupsForm
             ' Second, clear combobox items
             Me.ComboAlgorithm.Items.Clear()
             ' reload combo box
-            Dim s2 As String() = _filterText.Split(New Char() {ChrW(17)})
+            Dim s2 As String() = _groupListText.Split(New Char() {ChrW(17)})
             Dim s1 As String()
 
 
@@ -520,7 +520,7 @@ Partial Public Class AuthGroupsForm
             Dim nre As Integer = 0 ' row number of entry to check
             Dim lre As Int64 = 0 ' record id
             Dim s1 As String = "" ' meta data
-            Dim salt As String = _saltPart1.ToString & _elapsedTicks.ToString()
+            Dim salt As String = _databaseId.ToString & _databaseCreated.ToString()
             Dim p1 As Byte() ' encryption key
 
             Dim crypt As New EncryptionHelper
@@ -726,8 +726,8 @@ Partial Public Class AuthGroupsForm
             encKey = encKey.Substring(2, encKey.Length - 2)
             ' The record hash is computed over the trimmed key, the same value that is saved, with
             ' the same stamp.
-            Dim recHash As String = Database.GetRecordHash(_bytesProcessed, stamp, "", "", "", "", encKey)
-            Dim sql As String = Database.BuildSaveSql("o='" & encKey & "', t='" & recHash & "'", _bytesProcessed, 3, 0, stamp)
+            Dim recHash As String = Database.GetRecordHash(_groupListId, stamp, "", "", "", "", encKey)
+            Dim sql As String = Database.BuildSaveSql("o='" & encKey & "', t='" & recHash & "'", _groupListId, 3, 0, stamp)
             Database.Execute(sql, True, AppSettings.DatabasePath)
         End If
     End Sub

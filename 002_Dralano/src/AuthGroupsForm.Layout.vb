@@ -251,8 +251,8 @@ Partial Public Class AuthGroupsForm
         ' At least one row is expected. With an empty result, CKr is Nothing and reading "a"
         ' throws.
         Dim CKr As DataRow = Database.QueryTable(AppConfig.GetQueryByKey("c4504"), "").AsEnumerable().ElementAtOrDefault(0)
-        _saltPart1 = CLng(CKr("a"))
-        _elapsedTicks = CLng(CKr("c"))
+        _databaseId = CLng(CKr("a"))
+        _databaseCreated = CLng(CKr("c"))
 
         LoadItems()
         _keyBytes = DateHelper.DecodeKey(AppSettings.RecordKey)
@@ -285,12 +285,12 @@ Partial Public Class AuthGroupsForm
 
     ''' <summary>
     ''' In edit mode, the list is locked and the grid panel shown. The toolbar appears only outside
-    ''' edit mode and while _bytesRemaining is above 0.
+    ''' edit mode and while _roleId is above 0.
     ''' </summary>
     Private Sub SetReadOnlyMode(ByVal editMode As Boolean)
         _isLoaded = editMode
         PanelList.Enabled = Not editMode
-        PanelToolbar.Visible = (Not editMode) AndAlso _bytesRemaining > 0 : PanelGrid.Visible = editMode
+        PanelToolbar.Visible = (Not editMode) AndAlso _roleId > 0 : PanelGrid.Visible = editMode
         ButtonMoveUp.Visible = Not editMode : TextBoxKey.ReadOnly = Not editMode
         ' The checkbox is usable only while editing with _autoSave set.
         CheckUppercase.Enabled = _autoSave And editMode
@@ -305,7 +305,7 @@ Partial Public Class AuthGroupsForm
         If ExistingList.SelectedItems.Count > 0 Then
             ExistingList.SelectedItems(0).Selected = False
         End If
-        _bytesRemaining = 0 : _outputName = "" : _sourcePath = ""
+        _roleId = 0 : _outputName = "" : _roleName = ""
         TextBoxKey.Text = ""
 
         Dim s As String = ""
@@ -340,13 +340,13 @@ Partial Public Class AuthGroupsForm
                 ' Any failure while decrypting or parsing is reported as a fatal error and the
                 ' form exits.
                 Try
-                    _bytesProcessed = .Item("a")
-                    _filterText = f.DecryptWithMetadata(.Item("s").ToString, 7, _bytesProcessed)
+                    _groupListId = .Item("a")
+                    _groupListText = f.DecryptWithMetadata(.Item("s").ToString, 7, _groupListId)
 
                     ' The decrypted text holds records split by Chr(17). Record 0 must equal the
                     ' installation id, compared case-insensitively under Option Compare Text. A
                     ' mismatch reports a fatal error and exits.
-                    r = _filterText.Split(Chr(17))
+                    r = _groupListText.Split(Chr(17))
                     If r(0) <> AppSettings.c3440 Then
                         AppConfig.ShowFatalError("p3gu-soo")
                         OnExitClicked(Nothing, Nothing)

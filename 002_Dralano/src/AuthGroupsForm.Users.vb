@@ -107,16 +107,16 @@ Partial Public Class AuthGroupsForm
 
         If ExistingList.SelectedItems.Count = 0 Then Return
         _currentRow = ExistingList.SelectedItems(0).Index
-        _targetPath = ExistingList.SelectedItems(0).Tag.ToString
+        _roleRecord = ExistingList.SelectedItems(0).Tag.ToString
 
         '## Get role info 
-        Dim tt As String() = _targetPath.Split(Chr(31))
+        Dim tt As String() = _roleRecord.Split(Chr(31))
         If tt.Length < 4 Then Return
 
 
-        ' _bytesRemaining holds the role id of the selected record; zero means a new, unsaved
+        ' _roleId holds the role id of the selected record; zero means a new, unsaved
         ' record in OnSaveClicked.
-        _bytesRemaining = CULng(tt(0))
+        _roleId = CULng(tt(0))
 
 
         '## Set access level
@@ -133,12 +133,12 @@ Partial Public Class AuthGroupsForm
         End Select
         ' The admin role's group cannot be changed. _autoSave below also disables option A and
         ' hides the add button for it.
-        ComboAlgorithm.Enabled = Not (AppSettings.CurrentUserId = _bytesRemaining)
+        ComboAlgorithm.Enabled = Not (AppSettings.CurrentUserId = _roleId)
 
-        _pageIndex = CInt(tt(2))
-        _sourcePath = tt(3)
+        _roleGroup = CInt(tt(2))
+        _roleName = tt(3)
 
-        _pageCount = CInt(tt(1))
+        _roleFlags = CInt(tt(1))
 
         TextBoxIterations.Text = "" ' Password box
         ' tt(6) and tt(7) may be absent; in that case the Try blocks leave the boxes empty.
@@ -154,17 +154,17 @@ Partial Public Class AuthGroupsForm
             TextBoxSalt.Text = ""
         End Try
 
-        TextBoxKey.Text = _sourcePath
+        TextBoxKey.Text = _roleName
 
         '### Select the group in the list
         Dim i As Integer
         For i = 0 To ComboAlgorithm.Items.Count - 1
-            If ComboAlgorithm.Items(i).key = _pageIndex Then
+            If ComboAlgorithm.Items(i).key = _roleGroup Then
                 ComboAlgorithm.SelectedIndex = i
                 Exit For
             End If
         Next
-        Call ApplyPermissions(_pageIndex)
+        Call ApplyPermissions(_roleGroup)
 
         '## Is role protected from editing
         _autoSave = tt(0) <> AppSettings.CurrentUserId.ToString
@@ -214,13 +214,13 @@ Partial Public Class AuthGroupsForm
         ResetGrid2()
         SetReadOnlyMode(True)
 
-        ' State 0 together with _bytesRemaining = 0 makes OnSaveClicked treat the form as a new
+        ' State 0 together with _roleId = 0 makes OnSaveClicked treat the form as a new
         ' record.
         _passwordState = 0 ''new record has password
-        _bytesRemaining = 0
-        _targetPath = ""
+        _roleId = 0
+        _roleRecord = ""
         _currentRow = -1
-        _pageIndex = 0
+        _roleGroup = 0
 
         PanelFooter.Visible = True
         panEditLeft1.Enabled = True
@@ -253,8 +253,8 @@ Partial Public Class AuthGroupsForm
 
         ' Only the group and the name are compared, so changes to the access level or the other
         ' text boxes close without asking.
-        If (iSel = _pageIndex) _
-        And (TextBoxKey.Text = _sourcePath) Then
+        If (iSel = _roleGroup) _
+        And (TextBoxKey.Text = _roleName) Then
             '# Nothing was changed- so exit
         Else
             If MessageBox.Show(Localization.GetText(64, ""), Application.ProductName, MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.No Then Exit Sub
@@ -262,11 +262,11 @@ Partial Public Class AuthGroupsForm
 
         SetReadOnlyMode(False)
         panEditLeft1.Enabled = False
-        ' After a new record is discarded, _bytesRemaining is 0, so the footer and edit buttons
+        ' After a new record is discarded, _roleId is 0, so the footer and edit buttons
         ' stay hidden until a group is selected.
-        PanelFooter.Visible = _bytesRemaining > 0
-        ButtonRemove.Visible = _bytesRemaining > 0
-        ButtonAdd.Visible = _bytesRemaining > 0
+        PanelFooter.Visible = _roleId > 0
+        ButtonRemove.Visible = _roleId > 0
+        ButtonAdd.Visible = _roleId > 0
         LabelIterations.Visible = False
         ButtonBrowse.Visible = False
         TextBoxIterations.Visible = False
@@ -322,7 +322,7 @@ Partial Public Class AuthGroupsForm
         End If
 
         ' A new record must have a password and TextBoxOutput filled.
-        Dim bNew As Boolean = (_bytesRemaining = 0)
+        Dim bNew As Boolean = (_roleId = 0)
         If bNew Then '' it is a new record
             If TextBoxIterations.Text = "" Then
                 MessageBox.Show(Localization.GetText(70, ""))
@@ -354,7 +354,7 @@ Partial Public Class AuthGroupsForm
 
         ' The write is skipped only when an existing group is edited, no new password was chosen
         ' (state 0 or 1), and the rebuilt record equals the stored one.
-        If Not bNew AndAlso _passwordState < 2 AndAlso BuildRecordString(_bytesRemaining, _pageCount) = _targetPath Then
+        If Not bNew AndAlso _passwordState < 2 AndAlso BuildRecordString(_roleId, _roleFlags) = _roleRecord Then
             '## No change- we can avoid the update
         Else
 
@@ -362,7 +362,7 @@ Partial Public Class AuthGroupsForm
             If Not bNew Then
 
                 'First get the existing record
-                Dim drx As DataRow = Database.QueryTable(AppConfig.GetQueryFragment(4501) & _bytesRemaining.ToString, AppSettings.DatabasePath).AsEnumerable()(0)
+                Dim drx As DataRow = Database.QueryTable(AppConfig.GetQueryFragment(4501) & _roleId.ToString, AppSettings.DatabasePath).AsEnumerable()(0)
 
                 cID = drx("b")
                 cHash = drx("f")
@@ -380,7 +380,7 @@ Partial Public Class AuthGroupsForm
             If bNew Then
 
                 ' A new group takes the current stamp as its role id.
-                _bytesRemaining = Database.GetNowStamp()
+                _roleId = Database.GetNowStamp()
 
                 For i = 0 To _selectedRows.Count - 1
                     If _selectedRows(i) > iHashId Then
@@ -398,7 +398,7 @@ Partial Public Class AuthGroupsForm
             End If
 
             If Not bNew Then
-                Dim tx As String() = _targetPath.Split(Chr(31))
+                Dim tx As String() = _roleRecord.Split(Chr(31))
                 t(1) = tx(1)
                 If TextBoxKey.Text = tx(3) Then
                     b = False
@@ -426,7 +426,7 @@ Partial Public Class AuthGroupsForm
 
                 ' The master key is stored wrapped with the password.
                 r.Fields(4) = CipherHelper.WrapKey(bKeyHint, bKeyPwd)
-                r.Fields(0) = _bytesRemaining.ToString
+                r.Fields(0) = _roleId.ToString
                 r.Fields(2) = iRecords.ToString
 
                 r.Fields(5) = IIf(iRecords = AppSettings.TemplateLevel, AppConfig.DigitOneText, AppConfig.DigitZeroText)
@@ -459,7 +459,7 @@ Partial Public Class AuthGroupsForm
                 cID = CryptoSysPKI.Cnv.ToBase64(crypt.EncryptWithPassword(CipherHelper.JoinFields(r.Fields, r.FieldIds), pbkdf2_key, _
                                                                 32, 7437))
 
-                cHash = crypt.HashToBase64(System.Text.Encoding.UTF8.GetBytes(_bytesRemaining.ToString & r.Fields(3)), _
+                cHash = crypt.HashToBase64(System.Text.Encoding.UTF8.GetBytes(_roleId.ToString & r.Fields(3)), _
                                     AppSettings.HashRounds, CryptoSysPKI.HashAlgorithm.Sha256) 'deterministic with user and password
 
 
@@ -472,7 +472,7 @@ Partial Public Class AuthGroupsForm
             't(2) = accesslevel
             't(3) = rolename
 
-            t(0) = _bytesRemaining.ToString
+            t(0) = _roleId.ToString
             t(2) = iRecords.ToString
             t(3) = TextBoxKey.Text
 
@@ -499,11 +499,11 @@ Partial Public Class AuthGroupsForm
                 'A random ID is assigned every time a usergroup is renamed
                 Dim ix As Integer = CryptoSysPKI.Rng.Number(0, 26)
                 Dim cHashLength As Integer = 17
-                Dim hOtp() As Byte = crypt.ComputeHash(Encoding.ASCII.GetBytes(_bytesRemaining.ToString & _saltPart1.ToString & _elapsedTicks.ToString), _
+                Dim hOtp() As Byte = crypt.ComputeHash(Encoding.ASCII.GetBytes(_roleId.ToString & _databaseId.ToString & _databaseCreated.ToString), _
                                                  ix + cHashLength, CryptoSysPKI.HashAlgorithm.Sha256)
                 ' The first character stores ix as Chr(ix + 97), so ix and the round count ix + 17
                 ' can be recovered. For example, ix = 3 gives "d" and 20 rounds.
-                key9 = Chr(ix + 97).ToString & crypt.EncryptSuffixIv(_bytesRemaining.ToString & Chr(31) & t(3) & Chr(31) & t(2), hOtp, "base64")
+                key9 = Chr(ix + 97).ToString & crypt.EncryptSuffixIv(_roleId.ToString & Chr(31) & t(3) & Chr(31) & t(2), hOtp, "base64")
 
 
             End If
@@ -516,13 +516,13 @@ Partial Public Class AuthGroupsForm
 
             ' rowhmac covers these values in exactly this order, so reordering them or adding a
             ' column changes the hash.
-            cData = _bytesRemaining.ToString & ro.ToString & cID & cHash & cPkey & key9 & cPwd
+            cData = _roleId.ToString & ro.ToString & cID & cHash & cPkey & key9 & cPwd
 
             Dim rowhmac As String = Database.ComputeKeyHash(cData, "")
 
             Dim cSql As String = "b='" & cID & "', f='" & cHash & "', s='" & cPkey & "', o='" & cPwd & "', u='" & key9 & "', t='" & rowhmac & "'"
 
-            Dim sqlU As String = Database.BuildSaveSql(cSql, _bytesRemaining, 2, 0, ro)
+            Dim sqlU As String = Database.BuildSaveSql(cSql, _roleId, 2, 0, ro)
 
             Database.Execute(sqlU, False, "")
             '
@@ -547,7 +547,7 @@ Partial Public Class AuthGroupsForm
             End If
 
             If bNew Then
-                lvi = ExistingList.Items.Add(_bytesRemaining.ToString, ttip, imageI)
+                lvi = ExistingList.Items.Add(_roleId.ToString, ttip, imageI)
                 lvi.Tag = cRecord
                 lvi.SubItems(0).Tag = cPwd
             Else
@@ -596,8 +596,8 @@ Partial Public Class AuthGroupsForm
     Private Sub OnPlaceholderClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonAdd.Click
         'Delete user
         If MessageBox.Show(Localization.GetText(6, ""), "", MessageBoxButtons.OKCancel) <> DialogResult.OK Then Exit Sub
-        Database.SetStatus(_bytesRemaining, 1, "", False)
-        ExistingList.Items.RemoveByKey(_bytesRemaining.ToString)
+        Database.SetStatus(_roleId, 1, "", False)
+        ExistingList.Items.RemoveByKey(_roleId.ToString)
         ResetGrid2()
         PanelToolbar.Visible = False : PanelFooter.Visible = False
     End Sub
@@ -683,20 +683,20 @@ Partial Public Class AuthGroupsForm
 
                 Dim s As String = AppSettings.c3440
                 ' The stored value is the whole set: the header, then every record after Chr(17),
-                ' encrypted as one string in row _bytesProcessed.
+                ' encrypted as one string in row _groupListId.
                 For Each cr As KeyValuePair(Of Int32, String) In _entriesById
                     s &= Chr(17) & cr.Value
                 Next
                 Dim now As Long = Database.GetTimestamp(0)
 
-                Dim rowhmac As String = crypt.EncryptWithMetadata(s, _bytesProcessed, -1, Nothing)
-                Dim recordhmac As String = Database.GetRecordHash(_bytesProcessed, now, "", "", rowhmac, "", "")
+                Dim rowhmac As String = crypt.EncryptWithMetadata(s, _groupListId, -1, Nothing)
+                Dim recordhmac As String = Database.GetRecordHash(_groupListId, now, "", "", rowhmac, "", "")
                 Dim sql As String = "update tt set e=" & now & ",s='" & rowhmac _
-                    & "',t='" & recordhmac & "' where a=" & _bytesProcessed & ";"
+                    & "',t='" & recordhmac & "' where a=" & _groupListId & ";"
                 Database.Execute(sql, False, AppSettings.DatabasePath)
-                ' _filterText is kept equal to what was saved, because LoadUsers splits it and
+                ' _groupListText is kept equal to what was saved, because LoadUsers splits it and
                 ' checks the same header.
-                _filterText = s
+                _groupListText = s
             End If
         Catch ex As Exception
 
@@ -822,9 +822,9 @@ Partial Public Class AuthGroupsForm
         Else
 
             Try
-                tt = _filterText.Split(Chr(17))
+                tt = _groupListText.Split(Chr(17))
 
-                ' _filterText must start with ProtectionHeader. Records follow, separated by
+                ' _groupListText must start with ProtectionHeader. Records follow, separated by
                 ' Chr(17), with fields separated by Chr(31).
                 If Not (tt(0) = AppSettings.c3440) Then
                     AppConfig.ShowFatalError("p3g-soo")

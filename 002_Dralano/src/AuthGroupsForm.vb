@@ -55,17 +55,17 @@ Partial Public Class AuthGroupsForm
 
     Dim _isLoaded As Boolean = False
     Dim _passwordState As Integer = 0
-    Dim _filterText As String = ""
-    Dim _saltPart1 As ULong = 0
-    Dim _elapsedTicks As Long = 0
-    Dim _bytesProcessed As ULong = 0
-    Dim _bytesRemaining As ULong = 0
-    ''' <summary>Row id (a) of the heirs' p=2 row; the Users tab keeps its own selection in _bytesRemaining.</summary>
+    Dim _groupListText As String = ""
+    Dim _databaseId As ULong = 0
+    Dim _databaseCreated As Long = 0
+    Dim _groupListId As ULong = 0
+    Dim _roleId As ULong = 0
+    ''' <summary>Row id (a) of the heirs' p=2 row; the Users tab keeps its own selection in _roleId.</summary>
     Dim _guardianId As ULong = 0
-    Dim _pageIndex As Integer = 0
-    Dim _pageCount As Integer = 0
-    Dim _sourcePath As String = ""
-    Dim _targetPath As String = ""
+    Dim _roleGroup As Integer = 0
+    Dim _roleFlags As Integer = 0
+    Dim _roleName As String = ""
+    Dim _roleRecord As String = ""
     Dim _outputName As String = ""
     ''' <summary>
     ''' Both start at -1, outside any zero-based index, so no row or item is taken as chosen before
