@@ -19,7 +19,7 @@ Module Localization
 
     Public Function GetText(ByVal sCode As String, Optional ByVal defaultText As String = "") As String
         Dim ret As String = ""
-        ResourceManager = System.Resources.ResourceManager.CreateFileBasedResourceManager("resource", IO.Path.Combine(CStr(Application.StartupPath), "Resources"), Nothing)
+        ResourceManager = System.Resources.ResourceManager.CreateFileBasedResourceManager("resource", IO.Path.Combine(Application.StartupPath, "Resources"), Nothing)
         Try
             ' Throws when the culture in AppSettings.Language is invalid, or when GetString
             ' returns Nothing and .Replace runs on it; either way the default text is used.
@@ -44,19 +44,19 @@ Module Localization
         ' GetString without a culture reads CurrentUICulture, so the thread is switched to en-US
         ' for this lookup and restored afterwards.
         System.Threading.Thread.CurrentThread.CurrentUICulture = tmpCultureEn
-        ResourceManager = System.Resources.ResourceManager.CreateFileBasedResourceManager("resource", IO.Path.Combine(CStr(Application.StartupPath), "Resources"), Nothing)
+        ResourceManager = System.Resources.ResourceManager.CreateFileBasedResourceManager("resource", IO.Path.Combine(Application.StartupPath, "Resources"), Nothing)
         Try
             ret = ResourceManager.GetString(sCode)
         Catch ex As Exception
         End Try
         System.Threading.Thread.CurrentThread.CurrentUICulture = tmpCulture
-        ResourceManager = System.Resources.ResourceManager.CreateFileBasedResourceManager("resource", IO.Path.Combine(CStr(Application.StartupPath), "Resources"), Nothing)
+        ResourceManager = System.Resources.ResourceManager.CreateFileBasedResourceManager("resource", IO.Path.Combine(Application.StartupPath, "Resources"), Nothing)
         ' A key the English file lacks gives Nothing, which callers treat as "".
         Return If(ret, "")
     End Function
 
     Public Sub LoadResourceManager()
-        ResourceManager = System.Resources.ResourceManager.CreateFileBasedResourceManager("resource", IO.Path.Combine(CStr(Application.StartupPath), "Resources"), Nothing)
+        ResourceManager = System.Resources.ResourceManager.CreateFileBasedResourceManager("resource", IO.Path.Combine(Application.StartupPath, "Resources"), Nothing)
     End Sub
 
     Public Sub InitializeLanguage()
