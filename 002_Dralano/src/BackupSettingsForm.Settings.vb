@@ -525,7 +525,7 @@ zx:
         If combo.SelectedItem Is Nothing Then Exit Sub
         Dim newName As String = InputBox("", , combo.Text)
         ' Empty or unchanged names leave the list as it is.
-        If newName <> "" AndAlso newName <> combo.Text Then
+        If newName <> "" AndAlso Not String.Equals(newName, combo.Text, StringComparison.Ordinal) Then
             combo.Items(combo.SelectedIndex) = ""
             combo.Items(combo.SelectedIndex) = newName
             combo.Refresh()
