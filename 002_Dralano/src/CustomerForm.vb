@@ -967,6 +967,8 @@ Public Class CustomerForm
         e.Graphics.FillRectangle(Brushes.PaleTurquoise, e.Bounds)
 
         e.Graphics.DrawString(e.Header.Text, f1, Brushes.Blue, e.Bounds, sf)
+        f1.Dispose()
+        sf.Dispose()
     End Sub
 
     Private Sub cmdAddContact_Click(sender As Object, e As EventArgs) Handles cmdAddContact.Click

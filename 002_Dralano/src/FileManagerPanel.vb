@@ -1167,6 +1167,8 @@ Public Class FileManagerPanel
         oStringFormat.LineAlignment = StringAlignment.Center
         e.Graphics.FillRectangle(Brushes.PaleTurquoise, e.Bounds)
         e.Graphics.DrawString(e.Header.Text, oFont, Brushes.Blue, e.Bounds, oStringFormat)
+        oFont.Dispose()
+        oStringFormat.Dispose()
     End Sub
 
     Private Sub FileList_DrawItem(sender As System.Object, e As System.Windows.Forms.DrawListViewItemEventArgs) Handles FileList.DrawItem
