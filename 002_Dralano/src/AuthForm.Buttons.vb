@@ -97,7 +97,7 @@ Partial Public Class AuthForm
     ''' Choosing the category of a new entry gives its rows that category's template keys and types.
     ''' </summary>
     Private Sub OnTemplateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LookupComboBox.SelectedIndexChanged
-        If Me._isBusy Or Me.LookupComboBox.Enabled = False Or Me._lastChangeTicks <> 0 Or Me.LookupComboBox.SelectedIndex = -1 Then Exit Sub
+        If Me._isBusy Or Me.LookupComboBox.Enabled = False Or Me._editedEntryId <> 0 Or Me.LookupComboBox.SelectedIndex = -1 Then Exit Sub
         Me.LoadFieldDefinitions(Me.LookupComboBox)
         Me.PopulateFields()
     End Sub

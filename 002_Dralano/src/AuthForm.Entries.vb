@@ -41,22 +41,22 @@ Partial Public Class AuthForm
         If Me._isBusy Then Return
         If CategoryComboBox2.SelectedIndex = -1 Then Exit Sub
         If Me._isLocked = False Then Me.AnchorPanel.Visible = False
-        Me._itemCount = CInt(CType(Me.CategoryComboBox2.SelectedItem, CategoryItem).c3999)
+        Me._groupId = CInt(CType(Me.CategoryComboBox2.SelectedItem, CategoryItem).c3999)
 
         ' 9998 selects the archive view. ReloadPageList then queries archive flag 2 and shows the
         ' fetch action instead of archive.
-        Me._hasChanges = Me._itemCount = 9998
+        Me._isArchiveView = Me._groupId = 9998
 
         Dim toolbarCategory As String = MainForm.CategoryCombo.ComboBox.SelectedValue
         ' Remembers the last group chosen for each toolbar category, under "CatClass" plus the
         ' category value.
-        SettingsStore.SetValue("CatClass" & toolbarCategory, Me._itemCount.ToString, AppSettings.UserSection, False)
+        SettingsStore.SetValue("CatClass" & toolbarCategory, Me._groupId.ToString, AppSettings.UserSection, False)
 
         Me.LoadFieldDefinitions(Me.CategoryComboBox2)
         Me.ReloadPageList()
     End Sub
     Public Sub SetFetchMode(ByVal fetchMode As Boolean)
-        Me._hasChanges = fetchMode
+        Me._isArchiveView = fetchMode
     End Sub
     Private Sub ReloadPageList()
         Dim sql As String
@@ -66,8 +66,8 @@ Partial Public Class AuthForm
         Dim toolbarCategory As Integer = CInt(CType(MainForm.CategoryCombo.ComboBox.SelectedItem, CategoryItem).c3999)
         Dim groupId As Integer = CInt(CType(CategoryComboBox2.SelectedItem, CategoryItem).c3999)
         Dim archiveFlag As String = "0"
-        Me._hasChanges = (groupId = 9998)
-        If Me._hasChanges = False Then
+        Me._isArchiveView = (groupId = 9998)
+        If Me._isArchiveView = False Then
             Me.ActionButton.BackgroundImage = My.Resources.archive20
             HelpToolTip.SetToolTip(ActionButton, Localization.GetText("w0736", ""))
             ActionButton.Tag = "0"
@@ -115,7 +115,7 @@ Partial Public Class AuthForm
         End With
         Me.UpdateButtonStates(False)
         ' Disabled while the archive view is shown.
-        MainForm.StopButton.Enabled = Not Me._hasChanges
+        MainForm.StopButton.Enabled = Not Me._isArchiveView
         Me.AddButton.Focus()
     End Sub
 
@@ -129,7 +129,7 @@ Partial Public Class AuthForm
 
         ' List items hold the entry id as text in Tag. This id becomes the current entry for
         ' loading, files and saving.
-        Me._lastSyncTicks = CULng(Me.EntryList.SelectedItems.Item(0).Tag)
+        Me._entryId = CULng(Me.EntryList.SelectedItems.Item(0).Tag)
         Me._isBusy = True
         Dim keyBox, valueBox As TextBox
         For i As Integer = 0 To 9
@@ -156,14 +156,14 @@ Partial Public Class AuthForm
         Me.ActiveSection.FileList.Items.Clear()
 
         ' Everything below is cleared first, so a missing row leaves an empty form.
-        table = Database.QueryTable(AppConfig.GetQueryByKey("c4534") + Me._lastSyncTicks.ToString + " limit 1;", "")
+        table = Database.QueryTable(AppConfig.GetQueryByKey("c4534") + Me._entryId.ToString + " limit 1;", "")
         If table.Rows.Count > 0 Then
             Dim row As System.Data.DataRow = table.Rows(0)
 
             Me._pageData = New CipherHelper.SessionOptions
             ' Fields are shown only if decryption returns a positive count and slot 1 holds a
             ' valid level. Otherwise the form stays cleared and the file tab stays removed.
-            If CipherHelper.DecryptRecord(row("b").ToString, 16, Me._pageData.Fields, Me._pageData.KeyData, Me._lastSyncTicks) > 0 AndAlso DateHelper.IsLevelAllowed(_pageData.Fields(1)) = True Then
+            If CipherHelper.DecryptRecord(row("b").ToString, 16, Me._pageData.Fields, Me._pageData.KeyData, Me._entryId) > 0 AndAlso DateHelper.IsLevelAllowed(_pageData.Fields(1)) = True Then
 
                 Dim createdStamp As Int64 = CLng(row("c"))
 
@@ -200,9 +200,9 @@ Partial Public Class AuthForm
                 ' successfully.
                 Me.MainTabControl.TabPages.Add(Me.SecurityTabPage)
                 Me.ActiveSection._activeForm = Me
-                Me.ActiveSection._currentFolderId = _lastSyncTicks
+                Me.ActiveSection._currentFolderId = _entryId
                 ' Files are looked up by the entry id, so a new entry has none until it is saved.
-                fileCount = Me.ActiveSection.LoadStoredFiles(Me._lastSyncTicks, 16, Me._lastSyncTicks, 0)
+                fileCount = Me.ActiveSection.LoadStoredFiles(Me._entryId, 16, Me._entryId, 0)
             End If
             FileTabCaption(fileCount)
 
@@ -373,7 +373,7 @@ Partial Public Class AuthForm
             If CipherHelper.CanWrite(16, CByte(Me.EntryList.SelectedItems.Item(0).SubItems(0).Tag), False) = False Then Exit Sub
 
             ' A nonzero value tells OnSaveClick that this is an update of the entry with this id.
-            Me._lastChangeTicks = Me._lastSyncTicks
+            Me._editedEntryId = Me._entryId
             ' Taken after the fields are loaded, so it is the baseline for change detection.
             Me._originalSnapshot = Me.BuildSnapshot
             Me.SetEditMode(True)
@@ -433,8 +433,8 @@ Partial Public Class AuthForm
         If Me._canEdit = False Then Exit Sub
         ' Both ids are zeroed so the next save creates a new entry instead of overwriting the
         ' selected one.
-        Me._lastChangeTicks = 0
-        Me._lastSyncTicks = 0
+        Me._editedEntryId = 0
+        Me._entryId = 0
         If DateHelper.HasPermission(16) = False Then
             DateHelper.ShowPermissionDenied()
         Else
@@ -443,7 +443,7 @@ Partial Public Class AuthForm
             Me._pageData = New CipherHelper.SessionOptions
             Me.PopulateFields()
             groupId = CInt(CType(MainForm.CategoryCombo.ComboBox.SelectedItem, CategoryItem).c3999)
-            groupId = Me._itemCount
+            groupId = Me._groupId
             ' The "all" and archive views are not real groups, so a new entry defaults to group 0.
             If (groupId = 9999 Or groupId = 9998) Then
                 groupId = 0
@@ -461,7 +461,7 @@ Partial Public Class AuthForm
 
         ' Later code casts the selected group item, so one must always be selected.
         If Me.CategoryComboBox2.SelectedIndex = -1 Then Me.CategoryComboBox2.SelectedIndex = 0
-        Me.AnchorPanel.Visible = editing Or (Me._lastSyncTicks > 0)
+        Me.AnchorPanel.Visible = editing Or (Me._entryId > 0)
         Me.ContentPanel.Enabled = (editing = False)
         Me.MainLayout.Visible = (editing = False)
         Me.EnableCheckBox.Visible = (editing = False)
@@ -635,8 +635,8 @@ Partial Public Class AuthForm
 
             ' Zero marks a new entry. It gets a fresh id before encryption because the id is
             ' passed to both encrypt calls and becomes the row key.
-            If (Me._lastChangeTicks = 0) Then
-                Me._lastSyncTicks = Database.GetNowStamp
+            If (Me._editedEntryId = 0) Then
+                Me._entryId = Database.GetNowStamp
                 Me._pageData.Fields(0) = AppSettings.DefaultTag.ToString
             End If
 
@@ -649,9 +649,9 @@ Partial Public Class AuthForm
                 Chr(CInt(Me._pageData.Fields(1))) +
                 Me.FilterBox.Text
 
-            encryptedTitle = CipherHelper.EncryptField(keyText, Me._lastSyncTicks, CInt(Me._pageData.Fields(0)), Nothing)
+            encryptedTitle = CipherHelper.EncryptField(keyText, Me._entryId, CInt(Me._pageData.Fields(0)), Nothing)
 
-            encryptedFields = CipherHelper.EncryptRecord(Me._pageData.Fields, Me._pageData.KeyData, Me._lastSyncTicks, Nothing)
+            encryptedFields = CipherHelper.EncryptRecord(Me._pageData.Fields, Me._pageData.KeyData, Me._entryId, Nothing)
 
 
             categoryValue = 0
@@ -668,9 +668,9 @@ Partial Public Class AuthForm
 
             ' The hash covers the id, timestamp and both encrypted blobs. It is computed after
             ' encryption and is stored in column t in the same statement.
-            statement = Database.ComputeRecordHash(Me._lastSyncTicks, timestamp, encryptedFields, encryptedTitle, "", "", "", "")
+            statement = Database.ComputeRecordHash(Me._entryId, timestamp, encryptedFields, encryptedTitle, "", "", "", "")
 
-            statement = Database.BuildSaveSql("b='" + encryptedFields + "',f='" + encryptedTitle + "',t='" + statement + "', d=" + archiveState.ToString + ", e=" + timestamp.ToString + ", g=" + groupValue.ToString + ", q=" + categoryValue.ToString, Me._lastSyncTicks, 16, 0, timestamp)
+            statement = Database.BuildSaveSql("b='" + encryptedFields + "',f='" + encryptedTitle + "',t='" + statement + "', d=" + archiveState.ToString + ", e=" + timestamp.ToString + ", g=" + groupValue.ToString + ", q=" + categoryValue.ToString, Me._entryId, 16, 0, timestamp)
 
             Database.Execute(statement, True, "")
 
@@ -683,12 +683,12 @@ Partial Public Class AuthForm
             ' Changing the group combo fires OnCategoryChanged, which reloads the list. The saved
             ' entry is then reselected by its id. An entry kept archived in the archive view stays
             ' there.
-            If groupValue <> CInt(CType(Me.CategoryComboBox2.SelectedItem, CategoryItem).c3999) And Not (archiveState = 2 And Me._hasChanges) Then
+            If groupValue <> CInt(CType(Me.CategoryComboBox2.SelectedItem, CategoryItem).c3999) And Not (archiveState = 2 And Me._isArchiveView) Then
                 Me.CategoryComboBox2.SelectedValue = groupValue.ToString
-                Me.SelectItemByTag(Me._lastSyncTicks.ToString)
+                Me.SelectItemByTag(Me._entryId.ToString)
 
-            ElseIf Me._lastChangeTicks = 0 Then
-                If (archiveState = 2) And (Me._hasChanges = False) Then
+            ElseIf Me._editedEntryId = 0 Then
+                If (archiveState = 2) And (Me._isArchiveView = False) Then
                     Me.SetEditMode(False)
                     Me.AnchorPanel.Visible = False
                     Me.UpdateButtonStates(False)
@@ -696,14 +696,14 @@ Partial Public Class AuthForm
                 End If
                 Dim newItem As ListViewItem
                 newItem = Me.EntryList.Items.Add(Me.FilterBox.Text)
-                newItem.Tag = Me._lastSyncTicks.ToString
+                newItem.Tag = Me._entryId.ToString
                 Me.EntryList.Sort()
                 newItem.Selected = True
 
             Else
                 ' An entry saved as archived is dropped from the list unless the archive view
                 ' (9998) is showing.
-                If (archiveState = 2) And (Me._hasChanges = False) Then
+                If (archiveState = 2) And (Me._isArchiveView = False) Then
                     Me.EntryList.Items.Remove(Me.EntryList.SelectedItems.Item(0))
                     Me.SetEditMode(False)
                     Me.AnchorPanel.Visible = False
@@ -711,7 +711,7 @@ Partial Public Class AuthForm
                     Exit Sub
                 End If
 
-                Me.SelectItemByTag(Me._lastSyncTicks.ToString)
+                Me.SelectItemByTag(Me._entryId.ToString)
 
                 If Me.EntryList.SelectedItems(0).Text <> Me.FilterBox.Text Then
                     Me.EntryList.SelectedItems(0).Text = Me.FilterBox.Text
@@ -792,7 +792,7 @@ Partial Public Class AuthForm
         If MainForm.ActiveFormCode = 0 Then Exit Sub
         ' A new entry has no stored row, so it is cleared. An existing one is reloaded from the
         ' database to undo the edits.
-        If Me._lastSyncTicks = 0 Then
+        If Me._entryId = 0 Then
             Me.ClearFields()
         Else
             Me.LoadSelectedPage()

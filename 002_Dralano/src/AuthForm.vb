@@ -89,11 +89,11 @@ Partial Public Class AuthForm
     Private _isBusy As Boolean = False
     Private _isLocked As Boolean = False
     ''' <summary>
-    ''' These are unsigned, so subtracting a later tick value from an earlier one goes below
-    ''' zero and throws OverflowException when overflow checks are on.
+    ''' The row id of the entry being edited, 0 while a new one is; _entryId is the row id of the
+    ''' entry shown.
     ''' </summary>
-    Private _lastChangeTicks As ULong = 0
-    Private _lastSyncTicks As ULong = 0
+    Private _editedEntryId As ULong = 0
+    Private _entryId As ULong = 0
 
 #End Region
 
@@ -108,7 +108,7 @@ Partial Public Class AuthForm
     ''' 84 is three times the 28-point single row height, so a multiline row takes three rows.
     ''' </summary>
     Dim _multilineRowHeight As Single = 84.0F
-    Dim _itemCount As Integer
+    Dim _groupId As Integer
     ''' <summary>
     ''' VB array bounds give the upper index, not the length. 0 To 10 - 1 means indices 0
     ''' through 9, ten slots, and index 10 throws IndexOutOfRangeException.
@@ -118,7 +118,7 @@ Partial Public Class AuthForm
 
 #End Region
 
-    Dim _hasChanges As Boolean = False
+    Dim _isArchiveView As Boolean = False
 
     ''' <summary>
     ''' This is a field initializer, so it runs once before the constructor body. Later changes
