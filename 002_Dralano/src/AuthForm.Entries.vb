@@ -542,8 +542,6 @@ Partial Public Class AuthForm
     End Function
 
     Private ReadOnly _monoValueFont As New System.Drawing.Font("Courier New", 11)
-    Private ReadOnly _maskedValueFont As New System.Drawing.Font("Wingdings", 11)
-    Private ReadOnly _plainValueFont As New System.Drawing.Font("Verdana", 11)
 
     Private Sub ApplyFieldFonts(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnableCheckBox.CheckedChanged
         Dim fieldType As Integer = 0
@@ -563,11 +561,11 @@ Partial Public Class AuthForm
                     ' In Wingdings, "l" draws a filled dot, so each hidden character shows as a
                     ' dot.
                     valueBox.PasswordChar = "l"c
-                    valueBox.Font = Me._maskedValueFont
+                    valueBox.Font = DateHelper.MaskedFont
 
                 End If
             Else
-                valueBox.Font = Me._plainValueFont
+                valueBox.Font = DateHelper.PlainFont
             End If
         Next index
     End Sub

@@ -196,6 +196,9 @@ Module DateHelper
 #End Region
 
 #Region "Forms"
+    ''' <summary>The fonts of a passphrase box shown in clear and masked (Wingdings draws "l" as a dot); made once, shared by every form.</summary>
+    Public ReadOnly PlainFont As New Font("Verdana", 11), MaskedFont As New Font("Wingdings", 11)
+
     ''' <summary>Rounds the corners of a borderless form for its present size.</summary>
     Public Sub RoundCorners(form As Form, radius As Integer)
         Dim diameter As Integer = radius * 2

@@ -279,20 +279,19 @@ Public Class LoginForm
         StrengthBar.Width = CInt(StrengthTrack.Width * strength / 100)
         StrengthBar.BackColor = DateHelper.GetStrengthColor(strength) 'color
     End Sub
-    Private ReadOnly _plainFont As New Font("Verdana", 11), _maskedFont As New Font("Wingdings", 11)
     Private Sub ShowPasswordCheckBox_CheckedChanged(sender As Object, e As EventArgs) Handles ShowPasswordCheckBox.CheckedChanged '    select pw char
         If ShowPasswordCheckBox.Checked Then
             PasswordBox.PasswordChar = ""
-            PasswordBox.Font = _plainFont
+            PasswordBox.Font = DateHelper.PlainFont
             ConfirmBox.PasswordChar = ""
-            ConfirmBox.Font = _plainFont
+            ConfirmBox.Font = DateHelper.PlainFont
         Else
             ' In Wingdings this character renders as a filled circle, so the mask depends on the
             ' font set on the next line.
             PasswordBox.PasswordChar = ChrW(108)
-            PasswordBox.Font = _maskedFont
+            PasswordBox.Font = DateHelper.MaskedFont
             ConfirmBox.PasswordChar = ChrW(108)
-            ConfirmBox.Font = _maskedFont
+            ConfirmBox.Font = DateHelper.MaskedFont
         End If
         ' The choice is persisted on every change, including the forced unchecking during Load.
         SettingsStore.WriteValue("ShowPwClear", IIf(ShowPasswordCheckBox.Checked, "1", "0").ToString, "", False)

@@ -160,14 +160,13 @@ Finish:
         lblStrengthBar.Width = CInt(lblStrengthFrame.Width * xProg1 / 100)
         lblStrengthBar.BackColor = DateHelper.GetStrengthColor(xProg1)
     End Sub
-    Private ReadOnly _plainFont As New Font("Verdana", 11), _maskedFont As New Font("Wingdings", 11)
     Private Sub chkShowClear_CheckedChanged(sender As Object, e As EventArgs) Handles chkShowClear.CheckedChanged
         If chkShowClear.Checked = True Then
             txtPassphrase.PasswordChar = vbNullString
-            txtPassphrase.Font = _plainFont
+            txtPassphrase.Font = DateHelper.PlainFont
         Else
             txtPassphrase.PasswordChar = ChrW(&H6C)
-            txtPassphrase.Font = _maskedFont
+            txtPassphrase.Font = DateHelper.MaskedFont
         End If
         SettingsStore.c2453("ShowPwClear", IIf(chkShowClear.Checked, "1", "0").ToString, "", False)
         txtPassphrase.Focus()
