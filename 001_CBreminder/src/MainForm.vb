@@ -235,9 +235,8 @@ Public Class MainForm
                         iInterval = CInt(strRule.Substring(2, 4))
                         iBase = iDayStart
                         If iInterval > 1 Then iBase = iDayStart - (((iDayStart - iStart) \ 288) Mod iInterval) * 288
-                        iCheck = iBase + iAlertTime
                         For iStep = 0 To iInterval + 1
-                            iCheck = iCheck + 288 * iInterval * iStep
+                            iCheck = iBase + iAlertTime + 288 * iInterval * iStep
                             If iCheck > m_lastoccurrence Then Exit For
                             If iCheck = m_lastoccurrence Or iBase + iTimeOfDay = m_lastoccurrence Then
                                 If IsNotExcluded(strRule, iCheck) Then
