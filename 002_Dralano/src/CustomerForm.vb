@@ -457,8 +457,9 @@ Public Class CustomerForm
                 CipherHelper.DecryptRecord(r1("b").ToString, 30, cc30.Fields, cc30.Nonce, CULng(r1("a")))
                 html.Append("<p><span style=""background-color:#ffff77;"">" & FromTimeIndex(CInt(r1("k")), #3/20/1997#).ToShortDateString & "</span></p>")
                 html.Append("<p style=""font-family:'Segoe UI',Verdana;margin:5px,30px,5px,10px;"">")
-                ' Line breaks become <br /> so the note text keeps its lines in the browser view.
-                html.Append(cc30.Fields(2).Replace(vbCrLf, "<br />"))
+                ' The note is plain text, so it is HTML-encoded; line breaks then become <br /> so
+                ' it keeps its lines in the browser view.
+                html.Append(System.Net.WebUtility.HtmlEncode(cc30.Fields(2)).Replace(vbCrLf, "<br />"))
                 html.Append("</p><hr />")
             Next
             html.Append(_htmlFooter)
@@ -607,6 +608,8 @@ Public Class CustomerForm
     Private Sub CancelButton_Click(sender As Object, e As EventArgs) Handles CancelButton.Click
         RowActionsPanel.Visible = False
         ServiceListView.SelectedItems.Clear()
+        ' Deletions queued while editing are dropped with the rest of the edit.
+        ServiceListView.Tag = ""
 
         LoadRecord(SelectedRecordId)
         SetEditMode(0)
@@ -793,7 +796,7 @@ Public Class CustomerForm
             Dim before As String
             before = ._pendingId.ToString & " " & ._selectedItemId.ToString
             before &= " " & itmX.Text & " " & itmX.SubItems(1).Text
-            before &= " " & (itmX.SubItems(3).Text = "X").ToString & " " & itmX.SubItems(2).Text & " " & d1(3)
+            before &= " " & itmX.SubItems(3).Text & " " & itmX.SubItems(2).Text & " " & d1(3)
 
             .ConfirmButton.Visible = True
             .ShowDialog()
@@ -808,9 +811,9 @@ Public Class CustomerForm
                     itmX.SubItems(1).Text = ._selectionText
                     itmX.SubItems(2).Text = Format(._price, "0.00")
                     itmX.SubItems(3).Text = IIf(._invoiceRequested, "X", "")
-                    ' An edited row gets state 1, so SaveServices updates it in place under its
-                    ' own id.
-                    itmX.Tag = "1 " & CStr(._pendingId) & " " & ._selectedItemId.ToString & " " & ._noteText.Replace(" ", ChrW(30))
+                    ' An edited stored row gets state 1, so SaveServices updates it in place under
+                    ' its own id. A new row (state 2) stays 2 so it is still inserted.
+                    itmX.Tag = IIf(d1(0) = "2", "2 ", "1 ") & CStr(._pendingId) & " " & ._selectedItemId.ToString & " " & ._noteText.Replace(" ", ChrW(30))
 
                     UpdateTotal()
                 End If
