@@ -631,6 +631,7 @@ Public Partial Class ContactForm
                     End With
 
                     Database.Execute(sql.ToString, False, "")
+                    sql.Clear()
                 Else
                     Database.SetStatus(eventId, 1, "", False)
                 End If
@@ -677,6 +678,7 @@ Public Partial Class ContactForm
                         "e=" & timestampText & " where " & _
                         "a=" & entryId & ";")
                         Database.Execute(sql.ToString, False, "")
+                        sql.Clear()
                     ElseIf entryMode = 1 Then
                         Dim eventColor As String = "#FFFFFF80"
                         ' This uses the same day-month repeat code as the birthday event.
@@ -698,9 +700,11 @@ Public Partial Class ContactForm
                         End With
 
                         Database.Execute(sql.ToString, False, "")
+                        sql.Clear()
                     End If
 
-                    Record.c3767(29) = Join(entryFields, ChrW(31))
+                    dateEntries(Array.IndexOf(dateEntries, dateEntry)) = Join(entryFields, ChrW(31))
+                    Record.c3767(29) = Join(dateEntries, ChrW(17))
                 End If
             Next
 
