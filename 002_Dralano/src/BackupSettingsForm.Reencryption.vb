@@ -123,7 +123,7 @@ Partial Public Class BackupSettingsForm
 
             ' PASSWORD CHECKPOINT
             kdv2 = DateHelper.PromptPassword(Localization.GetText("w2494", ""), Localization.GetText("w2725", ""), "PaleGreen", True, True, False)
-            If kdv2.Length < 8 Then GoTo ext
+            If kdv2.Length < 8 Then AppSettings.c3440 = oldKdk : GoTo ext
 
             Dim maxl As Integer = Encoding.UTF8.GetString(kdv2).Length
             If maxl > 12 Then maxl = 12
