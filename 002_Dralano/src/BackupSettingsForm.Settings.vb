@@ -298,7 +298,8 @@ Partial Public Class BackupSettingsForm
                 MainForm.UpdateToolbarVisibility()
                 Dim columnIndex As Integer = 0
                 ' This maps the active form code to a 1-based column. Unlisted codes leave 0 and
-                ' skip the refresh check.
+                ' skip the refresh check. Values(36) is "H" then hex code and flag per column, so the
+                ' column's flag is character columnIndex * 3.
                 Select Case MainForm.ActiveFormCode
                     Case 12
                         columnIndex = 1
@@ -320,7 +321,7 @@ Partial Public Class BackupSettingsForm
                         columnIndex = 9
                 End Select
                 If columnIndex > 0 Then
-                    If AppSettings.Values(36).ToString.Substring(columnIndex - 1, 1) = AppConfig.DigitZeroText Then
+                    If AppSettings.Values(36).ToString.Substring(columnIndex * 3, 1) = AppConfig.DigitZeroText Then
                         MainForm.ShowOverview(Nothing, Nothing)
                     End If
                 End If
