@@ -532,6 +532,7 @@ Public Class Database
             recordHash = GetRecordHash(recordId, e)
             b.Append(AppConfig.UpdateStatementPrefix & " e=" & e & ", t='" & recordHash & "' where a= " & recordId & ";" & vbCrLf)
             If counter Mod 300 = 0 Then
+                Execute(b.ToString, False)
                 b.Clear()
             End If
         Next
@@ -539,6 +540,7 @@ Public Class Database
         My.Forms.WaitMessageForm.labMsg.Text = ""
 
         Debug.Print(b.ToString)
+        Execute(b.ToString, False)
         Application.DoEvents()
         My.Forms.WaitMessageForm.Close()
 
