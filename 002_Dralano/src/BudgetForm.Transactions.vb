@@ -569,10 +569,10 @@ Partial Public Class BudgetForm
                 Me.LabelInfo.Text = DateTime.Now.Year.ToString
 
             Case 77
-                ' DayOfWeek counts Sunday as 0, so subtracting j and adding 1 steps back to
-                ' Monday.
+                ' DayOfWeek counts Sunday as 0, so (j + 6) Mod 7 is the days since Monday and
+                ' subtracting it steps back to Monday; a Sunday steps back 6 days.
                 Dim j = CInt(Now.DayOfWeek) '0=sun,1 mon,.....
-                startDate = DateSerial(Now.Year, Now.Month, Now.Day - j + 1)
+                startDate = DateSerial(Now.Year, Now.Month, Now.Day - (j + 6) Mod 7)
                 endDate = DateAdd(DateInterval.Day, 6, startDate)
                 BalancedRadioButton.Text = "W" & DatePart(DateInterval.WeekOfYear, DateTime.Now, FirstDayOfWeek.Monday, FirstWeekOfYear.System).ToString()
 
