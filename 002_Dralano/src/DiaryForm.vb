@@ -196,7 +196,7 @@ Public Class DiaryForm
             ' The year list runs downward from Items(0). For example, if Items(0) is Y, then year
             ' Y-2 is at index 2. A year outside the list throws and is ignored, so the combo is
             ' left unchanged.
-            YearCombo.SelectedIndex = CInt(YearCombo.Items(0)) - FirstMonthCalendar.ActiveMonth.Year
+            YearCombo.SelectedItem = YearCombo.Items(CInt(YearCombo.Items(0)) - FirstMonthCalendar.ActiveMonth.Year)
         Catch t As Exception
         End Try
         _suppressEvents = False
@@ -486,6 +486,7 @@ Public Class DiaryForm
     Private Sub DeleteButton_Click(sender As Object, e As EventArgs) Handles DeleteButton.Click
         If Not CipherHelper.CanWrite(13, CByte(AppSettings.DefaultTag), False) Then Return
         If Not IsNumeric(EntryBrowser.Tag) Then EntryBrowser.Tag = "0"
+        If EntryBrowser.Tag.ToString = "0" Then Return
         If MsgBox(Localization.GetText("w2873", "") & "?", MsgBoxStyle.YesNo, Nothing) = MsgBoxResult.No Then Return
         Database.SetStatus(CType(EntryBrowser.Tag, ULong), 1, "", True)
         EntryBrowser.Tag = "0"
