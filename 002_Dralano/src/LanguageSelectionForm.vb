@@ -57,8 +57,10 @@ Public Class LanguageSelectionForm
         End If
         Try
             Me.LanguageComboBox.SelectedValue = currentLanguage
-            ' A culture the list lacks selects nothing (it does not throw): English then.
+            ' A culture the list lacks selects nothing (it does not throw): English then, and the
+            ' first entry when the list lacks English too.
             If Me.LanguageComboBox.SelectedIndex = -1 Then Me.LanguageComboBox.SelectedValue = "en-US"
+            If Me.LanguageComboBox.SelectedIndex = -1 Then Me.LanguageComboBox.SelectedIndex = 0
         Catch ex As Exception
             Try
                 Me.LanguageComboBox.SelectedValue = "en-US"
