@@ -239,9 +239,9 @@ Partial Public Class MainForm
                             End If
                         End If
                         AppSettings.RecordKey = DateHelper.ToKeyString(Cnv.FromBase64(dictPWenc.Fields(7)))
-                        frnd = Asc(sAuthorityId.Substring(0, 1)) - 97
+                        frnd = If(sAuthorityId = "", 0, Asc(sAuthorityId.Substring(0, 1)) - 97)
                         p17enc = crypto.ComputeHash(Encoding.UTF8.GetBytes(uid.ToString & pwchars), frnd + 17, HashAlgorithm.Sha256)
-                        Dim sk17 As String() = crypto.DecryptSuffixIv(sAuthorityId.Substring(1), p17enc, "base64").Split(Chr(31))
+                        Dim sk17 As String() = crypto.DecryptSuffixIv(Mid(sAuthorityId, 2), p17enc, "base64").Split(Chr(31))
                         If sk17.Length < 3 Then
                             sAuthorityId = Chr(frnd + 97).ToString & crypto.EncryptSuffixIv(uid.ToString & Chr(31) & soldpw & Chr(31) & dictPWenc.Fields(2).ToString, p17enc, "base64")
                             ' Insert into database:
@@ -402,7 +402,7 @@ Partial Public Class MainForm
 
                         AddHandler Application.Idle, AddressOf OnIdleUpdate
                         Dim interval_min As Integer = CInt(AppSettings.Values(0))
-                        AutoLockTimer.Interval = interval_min * 60000
+                        If interval_min > 0 Then AutoLockTimer.Interval = interval_min * 60000
                         If interval_min > 0 And AppSettings.Values(25) <> AppConfig.DigitZeroText Then AutoLockTimer.Enabled = True Else AutoLockTimer.Enabled = False
 
                         AppSettings.CanWrite = AppSettings.CanWrite Or AppSettings.IsChiefExaminer
