@@ -306,6 +306,7 @@ Public Class TaskListForm
                         ReloadTasks()
 
                     Catch ex As Exception
+                        MessageBox.Show(ex.Message)
                     End Try
             End Select
 
