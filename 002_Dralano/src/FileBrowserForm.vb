@@ -153,7 +153,7 @@ Public Class FileBrowserForm
 
     Private Sub DeleteFolder_Click(sender As Object, e As EventArgs) Handles FolderDeleteMenuItem.Click, DeleteButton.Click
         If Not _canManageFolders Then Return
-        If FolderTreeView.SelectedNode Is FolderTreeView.TopNode Then Return
+        If FolderTreeView.SelectedNode Is FolderTreeView.Nodes(0) Then Return
         ' The list shows the last clicked folder's files, and a folder is removed only when that
         ' list is empty.
         If FileBrowser.FileList.Items.Count > 0 Then
