@@ -332,6 +332,7 @@ Public Class CategoriesForm
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
         Me.Close()
 
