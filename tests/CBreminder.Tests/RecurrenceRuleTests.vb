@@ -23,9 +23,12 @@ Public Class RecurrenceRuleTests
     Public Sub EveryNDaysCountsFromTheSeriesStart()
         Dim db = NewDatabase()
         AddEvent(db, 1, #1/1/2025 8:00#, 6, "200003")
+        AddEvent(db, 2, #1/1/2025 10:00#, 2 * 288 + 6, "200001")
         UiThread.Run(Sub()
                        Dim reminder = StartReminder(db)
                        Assert.Equal({Shown(#1/10/2025 8:00#)}, Check(reminder, #1/10/2025 7:30#))
+                       ' A lead of two days and more: the occurrence two steps on is the one due.
+                       Assert.Equal({Shown(#1/12/2025 10:00#)}, Check(reminder, #1/10/2025 9:30#, snooze:=False))
                        Assert.Empty(Check(reminder, #1/11/2025 7:30#))
                    End Sub)
     End Sub

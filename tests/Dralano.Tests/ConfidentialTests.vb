@@ -119,9 +119,19 @@ Public Class ConfidentialTests
     Public Sub SubcategoryAddedInTheTemplatesDialogIsStored()
         UiHarness.Respond = AddressOf AddWallets
         Try
-            OnUiThread(Sub() Vault.ResetButton.PerformClick())      ' "…": the templates dialog
+            ' A first save the database refuses is reported, not passed over.
+            Database.Execute("create trigger refuse before update on tt when old.p=10 and old.q=16 begin select raise(abort, 'refused'); end;", False, "")
+            UiHarness.Messages.Clear()
+            OnUiThread(Sub() Vault.ResetButton.PerformClick())
+            Database.Execute("drop trigger refuse;", False, "")
+            Assert.Contains("refused", Assert.Single(UiHarness.Messages))
+            OnUiThread(Sub()
+                           Global.Dralano.My.MyProject.Forms.MainForm.FeatureMenuItem16.PerformClick()   ' View > Confidential: as stored
+                           Vault.ResetButton.PerformClick()                                               ' "…": the templates dialog
+                       End Sub)
         Finally
             UiHarness.Respond = Nothing
+            Database.Execute("drop trigger if exists refuse;", False, "")
         End Try
         Dim row As ULong = Database.QueryId("p=10 and q=16 and d=0", "", False)
         Assert.Contains("<c>Wallets</c>", New EncryptionHelper().DecryptWithMetadata(Database.QueryScalar("f", "a=" & row, ""), -1, row))
@@ -136,9 +146,11 @@ Public Class ConfidentialTests
             With DirectCast(dialog, CategoryForm)
                 If .CategoryListView.Items.Cast(Of ListViewItem)().Any(Function(i) i.Text = "Wallets") Then .SaveButton.PerformClick() Else .AddButton.PerformClick()
             End With
-        Else
+        ElseIf dialog.Controls.OfType(Of TextBox)().Any() Then
             dialog.Controls.OfType(Of TextBox)().First().Text = "Wallets"
             dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+        Else
+            Return False   ' a message, noted by the harness
         End If
         Return True
     End Function

@@ -15,13 +15,13 @@ Public Class ContactsFindTests
         UiHarness.Messages.Clear()
     End Sub
 
-    ''' <summary>Imports two contacts (their names end in tag) from a Google CSV through Contacts > Import.</summary>
-    Private Sub ImportGoogleCsv(tag As String)
+    ''' <summary>Imports two contacts (their names end in tag) from a Google CSV through Contacts > Import; Anna has the two events given (type and value each).</summary>
+    Private Sub ImportGoogleCsv(tag As String, Optional events As String = ",,,")
         Dim file As String = IO.Path.Combine(_folder, tag & ".csv")
         IO.File.WriteAllText(file, "Name,Given Name,Family Name,Birthday,Notes,Group Membership,E-mail 1 - Type,E-mail 1 - Value,Phone 1 - Type,Phone 1 - Value,Address 1 - Type,Address 1 - Formatted,Address 1 - Street,Address 1 - City,Address 1 - PO Box,Address 1 - Region,Address 1 - Postal Code,Address 1 - Country,Address 1 - Extended Address," &
-            "Address 2 - Type,Address 2 - Formatted,Address 2 - Street,Address 2 - City,Address 2 - PO Box,Address 2 - Region,Address 2 - Postal Code,Address 2 - Country,Address 2 - Extended Address" & vbCrLf &
-            "Anna " & tag & ",Anna," & tag & ",--03-05,Likes tea,Friends " & tag & " ::: * My Contacts,Home,anna@example.org,Mobile,+49 111,Home,""Main St 1" & vbCrLf & "Berlin"",Main St 1,Berlin,,,10115,Germany,,Work,Side St 2,Side St 2,Hamburg,,,20095,Germany," & vbCrLf &
-            "Carl " & tag & ",Carl," & tag & ",1970-07-14,,Golf " & tag & ",Work,carl@example.com,Work,+49 222,,,,,,,,,,,,,,,,,," & vbCrLf)
+            "Address 2 - Type,Address 2 - Formatted,Address 2 - Street,Address 2 - City,Address 2 - PO Box,Address 2 - Region,Address 2 - Postal Code,Address 2 - Country,Address 2 - Extended Address,Event 1 - Type,Event 1 - Value,Event 2 - Type,Event 2 - Value" & vbCrLf &
+            "Anna " & tag & ",Anna," & tag & ",--03-05,Likes tea,Friends " & tag & " ::: * My Contacts,Home,anna@example.org,Mobile,+49 111,Home,""Main St 1" & vbCrLf & "Berlin"",Main St 1,Berlin,,,10115,Germany,,Work,Side St 2,Side St 2,Hamburg,,,20095,Germany,," & events & vbCrLf &
+            "Carl " & tag & ",Carl," & tag & ",1970-07-14,,Golf " & tag & ",Work,carl@example.com,Work,+49 222,,,,,,,,,,,,,,,,,,,,,," & vbCrLf)
         UiHarness.SavePath = file
         _start.Form.UndoMenuItem2.PerformClick()
     End Sub
@@ -67,11 +67,11 @@ Public Class ContactsFindTests
     End Sub
 
     <Fact>
-    Public Sub BirthdayWithoutAYearShowsOnTheCardAndInTheEditor()
+    Public Sub BirthdayWithoutAYearShowsAndEveryEventIsKeptByTheEditor()
         Dim card As String = "", editor As String = ""
         OnUiThread(Sub()
                        _start.Form.SwitchView(11)
-                       ImportGoogleCsv("Yearless")
+                       ImportGoogleCsv("Yearless", "Anniversary,2010-06-12,Other,2015-09-01")
                        With Global.Dralano.My.MyProject.Forms.ContactsForm
                            .ContactList.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Anna Yearless").Selected = True
                            card = .DetailsBrowser.Document.Body.InnerHtml
@@ -88,7 +88,10 @@ Public Class ContactsFindTests
         Assert.Empty(UiHarness.Messages.Where(Function(m) m.Contains("Date")))
         Assert.Contains(Format(#3/5/2000#, "M"), card)
         Assert.Equal(Format(#3/5/2000#, "dd MMMM"), editor)
-        Assert.Equal("--03-05", Contacts("Yearless").First(Function(r) r(4) = "Anna")(17))
+        Dim anna As String() = Contacts("Yearless").First(Function(r) r(4) = "Anna")
+        Assert.Equal("--03-05", anna(17))
+        ' Saving writes each event back in its place among the others.
+        Assert.Equal({"Anniversary", "Other"}, anna(29).Split(ChrW(17)).Select(Function(d) d.Split(ChrW(31))(0)))
     End Sub
 
     <Fact>

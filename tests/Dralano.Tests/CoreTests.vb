@@ -61,6 +61,25 @@ Public Class CoreTests
         End Try
     End Sub
 
+    ''' <summary>Settings saved with a change while Contacts shows: its module stays checked, so Contacts stays shown.</summary>
+    <Fact>
+    Public Sub SavedSettingsKeepTheListedViewWhoseModuleStaysOn()
+        Open(_start)
+        Dim views As New List(Of Integer)
+        OnUiThread(Sub()
+                       _start.Form.SwitchView(11)
+                       For Each change As Integer In {1, -1}   ' the auto-lock minutes one up, then back
+                           Using settings As New BackupSettingsForm
+                               settings.Show()
+                               settings.IntervalMinutes.Value += change
+                               settings.CancelButton.PerformClick()   ' OK
+                           End Using
+                           views.Add(_start.Form.ActiveFormCode)
+                       Next
+                   End Sub)
+        Assert.Equal({11, 11}, views)
+    End Sub
+
     <Fact>
     Public Sub RestoreReplacesTheOpenDatabaseWithItsBackup()
         Open(_start)

@@ -72,6 +72,22 @@ Public Class FilesTests
                        ' Its parent is selected, so Add folder has where to add.
                        Assert.Same(files.FolderTreeView.Nodes(0), files.FolderTreeView.SelectedNode)
                        Assert.DoesNotContain("Old", Subfolders(OpenFiles().FolderTreeView.Nodes(0)))
+                       ' Nor is the root deleted when the window is made small and the root scrolled out of view.
+                       Dim size As Size = _start.Form.Size
+                       _start.Form.Height = 200
+                       files = OpenFiles()
+                       Dim tree As TreeView = files.FolderTreeView
+                       Dim deep As TreeNode = AddFolder(files, "Deep"), lowest As TreeNode = deep
+                       While tree.VisibleCount >= tree.GetNodeCount(True)
+                           lowest = AddFolder(files, "Deeper")
+                       End While
+                       tree.SelectedNode = tree.Nodes(0)
+                       tree.TopNode = lowest                       ' scrolled down
+                       files.DeleteButton.PerformClick()
+                       _start.Form.Size = size
+                       Assert.Equal(1, tree.Nodes.Count)
+                       tree.SelectedNode = deep                    ' the added folders go again
+                       files.DeleteButton.PerformClick()
                    End Sub)
     End Sub
 

@@ -19,4 +19,27 @@ Public Class FormsTests
         Assert.Empty(failed)
         Assert.Contains(GetType(CalendarForm), formTypes)
     End Sub
+
+    ''' <summary>A stored language the list lacks, with no English listed either: the first listed language is offered and confirmed.</summary>
+    <Fact>
+    Public Sub LanguageDialogConfirmsTheFirstListedLanguageWhenNeitherTheStoredOneNorEnglishIsListed()
+        Dim settings = Global.Dralano.My.MySettings.Default
+        Dim languages As String = settings.available_languages, language As String = AppSettings.Language
+        Dim chosen As String = Nothing
+        Try
+            settings("available_languages") = "de-DE,Deutsch;it-IT,Italiano"
+            AppSettings.Language = "fr-FR"
+            OnUiThread(Sub()
+                           Using dialog As New LanguageSelectionForm
+                               dialog.Show()
+                               dialog.ConfirmButton.PerformClick()
+                               chosen = dialog.SelectedLanguage
+                           End Using
+                       End Sub)
+        Finally
+            settings("available_languages") = languages
+            AppSettings.Language = language
+        End Try
+        Assert.Equal("de-DE", chosen)
+    End Sub
 End Class

@@ -47,12 +47,18 @@ Partial Public Class StartTests
         Assert.Equal(15, AppSettings.FeatureRights(37))
     End Sub
 
-    ''' <summary>The catalogue gets a service (the service dialog's edit button), the consultation a line of it.</summary>
+    ''' <summary>
+    ''' The catalogue gets a service (the service dialog's edit button), the consultation a line of
+    ''' it, given a note before the save; the stored line, confirmed unchanged and then deleted in
+    ''' an edit that is cancelled, stays as saved.
+    ''' </summary>
     <Fact>
     Public Sub ServiceLineFromTheCatalogueIsSavedWithItsAmount()
         Open()
         Dim price As String = Format(80.5D, "0.00")
         Dim saved As String() = Nothing
+        Dim kept As String() = Nothing
+        Dim unchanged As String = Nothing
         Try
             Dim office = OpenCustomer("Service", Function(dialog)
                                                      If TypeOf dialog Is ServicePriceForm Then
@@ -65,8 +71,12 @@ Partial Public Class StartTests
                                                          End With
                                                      ElseIf TypeOf dialog Is ServiceAddForm Then
                                                          With DirectCast(dialog, ServiceAddForm)
-                                                             .EditButton.PerformClick()
-                                                             .ItemComboBox.SelectedIndex = .ItemComboBox.FindStringExact("Consultation hour")
+                                                             If ._selectionText = "" Then
+                                                                 .EditButton.PerformClick()
+                                                                 .ItemComboBox.SelectedIndex = .ItemComboBox.FindStringExact("Consultation hour")
+                                                             ElseIf ._pendingId = 0 Then
+                                                                 .NoteTextBox.Text = "Paid in cash"   ' the new line, not yet saved
+                                                             End If
                                                              .ConfirmButton.PerformClick()
                                                          End With
                                                      Else
@@ -74,18 +84,61 @@ Partial Public Class StartTests
                                                      End If
                                                      Return True
                                                  End Function)
+            Dim lines = Function() office.ServiceListView.Items.Cast(Of ListViewItem)().Select(Function(line) line.SubItems(1).Text & " " & line.SubItems(2).Text).ToArray()
             OnUiThread(Sub()
                            office.AddConsultButton.PerformClick()
                            office.NoteTextBox.Text = "First consultation"
                            office.AddServiceButton.PerformClick()
+                           office.ServiceListView.Items(0).Selected = True
+                           office.EditRowButton.PerformClick()
                            office.OkButton.PerformClick()
                            ' The saved note is selected again and its lines read back from the database.
-                           saved = office.ServiceListView.Items.Cast(Of ListViewItem)().Select(Function(line) line.SubItems(1).Text & " " & line.SubItems(2).Text).ToArray()
+                           saved = lines()
+                       End Sub)
+            Assert.Equal({"Consultation hour " & price}, saved)
+            ' In an edit the stored line is confirmed unchanged, then deleted; the edit is cancelled, another saved.
+            OnUiThread(Sub()
+                           office.EditButton.PerformClick()
+                           office.ServiceListView.Items(0).Selected = True
+                           office.EditRowButton.PerformClick()
+                           unchanged = CStr(office.ServiceListView.Items(0).Tag)
+                           office.ServiceListView.Items(0).Selected = True
+                           UiHarness.AnswerYes = True
+                           office.DeleteRowButton.PerformClick()
+                           UiHarness.AnswerYes = False
+                           office.CancelButton.PerformClick()
+                           office.EditButton.PerformClick()
+                           office.OkButton.PerformClick()
+                           kept = lines()
+                       End Sub)
+        Finally
+            UiHarness.Respond = Nothing
+            UiHarness.AnswerYes = False
+        End Try
+        ' State 0: the line confirmed unchanged is not marked to be rewritten.
+        Assert.StartsWith("0 ", unchanged)
+        Assert.Equal(saved, kept)
+    End Sub
+
+    ''' <summary>Show all puts the customer's notes on one page; a note's &lt; and &amp; show as typed.</summary>
+    <Fact>
+    Public Sub ShowAllListsTheNotesAsTyped()
+        Open()
+        Dim page As String = Nothing
+        Try
+            Dim office = OpenCustomer("Notes", Function(dialog) False)
+            OnUiThread(Sub()
+                           office.AddConsultButton.PerformClick()
+                           office.NoteTextBox.Text = "Fees < 100 & paid"
+                           office.OkButton.PerformClick()
+                           office.ShowAllCheckBox.Checked = True
+                           page = office.NoteTextBox.Text   ' the page given to the browser
+                           office.ShowAllCheckBox.Checked = False
                        End Sub)
         Finally
             UiHarness.Respond = Nothing
         End Try
-        Assert.Equal({"Consultation hour " & price}, saved)
+        Assert.Contains(">Fees &lt; 100 &amp; paid</p>", page)
     End Sub
 
     <Fact>

@@ -33,10 +33,15 @@ Public Class ReencryptTests
         IO.File.WriteAllBytes(IO.Path.Combine(_folder, "a.txt"), original)
         AppSettings.c0378 = 2   ' An edition whose file panel offers Add.
         UiHarness.NewPassphrase = "Brand New Horse 42!"
-        ' The log-in the program shows after re-encryption is given the new passphrase.
+        ' The log-in the program shows after re-encryption is given the new passphrase; the first
+        ' prompt for a new passphrase is cancelled.
+        Dim cancel As Boolean = True
+        Dim key As String = AppSettings.c3440
         UiHarness.Respond = Function(dialog)
                                 If TypeOf dialog Is LoginForm Then UiHarness.Passphrase = UiHarness.NewPassphrase
-                                Return False
+                                If Not (cancel AndAlso TypeOf dialog Is PassphraseDialog AndAlso DirectCast(dialog, PassphraseDialog).chkConfirm.Checked) Then Return False
+                                DirectCast(dialog, PassphraseDialog).btnCancel.PerformClick()
+                                Return True
                             End Function
         OnUiThread(Sub()
                        Using contact As New ContactForm
@@ -50,6 +55,9 @@ Public Class ReencryptTests
                        Using settings As New BackupSettingsForm
                            settings.Show()
                            settings.OptionsTabs.SelectTab("RestrictedTab")   ' asks the current passphrase
+                           settings.DefaultsButton.PerformClick()            ' Re-encrypt, the new passphrase cancelled
+                           Assert.Equal(key, AppSettings.c3440)              ' the open database keeps its key
+                           cancel = False
                            settings.DefaultsButton.PerformClick()            ' Re-encrypt: confirm, current passphrase, the new one twice
                        End Using
                    End Sub)

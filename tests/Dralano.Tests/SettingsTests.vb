@@ -147,6 +147,24 @@ Public Class SettingsTests
                    End Sub)
     End Sub
 
+    ''' <summary>Opening a database from before column u adds it (as OpenDatabase does) and stamps and rehashes each record.</summary>
+    <Fact>
+    Public Sub AnOldDatabaseGainsColumnUAndItsRecordsAreStampedAndRehashed()
+        Dim id As ULong = Database.GetNowStamp(), stamp As Long = Database.GetTimestamp(-1440)
+        Database.Execute(Database.BuildSaveSql("b='note',t='" & Database.ComputeRecordHash(id, stamp, "note", "", "") & "'", id, 14, 0, stamp) & "ALTER TABLE tt DROP COLUMN u;", False, "")
+        Try
+            OnUiThread(Sub() Database.EnsureColumn("u", 2))
+        Finally
+            ' The backup the upgrade leaves beside the database, <database>.yyMMddHHmmss.
+            For Each copy In IO.Directory.GetFiles(IO.Path.GetDirectoryName(_database), IO.Path.GetFileName(_database) & ".*").Where(Function(f) f <> _database)
+                IO.File.Delete(copy)
+            Next
+        End Try
+        Dim row As DataRow = Database.QueryRow("a=" & id)
+        Assert.NotEqual(stamp, CLng(row("e")))
+        Assert.Equal(Database.GetRecordHash(id, CLng(row("e"))), CStr(row("t")))
+    End Sub
+
     <Fact>
     Public Sub TheDaysBackupIsACopyOfTheDatabaseInTheChosenFolder()
         Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "bkp-" & Guid.NewGuid().ToString("N"))

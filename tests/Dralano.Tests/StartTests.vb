@@ -44,7 +44,7 @@ Friend Module UiHarness
     ''' answer may open the next dialog. After a failed answer every dialog is closed.
     ''' </summary>
     Private Sub AnswerDialog()
-        Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso f.Modal)
+        Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso f.Modal AndAlso f.IsHandleCreated)
         ' A dialog whose answer is still running (it opens the next one) is not answered twice.
         If dialog Is Nothing OrElse Pending OrElse Answering.Contains(dialog) Then Return
         Pending = True

@@ -19,7 +19,7 @@ Public Class TaskDiaryNoteTests
         UiHarness.Respond = Nothing
     End Sub
 
-    ''' <summary>Tasks > Delete > Completed tasks, then All tasks in list: only task rows go, the list follows at once and the database still opens.</summary>
+    ''' <summary>Tasks > Delete > Completed tasks, then All tasks in list: only task rows go, the list follows at once and the database still opens; a refused bulk delete is reported.</summary>
     <Fact>
     Public Sub BulkDeletesTakeOnlyTasksAndEmptyTheList()
         Dim others As Integer = 0
@@ -28,6 +28,16 @@ Public Class TaskDiaryNoteTests
                        others = Database.CountRows("d=0 and p<>15")
                        Dim tasks = Global.Dralano.My.MyProject.Forms.TaskListForm.TaskList
                        Dim count As Integer = tasks.Items.Count
+                       ' A bulk delete the database refuses is reported and leaves the list as it was.
+                       Database.Execute("create trigger locked before update on tt begin select raise(abort,'locked'); end;", False)
+                       Try
+                           _start.Form.FullScreenMenuItem.PerformClick()
+                       Finally
+                           Database.Execute("drop trigger locked;", False)
+                       End Try
+                       Assert.Equal(count, tasks.Items.Count)
+                       Assert.Contains("locked", Assert.Single(UiHarness.Messages))
+                       UiHarness.Messages.Clear()
                        tasks.Items(0).Checked = True
                        _start.Form.ZoomMenuItem.PerformClick()
                        Assert.Equal(count - 1, tasks.Items.Count)
@@ -44,7 +54,7 @@ Public Class TaskDiaryNoteTests
         Assert.Empty(UiHarness.Messages)
     End Sub
 
-    ''' <summary>A diary entry added and deleted leaves the day offering Add, not Edit.</summary>
+    ''' <summary>A diary entry added and deleted leaves the day offering Add, not Edit; Ctrl+D there and a calendar moved past the year list do no harm.</summary>
     <Fact>
     Public Sub DiaryOffersAddAfterDelete()
         UiHarness.Respond = Function(dialog)
@@ -61,8 +71,15 @@ Public Class TaskDiaryNoteTests
                        diary.AddButton.PerformClick()
                        Assert.True(diary.EditButton.Visible)
                        diary.DeleteButton.PerformClick()
+                       ' Ctrl+D again on the day now without an entry does nothing.
+                       GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(diary, {New KeyEventArgs(Keys.Control Or Keys.D)})
                        Assert.True(diary.AddButton.Visible)
                        Assert.False(diary.EditButton.Visible)
+                       ' The first calendar moved into next year, which the year list lacks: the year stays and a month can be chosen.
+                       CType(diary.Controls.Find("c2613", True)(0), Pabo.Calendar.MonthCalendar).ActiveMonth.Year = Now.Year + 1
+                       Assert.Equal(Now.Year.ToString, diary.YearCombo.Text)
+                       diary.MonthCombo.SelectedIndex = (diary.MonthCombo.SelectedIndex + 1) Mod 12
+                       diary.TodayButton.PerformClick()
                    End Sub)
     End Sub
 
