@@ -685,13 +685,16 @@ Partial Public Class AuthForm
                 Me.CategoryComboBox2.SelectedValue = groupValue.ToString
                 Me.SelectItemByTag(Me._entryId.ToString)
 
+            ElseIf (archiveState = 2) And (Me._isArchiveView = False) Then
+                ' An entry saved as archived is dropped from the list, and a new one is not added,
+                ' unless the archive view (9998) is showing.
+                If Me._editedEntryId <> 0 Then Me.EntryList.Items.Remove(Me.EntryList.SelectedItems.Item(0))
+                Me.SetEditMode(False)
+                Me.AnchorPanel.Visible = False
+                Me.UpdateButtonStates(False)
+                Exit Sub
+
             ElseIf Me._editedEntryId = 0 Then
-                If (archiveState = 2) And (Me._isArchiveView = False) Then
-                    Me.SetEditMode(False)
-                    Me.AnchorPanel.Visible = False
-                    Me.UpdateButtonStates(False)
-                    Exit Sub
-                End If
                 Dim newItem As ListViewItem
                 newItem = Me.EntryList.Items.Add(Me.FilterBox.Text)
                 newItem.Tag = Me._entryId.ToString
@@ -699,16 +702,6 @@ Partial Public Class AuthForm
                 newItem.Selected = True
 
             Else
-                ' An entry saved as archived is dropped from the list unless the archive view
-                ' (9998) is showing.
-                If (archiveState = 2) And (Me._isArchiveView = False) Then
-                    Me.EntryList.Items.Remove(Me.EntryList.SelectedItems.Item(0))
-                    Me.SetEditMode(False)
-                    Me.AnchorPanel.Visible = False
-                    Me.UpdateButtonStates(False)
-                    Exit Sub
-                End If
-
                 Me.SelectItemByTag(Me._entryId.ToString)
 
                 If Me.EntryList.SelectedItems(0).Text <> Me.FilterBox.Text Then
