@@ -33,11 +33,12 @@ Public Partial Class ContactForm
     Private CurrentRecord As ContactForm.ContactRecord = Nothing
     ''' <summary>
     ''' Appending "\" and then collapsing "\\" leaves exactly one trailing backslash: "C:\Data" and
-    ''' "C:\Data\" both become "C:\Data\".
+    ''' "C:\Data\" both become "C:\Data\". The first character is kept apart, so a share path
+    ''' keeps its leading "\\".
     ''' </summary>
-    Private DataFolder As String = (AppSettings.EncryptedFolder & "\").Replace("\\", "\")
-    Private SecondFolder As String = (AppSettings.TempFolder & "\").Replace("\\", "\")
-    Private ThirdFolder As String = (AppSettings.DocumentsFolder & "\").Replace("\\", "\")
+    Private DataFolder As String = Strings.Left(AppSettings.EncryptedFolder, 1) & (Mid(AppSettings.EncryptedFolder, 2) & "\").Replace("\\", "\")
+    Private SecondFolder As String = Strings.Left(AppSettings.TempFolder, 1) & (Mid(AppSettings.TempFolder, 2) & "\").Replace("\\", "\")
+    Private ThirdFolder As String = Strings.Left(AppSettings.DocumentsFolder, 1) & (Mid(AppSettings.DocumentsFolder, 2) & "\").Replace("\\", "\")
     Private StatusText As String = ""
 
     Private RecordCache As Dictionary(Of ULong, ContactForm.ContactRecord) = New Dictionary(Of ULong, ContactForm.ContactRecord)
@@ -658,13 +659,13 @@ Public Partial Class ContactForm
                     Dim periodValue As String = CStr(DateHelper.ToDayNumber(entryDate, #7/15/1986#))
 
                     Dim entryText As String = Chr(CInt(Record.c3767(0))) & Chr(CInt(Record.c3767(1))) & DisplayNameBox.Text & ": " & entryFields(0)
-                    Dim entryCipher As String = CipherHelper.EncryptField(entryText, entryId, CInt(Record.c3767(0)), Nothing)
 
                     entryId = Database.FindId(entryId, "")
                     If entryId = 0 Then entryId = Database.GetNowStamp()
                     ' The resolved id is written back into the entry so the stored record points
                     ' at the event row.
                     entryFields(3) = CStr(entryId)
+                    Dim entryCipher As String = CipherHelper.EncryptField(entryText, entryId, CInt(Record.c3767(0)), Nothing)
 
                     ' Mode 0 updates the existing event row with d=1, mode 1 inserts a new event,
                     ' and any other mode writes nothing.
