@@ -1137,6 +1137,7 @@ Public Class ContactsForm
             Try
                 IO.File.WriteAllText(_exfd1.FileName, csvText.ToString)
             Catch ex As Exception
+                MessageBox.Show(ex.Message)
             End Try
         End If
     End Sub
@@ -1210,10 +1211,11 @@ Public Class ContactsForm
             Me.Cursor = Cursors.WaitCursor
             ' InStr returns a 1-based position and Chars takes a 0-based index, so pos + 10 - 1
             ' points at the character just after "Given Name". For a header starting "Name,Given
-            ' Name", pos is 6 and index 15 is the ",", which becomes the delimiter.
+            ' Name", pos is 6 and index 15 is the ",", which becomes the delimiter. In a quoted
+            ' header that character is the closing quote, and the delimiter follows it.
             Dim _CD As Char = _FirstRow.Chars(pos + "Given Name".Length - 1)
             If _CD = """" Then
-                _CD = _FirstRow.Chars(pos + 1)
+                _CD = _FirstRow.Chars(pos + "Given Name".Length)
             End If
             _csv.SetDelimiters(CStr(_CD))
             '*
@@ -1394,7 +1396,7 @@ Public Class ContactsForm
                                         For groupNo = 0 To groupsInRow.Length - 1
                                             '*** список групп
                                             If groupsInRow(groupNo) <> "* My Contacts" Then
-                                                groupIndex = groupNames.IndexOf(groupsInRow(groupNo))
+                                                groupIndex = groupNames.FindIndex(Function(name) String.Compare(name, groupsInRow(groupNo), True) = 0)
                                                 If groupIndex = -1 Then
                                                     '** добавляем новую группу к контакту
                                                     groupNames.Add(groupsInRow(groupNo))
