@@ -558,8 +558,9 @@ Partial Public Class EventEditForm2
 
                         isNew = True
                         ' The new record keeps the edited pattern, but it switches to end mode "2"
-                        ' and starts its range at the edited date.
-                        recurrence = recurrence.Substring(0, 1) & "2" & recurrence.Substring(2)
+                        ' and starts its range at the edited date. Without a pattern it is a single
+                        ' event.
+                        If recurrence <> "" Then recurrence = recurrence.Substring(0, 1) & "2" & recurrence.Substring(2)
                         EndDateRadio.Checked = True
                         RangeStartPicker.Value = StartDate.Date
                     Case 3
@@ -703,9 +704,9 @@ Partial Public Class EventEditForm2
             ' replaced by a half-hour slot.
             If StartDatePicker.Value.TimeOfDay.TotalMinutes = 0 And EndDatePicker.Value.TimeOfDay.TotalMinutes > 1434 Then
                 durationMinutes = 30
-                ' Starts at the next half hour after now. Example: 14:10 is 850 minutes, 850\30*30
+                ' Starts at the next half hour after now. Example: 14:10 is 850 minutes, (850\30)*30
                 ' + 30 = 870, which is 14:30.
-                StartDatePicker.Value = DateAdd(DateInterval.Minute, (CLng(Now.TimeOfDay.TotalMinutes) \ 30 * 30) + 30, StartDatePicker.Value.Date)
+                StartDatePicker.Value = DateAdd(DateInterval.Minute, ((CLng(Now.TimeOfDay.TotalMinutes) \ 30) * 30) + 30, StartDatePicker.Value.Date)
                 EndDatePicker.Value = DateAdd(DateInterval.Minute, 30, StartDatePicker.Value)
 
                 StartTimePicker.Value = StartDatePicker.Value
@@ -1085,6 +1086,9 @@ Partial Public Class EventEditForm2
                     YearlyMonthCombo.SelectedIndex = interval
 
             End Select
+            ' The range start day uses the same base date as the l column written by Save. It is
+            ' set before the count below, which counts from it.
+            RangeStartPicker.Value = DateHelper.FromDayNumber(startDay, #7/15/1986#)
             Select Case endMode
                 Case 0
                     NoEndDateRadio.Checked = True
@@ -1101,8 +1105,6 @@ Partial Public Class EventEditForm2
                     RangeEndPicker.Value = DateHelper.FromDayNumber(endDay, #4/28/1989#)
                     OccurrenceCount.Value = EventStore.CountOccurrences(recurrenceType, RangeStartPicker.Value, RangeEndPicker.Value, interval, weekdays, weekIndex, dayIndex)
             End Select
-            ' The range start day uses the same base date as the l column written by Save.
-            RangeStartPicker.Value = DateHelper.FromDayNumber(startDay, #7/15/1986#)
 
             UpdateEndModeControls()
         End If
