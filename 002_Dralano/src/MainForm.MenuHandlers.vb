@@ -605,8 +605,9 @@ Partial Public Class MainForm
 
 
     Private Sub MainForm_SizeChangedChrome(sender As Object, e As EventArgs) Handles Me.SizeChanged
-        ' Returning to Normal is handled by Restore_Click calling UpdateWindowChrome directly.
-        If Me.WindowState <> FormWindowState.Normal Then UpdateWindowChrome()
+        ' Padding 5 marks the maximized and minimized chrome, so a return to Normal through the
+        ' taskbar or a double-click is caught here too, not only through Restore_Click.
+        If Me.WindowState <> FormWindowState.Normal OrElse Me.Padding.All = 5 Then UpdateWindowChrome()
     End Sub
 
     Private Sub MainToolStrip2_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles MainToolStrip2.ItemClicked
