@@ -208,13 +208,16 @@ Public Class FileBrowserForm
                 If ancestor Is draggedNode Then Return
                 ancestor = ancestor.Parent
             Loop
-            ' The moved tree is stored at once. Failures are ignored.
+            ' The moved tree is stored at once. A failure is shown.
             Try
                 draggedNode.Remove()
                 targetNode.Nodes.Add(draggedNode)
                 targetNode.Expand()
+                ' Mono leaves no folder selected when the selected one is moved; it stays selected.
+                FolderTreeView.SelectedNode = draggedNode
                 SaveFolderTree()
             Catch ex As Exception
+                MessageBox.Show(ex.Message)
             End Try
         ElseIf e.Data.GetDataPresent(AppConfig.ListViewItemTypeName, False) Then
 
