@@ -434,7 +434,7 @@ Public Class Database
                    Optional salt As String = "") As String
         If salt = "" Then salt = AppSettings.HashSalt
         Dim helper As New EncryptionHelper
-        Return CryptoSysPKI.Cnv.ToBase64(CryptoSysPKI.Hash.BytesFromBytes(System.Text.Encoding.UTF8.GetBytes(salt & a & e & b & f & s & u),
+        Return CryptoSysPKI.Cnv.ToBase64(CryptoSysPKI.Hash.BytesFromBytes(System.Text.Encoding.UTF8.GetBytes(salt & a & e & b & f & s & u & o & p & q & g & h & i & j & k & l),
                                         CryptoSysPKI.HashAlgorithm.Md5))
     End Function
     Public Shared Function GetRecordFullHash(a As ULong, e As Long,
@@ -469,7 +469,7 @@ Public Class Database
                 If k = 0 Then k = row("k")
                 If l = 0 Then l = row("l")
                 Try
-                    If m = 0 Then l = row("m")
+                    If m = 0 Then m = row("m")
                 Catch
                 End Try
             End If
