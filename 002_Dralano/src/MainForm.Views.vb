@@ -403,7 +403,9 @@ Partial Public Class MainForm
         Dim r1 As String = profileName & "_" & db
 
         tk = AppConfig.GetConstantText(329)
-        AppSettings.EncryptedFolder = SettingsStore.GetValue(tk, "", "", False).Replace("\\", "\")
+        AppSettings.EncryptedFolder = SettingsStore.GetValue(tk, "", "", False)
+        ' The first character is kept apart, so a share path keeps its leading "\\".
+        AppSettings.EncryptedFolder = Strings.Left(AppSettings.EncryptedFolder, 1) & Mid(AppSettings.EncryptedFolder, 2).Replace("\\", "\")
         ' Option Compare Text makes this match case-insensitive. A stored folder is kept only if
         ' its path contains \<profile>_<database>\enc, e.g. ...\main_ledger\enc\ for profile main
         ' and database ledger; a folder saved for another pair makes the user choose again.
@@ -415,7 +417,7 @@ Partial Public Class MainForm
             Else
                 AppSettings.EncryptedFolder = AppSettings.EncryptedFolder & r1 & "\enc\"
             End If
-            AppSettings.EncryptedFolder = AppSettings.EncryptedFolder.Replace("\\", "\")
+            AppSettings.EncryptedFolder = Strings.Left(AppSettings.EncryptedFolder, 1) & Mid(AppSettings.EncryptedFolder, 2).Replace("\\", "\")
             SettingsStore.SetValue(tk, AppSettings.EncryptedFolder, "", False)
         End If
 
