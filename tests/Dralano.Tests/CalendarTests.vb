@@ -68,6 +68,54 @@ Public Class CalendarTests
         Assert.Equal(before, Rows())
     End Sub
 
+    <Fact>
+    Public Sub LaterOccurrenceShowsTheSeriesCountAndCanBeSplitOffAsASingleEvent()
+        Dim series As ULong = 0, shownCount As Decimal = 0
+        UiHarness.Respond = Function(f)
+                                If Not TypeOf f Is EditRecurringEventForm Then Return False
+                                CType(f, EditRecurringEventForm).FollowingEventsButton.PerformClick()
+                                Return True
+                            End Function
+        OnUiThread(Sub()
+                       Using editor As New EventEditForm2 With {.StartDate = Monday.AddHours(4), .EndDate = Monday.AddHours(5)}
+                           editor.Show()
+                           editor.SubjectText.Text = "Course"
+                           editor.WeeklyRadio.PerformClick()
+                           editor.MondayCheck.Checked = True
+                           editor.RangeStartPicker.Value = Monday.Date
+                           editor.OccurrenceCount.Value = 5
+                           editor.SaveButton.PerformClick()
+                           series = editor.EventId
+                       End Using
+                       ' The third Monday, from here on without a pattern.
+                       Using editor As New EventEditForm2 With {.EventId = series, .StartDate = Monday.AddDays(14).AddHours(4), .EndDate = Monday.AddDays(14).AddHours(5)}
+                           editor.Show()
+                           shownCount = editor.OccurrenceCount.Value
+                           editor.NoRecurrenceRadio.PerformClick()
+                           editor.SaveButton.PerformClick()
+                       End Using
+                   End Sub)
+        Assert.Equal(5D, shownCount)
+        Dim alone As String = Database.QueryScalar("a", "p=12 and d=0 and s='' and k=" & DateHelper.ToTimeIndex(Monday.AddDays(14).AddHours(4), #3/20/1997#))
+        Assert.Equal("Course", Subject(CULng(alone)))
+        Assert.Equal("2", Database.QueryScalar("s", "a=" & series).Substring(1, 1))
+    End Sub
+
+    <Fact>
+    Public Sub EventNoLongerAllDayStartsAtTheNextHalfHour()
+        Dim start As Date
+        Dim expected As Date = Monday.Date.AddMinutes((CLng(Now.TimeOfDay.TotalMinutes) \ 30) * 30 + 30)
+        OnUiThread(Sub()
+                       Using editor As New EventEditForm2 With {.StartDate = Monday, .EndDate = Monday.AddHours(1)}
+                           editor.Show()
+                           editor.AllDayCheck.Checked = True
+                           editor.AllDayCheck.Checked = False
+                           start = editor.StartDatePicker.Value
+                       End Using
+                   End Sub)
+        Assert.Equal(expected, start)
+    End Sub
+
     ''' <summary>The calendar view (View > Calendar) on the day given, in the view the menu item names.</summary>
     Private Function OpenCalendar(day As Date, view As ToolStripMenuItem) As Calendar.Calendar
         _start.Form.SwitchView(12)

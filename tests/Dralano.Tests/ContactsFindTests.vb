@@ -26,12 +26,13 @@ Public Class ContactsFindTests
         _start.Form.UndoMenuItem2.PerformClick()
     End Sub
 
-    ''' <summary>The decrypted records of the contacts whose display name ends in tag.</summary>
-    Private Function Contacts(tag As String) As List(Of String())
+    ''' <summary>The decrypted records of the contacts whose display name ends in tag; with labels, field 1 holds the label ids the list filters by.</summary>
+    Private Function Contacts(tag As String, Optional labels As Boolean = False) As List(Of String())
         Dim found As New List(Of String())
-        For Each row As DataRow In Database.QueryTable("select a,b from tt where d=0 and p=11;", "").Rows
+        For Each row As DataRow In Database.QueryTable("select a,b,s from tt where d=0 and p=11;", "").Rows
             Dim record As New CipherHelper.ContactRecord
             CipherHelper.DecryptRecord(row("b").ToString, 11, record.c3767, record.c2018, CULng(row("a")))
+            If labels Then record.c3767(1) = row("s").ToString
             If record.c3767(3).EndsWith(" " & tag) Then found.Add(record.c3767)
         Next
         Return found
@@ -78,6 +79,8 @@ Public Class ContactsFindTests
                            UiHarness.Respond = Function(d)
                                                   If Not TypeOf d Is ContactForm OrElse Not DirectCast(d, ContactForm).BirthdayPicker.Visible Then Return TypeOf d Is ContactForm
                                                   editor = DirectCast(d, ContactForm).BirthdayPicker.Text
+                                                  ' Both events are put in the calendar.
+                                                  For Each box In AllControls(DirectCast(d, ContactForm).DatesPanel).OfType(Of CheckBox)() : box.Checked = True : Next
                                                   DirectCast(d, ContactForm).OkButton.PerformClick()
                                                   Return True
                                               End Function
@@ -92,6 +95,36 @@ Public Class ContactsFindTests
         Assert.Equal("--03-05", anna(17))
         ' Saving writes each event back in its place among the others.
         Assert.Equal({"Anniversary", "Other"}, anna(29).Split(ChrW(17)).Select(Function(d) d.Split(ChrW(31))(0)))
+        ' Each event put in the calendar reads back under the id of its own row.
+        Dim titles = Database.QueryTable("select a,b from tt where d=0 and p=19 and q=1;", "").Rows.Cast(Of DataRow).Select(Function(r) CipherHelper.DecryptTitle(CULng(r("a")), 12, CStr(r("b")), 0, -1, False, False))
+        Assert.Contains("Anna Yearless: Other", titles)
+    End Sub
+
+    <Fact>
+    Public Sub QuotedHeaderImportsAndAGroupJoinsItsLabelWhateverItsCase()
+        OnUiThread(Sub()
+                       _start.Form.SwitchView(11)
+                       ImportGoogleCsv("Quoted")
+                       Dim file As String = IO.Path.Combine(_folder, "quoted-header.csv")
+                       IO.File.WriteAllText(file, """Name"",""Given Name"",""Family Name"",""Group Membership""" & vbCrLf & """Dora Quoted"",""Dora"",""Quoted"",""friends quoted ::: * My Contacts""" & vbCrLf)
+                       UiHarness.SavePath = file
+                       _start.Form.UndoMenuItem2.PerformClick()
+                   End Sub)
+        Assert.Equal("Dora", Contacts("Quoted").Single(Function(r) r(3) = "Dora Quoted")(4))
+        Assert.Equal(Contacts("Quoted", True).Single(Function(r) r(3) = "Anna Quoted")(1), Contacts("Quoted", True).Single(Function(r) r(3) = "Dora Quoted")(1))
+    End Sub
+
+    <Fact>
+    Public Sub ExportThatCannotBeWrittenIsReported()
+        OnUiThread(Sub()
+                       _start.Form.SwitchView(11)
+                       ImportGoogleCsv("Unwritten")
+                       UiHarness.Messages.Clear()
+                       UiHarness.SavePath = "/proc/contacts.csv"      ' no file can be made there
+                       _start.Form.CutMenuItem.PerformClick()
+                   End Sub)
+        ' After the question whether to export all, the failure.
+        Assert.Contains("contacts.csv", UiHarness.Messages.Last())
     End Sub
 
     <Fact>

@@ -57,8 +57,24 @@ Public Class FilesTests
                        Dim at As Point = files.FolderTreeView.PointToScreen(target.Bounds.Location)
                        Dim drop As New DragEventArgs(New DataObject(moved), 0, at.X + 2, at.Y + 2, DragDropEffects.Move, DragDropEffects.Move)
                        GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(files.FolderTreeView, {drop})
+                       ' The moved folder stays selected, so Add folder has where to add.
+                       AddFolder(files, "Old drafts")
                        Dim projects As TreeNode = OpenFiles().FolderTreeView.Nodes(0).Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "Projects")
                        Assert.Equal({"Drafts"}, Subfolders(projects))
+                       Assert.Equal({"Old drafts"}, Subfolders(projects.Nodes(0)))
+                       ' A move the database refuses is reported.
+                       files = OpenFiles()
+                       Database.Execute("create trigger refuse before update on tt when old.p=71 begin select raise(abort, 'refused'); end;", False, AppSettings.DatabasePath)
+                       Try
+                           Dim root As TreeNode = files.FolderTreeView.Nodes(0)
+                           at = files.FolderTreeView.PointToScreen(root.Bounds.Location)
+                           drop = New DragEventArgs(New DataObject(root.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "Projects").Nodes(0)), 0, at.X + 2, at.Y + 2, DragDropEffects.Move, DragDropEffects.Move)
+                           UiHarness.Messages.Clear()
+                           GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(files.FolderTreeView, {drop})
+                       Finally
+                           Database.Execute("drop trigger refuse;", False, AppSettings.DatabasePath)
+                       End Try
+                       Assert.Contains("refused", Assert.Single(UiHarness.Messages))
                    End Sub)
     End Sub
 
