@@ -33,12 +33,11 @@ Public Partial Class ContactForm
     Private CurrentRecord As ContactForm.ContactRecord = Nothing
     ''' <summary>
     ''' Appending "\" and then collapsing "\\" leaves exactly one trailing backslash: "C:\Data" and
-    ''' "C:\Data\" both become "C:\Data\". The first character is kept apart, so a share path
-    ''' keeps its leading "\\".
+    ''' "C:\Data\" both become "C:\Data\", and a share path keeps its leading "\\".
     ''' </summary>
-    Private DataFolder As String = Strings.Left(AppSettings.EncryptedFolder, 1) & (Mid(AppSettings.EncryptedFolder, 2) & "\").Replace("\\", "\")
-    Private SecondFolder As String = Strings.Left(AppSettings.TempFolder, 1) & (Mid(AppSettings.TempFolder, 2) & "\").Replace("\\", "\")
-    Private ThirdFolder As String = Strings.Left(AppSettings.DocumentsFolder, 1) & (Mid(AppSettings.DocumentsFolder, 2) & "\").Replace("\\", "\")
+    Private DataFolder As String = DateHelper.CollapseBackslashes(AppSettings.EncryptedFolder & "\")
+    Private SecondFolder As String = DateHelper.CollapseBackslashes(AppSettings.TempFolder & "\")
+    Private ThirdFolder As String = DateHelper.CollapseBackslashes(AppSettings.DocumentsFolder & "\")
     Private StatusText As String = ""
 
     Private RecordCache As Dictionary(Of ULong, ContactForm.ContactRecord) = New Dictionary(Of ULong, ContactForm.ContactRecord)

@@ -42,9 +42,9 @@ Public Class CustomerForm
     ''' Appending a backslash and collapsing doubles leaves a folder that already ends in a
     ''' backslash with just one.
     ''' </summary>
-    Dim _documentsPath As String = Strings.Left(DocumentsFolder, 1) & (Mid(DocumentsFolder, 2) & "\").Replace("\\", "\")
-    Dim _tempPath As String = Strings.Left(TempFolder, 1) & (Mid(TempFolder, 2) & "\").Replace("\\", "\")
-    Dim _exportPath As String = Strings.Left(ExportPath, 1) & (Mid(ExportPath, 2) & "\").Replace("\\", "\")
+    Dim _documentsPath As String = DateHelper.CollapseBackslashes(DocumentsFolder & "\")
+    Dim _tempPath As String = DateHelper.CollapseBackslashes(TempFolder & "\")
+    Dim _exportPath As String = DateHelper.CollapseBackslashes(ExportPath & "\")
     Dim _lastPath As String = ""
     Dim _entries As New Dictionary(Of UInt64, ConsultationEntry)
     Dim _entryCount As Integer = 0

@@ -297,6 +297,14 @@ Module DateHelper
 #End Region
 
 #Region "Files and checks"
+    ''' <summary>
+    ''' Collapses each "\\" in a folder path to "\" after the first character, so a share path
+    ''' keeps its leading "\\": "C:\Data\\" becomes "C:\Data\", "\\srv\share\" stays as it is.
+    ''' </summary>
+    Public Function CollapseBackslashes(path As String) As String
+        Return Strings.Left(path, 1) & Mid(path, 2).Replace("\\", "\")
+    End Function
+
     ''' <summary>The local backup folder from Settings, by default "bkp" beside the database file.</summary>
     Public Function BackupFolder(fileName As String) As String
         Return SettingsStore.GetValue(AppConfig.GetConstantText(301), IO.Path.Combine(IO.Path.GetDirectoryName(fileName), "bkp"), "", False)

@@ -33,9 +33,9 @@ Public Class FileManagerPanel
     ''' Appending "\" and then collapsing "\\" leaves exactly one trailing separator. For example,
     ''' "C:\vault" and "C:\vault\" both become "C:\vault\".
     ''' </summary>
-    Private _flockFolder As String = Strings.Left(AppSettings.EncryptedFolder, 1) & (Mid(AppSettings.EncryptedFolder, 2) + "\").Replace("\\", "\")                                  'Encrypted files folder
-    Private _editFolder As String = Strings.Left(AppSettings.TempFolder, 1) & (Mid(AppSettings.TempFolder, 2) + "\").Replace("\\", "\")                                  'Temp4edit folder
-    Private _docsFolder As String = Strings.Left(AppSettings.DocumentsFolder, 1) & (Mid(AppSettings.DocumentsFolder, 2) + "\").Replace("\\", "\")                                  'My docs saving folder
+    Private _flockFolder As String = DateHelper.CollapseBackslashes(AppSettings.EncryptedFolder + "\")                                  'Encrypted files folder
+    Private _editFolder As String = DateHelper.CollapseBackslashes(AppSettings.TempFolder + "\")                                  'Temp4edit folder
+    Private _docsFolder As String = DateHelper.CollapseBackslashes(AppSettings.DocumentsFolder + "\")                                  'My docs saving folder
     Private _labelBeforeEdit As String = ""                                                'Renaming label temporary variable
     Private _folderFiles As New Dictionary(Of ULong, AppConfig.TableRecord)                     'Files list in the active folder
     Private _fileCount As Integer = 0                                                'Files count in active folder

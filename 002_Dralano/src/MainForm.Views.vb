@@ -403,9 +403,7 @@ Partial Public Class MainForm
         Dim r1 As String = profileName & "_" & db
 
         tk = AppConfig.GetConstantText(329)
-        AppSettings.EncryptedFolder = SettingsStore.GetValue(tk, "", "", False)
-        ' The first character is kept apart, so a share path keeps its leading "\\".
-        AppSettings.EncryptedFolder = Strings.Left(AppSettings.EncryptedFolder, 1) & Mid(AppSettings.EncryptedFolder, 2).Replace("\\", "\")
+        AppSettings.EncryptedFolder = DateHelper.CollapseBackslashes(SettingsStore.GetValue(tk, "", "", False))
         ' Option Compare Text makes this match case-insensitive. A stored folder is kept only if
         ' its path contains \<profile>_<database>\enc, e.g. ...\main_ledger\enc\ for profile main
         ' and database ledger; a folder saved for another pair makes the user choose again.
@@ -417,7 +415,7 @@ Partial Public Class MainForm
             Else
                 AppSettings.EncryptedFolder = AppSettings.EncryptedFolder & r1 & "\enc\"
             End If
-            AppSettings.EncryptedFolder = Strings.Left(AppSettings.EncryptedFolder, 1) & Mid(AppSettings.EncryptedFolder, 2).Replace("\\", "\")
+            AppSettings.EncryptedFolder = DateHelper.CollapseBackslashes(AppSettings.EncryptedFolder)
             SettingsStore.SetValue(tk, AppSettings.EncryptedFolder, "", False)
         End If
 
