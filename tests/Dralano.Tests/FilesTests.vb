@@ -32,6 +32,13 @@ Public Class FilesTests
         Return node
     End Function
 
+    ''' <summary>The drop that ends dragging a folder onto another in the tree.</summary>
+    Private Shared Sub DropFolder(files As FileBrowserForm, moved As TreeNode, target As TreeNode)
+        Dim at As Point = files.FolderTreeView.PointToScreen(target.Bounds.Location)
+        Dim drop As New DragEventArgs(New DataObject(moved), 0, at.X + 2, at.Y + 2, DragDropEffects.Move, DragDropEffects.Move)
+        GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(files.FolderTreeView, {drop})
+    End Sub
+
     Private Function Subfolders(node As TreeNode) As IEnumerable(Of String)
         Return node.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToList()
     End Function
@@ -53,10 +60,7 @@ Public Class FilesTests
                        Dim target As TreeNode = AddFolder(files, "Projects")
                        files.FolderTreeView.SelectedNode = files.FolderTreeView.Nodes(0)
                        Dim moved As TreeNode = AddFolder(files, "Drafts")
-                       ' The drop that ends dragging Drafts onto Projects.
-                       Dim at As Point = files.FolderTreeView.PointToScreen(target.Bounds.Location)
-                       Dim drop As New DragEventArgs(New DataObject(moved), 0, at.X + 2, at.Y + 2, DragDropEffects.Move, DragDropEffects.Move)
-                       GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(files.FolderTreeView, {drop})
+                       DropFolder(files, moved, target)
                        ' The moved folder stays selected, so Add folder has where to add.
                        AddFolder(files, "Old drafts")
                        Dim projects As TreeNode = OpenFiles().FolderTreeView.Nodes(0).Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "Projects")
@@ -67,10 +71,8 @@ Public Class FilesTests
                        Database.Execute("create trigger refuse before update on tt when old.p=71 begin select raise(abort, 'refused'); end;", False, AppSettings.DatabasePath)
                        Try
                            Dim root As TreeNode = files.FolderTreeView.Nodes(0)
-                           at = files.FolderTreeView.PointToScreen(root.Bounds.Location)
-                           drop = New DragEventArgs(New DataObject(root.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "Projects").Nodes(0)), 0, at.X + 2, at.Y + 2, DragDropEffects.Move, DragDropEffects.Move)
                            UiHarness.Messages.Clear()
-                           GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(files.FolderTreeView, {drop})
+                           DropFolder(files, root.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "Projects").Nodes(0), root)
                        Finally
                            Database.Execute("drop trigger refuse;", False, AppSettings.DatabasePath)
                        End Try
